@@ -1,0 +1,4 @@
+namespace HCCLib.My {
+	internal partial class MyApplication {
+	}
+}

@@ -1,0 +1,28 @@
+<Serializable()> _
+Public Class Surface
+    Inherits MeasurementBase(Of Surface, MeasurementUnit(Of Surface))
+
+#Region " PUBLIC SECTION "
+
+    ''' <summary>
+    ''' Factors are units per square metre and are the squares of the linear factors: cm² is 100² =
+    ''' 10000, and in² is 39.37² ≈ 1549.9.
+    ''' </summary>
+    Public Shared ReadOnly m2 As New MeasurementUnit(Of Surface)("m²", "Quadratmeter", 1)
+    Public Shared ReadOnly cm2 As New MeasurementUnit(Of Surface)("cm²", "Quadratzentimeter", 10000)
+    Public Shared ReadOnly mm2 As New MeasurementUnit(Of Surface)("mm²", "Quadratmillimeter", 1000000)
+    ''' <summary>
+    ''' km² is 1/1000² = 0.000001. One hectare is 10000 m², which gives 0.0001.
+    ''' </summary>
+    Public Shared ReadOnly km2 As New MeasurementUnit(Of Surface)("km²", "Quadratkilometer", 0.000001)
+    Public Shared ReadOnly ha As New MeasurementUnit(Of Surface)("ha", "Hektar", 0.0001)
+    Public Shared ReadOnly ar As New MeasurementUnit(Of Surface)("ar", "Ar", 0.01)
+    Public Shared ReadOnly inch2 As New MeasurementUnit(Of Surface)("in²", "Quadratzoll", 1549.9070055796653)
+    Public Shared ReadOnly ft2 As New MeasurementUnit(Of Surface)("ft²", "Quadratfuß", 10.76392663738161)
+    Public Shared ReadOnly yard2 As New MeasurementUnit(Of Surface)("yard²", "Quadratyard", 1.195991991637624)
+    Public Shared ReadOnly mile2 As New MeasurementUnit(Of Surface)("mile²", "Quadratmeile", 3.861003861003861E-07)
+    Public Shared ReadOnly acre2 As New MeasurementUnit(Of Surface)("acre²", "Acre", 0.0002471088267272907)
+
+#End Region 'PUBLIC SECTION
+
+End Class
