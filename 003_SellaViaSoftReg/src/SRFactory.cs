@@ -101,11 +101,9 @@ namespace SellaVia.SoftReg
 		{
 			// CodeBase is a file URI, and LocalPath turns it back into a Windows path.
 			Uri uriRun = new Uri(typeof(SRFactory).Assembly.CodeBase);
-			// Only an exact, case-sensitive "\SellaVia.SoftReg.DLL" suffix is removed.
-			// "C:\App\SellaVia.SoftReg.DLL" becomes "C:\App\SellaVia.SoftReg.Function.dll". Under
-			// any other file name the full path is kept, the file check misses and null is
-			// returned.
-			string FILE_NAME = string.Format("{0}\\{1}", uriRun.LocalPath.Replace(@"\SellaVia.SoftReg.DLL", ""), "SellaVia.SoftReg.Function.dll");
+			// The component is looked for beside this assembly:
+			// "C:\App\SellaVia.SoftReg.DLL" gives "C:\App\SellaVia.SoftReg.Function.dll".
+			string FILE_NAME = Path.Combine(Path.GetDirectoryName(uriRun.LocalPath), "SellaVia.SoftReg.Function.dll");
 			if (File.Exists(FILE_NAME))
 			{
 				Assembly asm = Assembly.LoadFrom(FILE_NAME);
@@ -128,7 +126,7 @@ namespace SellaVia.SoftReg
 		static IHDSoftReg LoadSoftReg()
 		{
 			Uri uriRun = new Uri(typeof(SRFactory).Assembly.CodeBase);
-			string FILE_NAME = string.Format("{0}\\{1}", uriRun.LocalPath.Replace(@"\SellaVia.SoftReg.DLL", ""), "SellaVia.SoftReg.Function.dll");
+			string FILE_NAME = Path.Combine(Path.GetDirectoryName(uriRun.LocalPath), "SellaVia.SoftReg.Function.dll");
 			if (File.Exists(FILE_NAME))
 			{
 				Assembly asm = Assembly.LoadFrom(FILE_NAME);

@@ -56,6 +56,7 @@ End Class
 Public MustInherit Class DataElement
     ' Class wie DataPart
     'Is the base class for all other elements
+    Implements IDataXMLValues
 
     Private m_Text As String = String.Empty
     Protected m_TextEvents As New TextEvents  ' Class wie DataPartEvents
@@ -113,7 +114,7 @@ Public MustInherit Class DataElement
         Return GetXMLValues()
     End Function
 
-    Public Overridable Function GetXMLValues() As String
+    Public Overridable Function GetXMLValues() As String Implements IDataXMLValues.GetXMLValues
         'Returns a serialized XML string
         Return "<DataElement/>"
     End Function
@@ -123,7 +124,7 @@ Public MustInherit Class DataElement
         SetXMLValues(xmlNode)
     End Sub
 
-    Public Overridable Sub SetXMLValues(ByVal xmlNode As XmlNode)
+    Public Overridable Sub SetXMLValues(ByVal xmlNode As XmlNode) Implements IDataXMLValues.SetXMLValues
         'Loads the properties of this class from the xmlnode
 
         'Nothing to do here: No properties, except text
@@ -614,8 +615,6 @@ Public Class StructureProject
 
         Return sb.ToString
     End Function
-
-    Public Delegate Sub ProjectChangedHandler(ByVal sender As Object, ByVal e As System.EventArgs)
 
 End Class
 

@@ -28,6 +28,7 @@ Public MustInherit Class StructureData
     Private _MessageBoxHide As Boolean
     Private _IsCreatingNewPosition As Boolean
     Private _NewPositionNumber As Integer
+    Private Shared _ProductName As String = Nothing  ' Name given to Save(productName, fileName)
     Public Event SelectedElementChanged As SelectedElementChangedHandler
     Public Event SelectedElementTypeChanged As SelectedElementChangedHandler
     Public Event SelectedElementChanging As SelectedElementChangedHandler
@@ -107,7 +108,7 @@ Public MustInherit Class StructureData
         End Set
     End Property
 
-    <ComponentModel.TypeConverter(GetType(ExpandableObjectConverter))> _
+    <System.ComponentModel.TypeConverter(GetType(ExpandableObjectConverter))> _
     Public Property Project() As StructureProject
         Get
             Return _Project
@@ -117,7 +118,7 @@ Public MustInherit Class StructureData
         End Set
     End Property
 
-    <ComponentModel.TypeConverter(GetType(ExpandableObjectConverter))> _
+    <System.ComponentModel.TypeConverter(GetType(ExpandableObjectConverter))> _
     Public ReadOnly Property RootComponent() As StructureComponent
         Get
             Return _RootComponent
@@ -125,7 +126,7 @@ Public MustInherit Class StructureData
     End Property
 
 
-    <ComponentModel.TypeConverter(GetType(ExpandableObjectConverter))> _
+    <System.ComponentModel.TypeConverter(GetType(ExpandableObjectConverter))> _
     Public Property SelectedElement() As DataElement
         Get
             Return _SelectedElement
@@ -424,9 +425,9 @@ Public MustInherit Class StructureData
         sb.Append("<?xml version='1.0' encoding='ISO-8859-1'?><DOCUMENT >")
         sb.Append("<HEADER>")
         If Not System.Reflection.Assembly.GetEntryAssembly Is Nothing Then
-            sb.Append("<Version " & Application.ProductName & "='" & System.Reflection.Assembly.GetEntryAssembly.GetName.Version.ToString & "'/>")
+            sb.Append("<Version " & If(_ProductName, Application.ProductName) & "='" & System.Reflection.Assembly.GetEntryAssembly.GetName.Version.ToString & "'/>")
         Else
-            sb.Append("<Version " & Application.ProductName & "='" & Application.ProductVersion & "'/>")
+            sb.Append("<Version " & If(_ProductName, Application.ProductName) & "='" & Application.ProductVersion & "'/>")
         End If
         sb.Append(_Project.GetXML)
         If Not _HeaderAppendXMLString Is Nothing Then
@@ -664,6 +665,7 @@ Public MustInherit Class StructureData
 
             xmlData.LoadXml(GetXML)
             xmlData.Save(_FileName)
+            DataElement.Changed = False
         Catch ioExc As System.IO.IOException
             System.Windows.Forms.MessageBox.Show(ioExc.Message, _
                Application.ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
@@ -678,7 +680,6 @@ Public MustInherit Class StructureData
                Application.ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
         Finally
         End Try
-        DataElement.Changed = False
 
         Application.CurrentCulture = OldCultureInfo
 
@@ -687,14 +688,15 @@ Public MustInherit Class StructureData
 
     Public Sub Save(ByVal productName As String, ByVal fileName As String)
         ' Application caches its product name in a private static field. Writing that field
-        ' makes Application.ProductName, and so the Version attribute name, return the given
-        ' name. If the field is not found, field is Nothing and SetValue throws.
+        ' makes Application.ProductName return the given name. Mono has no such field (it reads
+        ' the entry assembly each time), so the name is also kept for the Version attribute.
         Dim field As Reflection.FieldInfo = _
     GetType(Application).GetField("productName", _
         Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public _
         Or Reflection.BindingFlags.NonPublic)
+        _ProductName = productName
         ' For a static field the target object passed to SetValue is ignored.
-        field.SetValue(My.Application, productName)
+        If field IsNot Nothing Then field.SetValue(My.Application, productName)
         ' PositionTag is shared, so every later save and GetDataXML uses it. Example: "Calc"
         ' gives "Calc_CALCULATION".
         StructurePosition.PositionTag = productName & "_CALCULATION"
@@ -716,9 +718,9 @@ Public MustInherit Class StructureData
             sb.Append("<?xml version='1.0' encoding='ISO-8859-1'?><DOCUMENT >")
             sb.Append("<HEADER>")
             If Not System.Reflection.Assembly.GetEntryAssembly Is Nothing Then
-                sb.Append("<Version " & Application.ProductName & "='" & System.Reflection.Assembly.GetEntryAssembly.GetName.Version.ToString & "'/>")
+                sb.Append("<Version " & If(_ProductName, Application.ProductName) & "='" & System.Reflection.Assembly.GetEntryAssembly.GetName.Version.ToString & "'/>")
             Else
-                sb.Append("<Version " & Application.ProductName & "='" & Application.ProductVersion & "'/>")
+                sb.Append("<Version " & If(_ProductName, Application.ProductName) & "='" & Application.ProductVersion & "'/>")
             End If
             sb.Append(_Project.GetXML)
             If Not _HeaderAppendXMLString Is Nothing Then

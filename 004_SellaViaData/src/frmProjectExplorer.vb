@@ -272,7 +272,7 @@ Public Class frmProjectExplorer
                     SetEnabledTreeViewButtons()
                     If e.Button Is TBB_Cut Then
                         _Data.DeleteCurrentElement()
-                        TreeViewProject.Nodes.Remove(TreeViewProject.SelectedNode)
+                        TreeViewProject.SelectedNode.Remove()
                     End If
                 End If
             ElseIf e.Button Is TBB_Insert Then
@@ -311,7 +311,7 @@ Public Class frmProjectExplorer
                     MessageBoxDefaultButton.Button2 _
                     ) = System.Windows.Forms.DialogResult.Yes Then
                     _Data.DeleteCurrentElement()
-                    TreeViewProject.Nodes.Remove(TreeViewProject.SelectedNode)
+                    TreeViewProject.SelectedNode.Remove()
                 End If
             ElseIf e.Button Is TBB_TreeViewRefresh Then
                 NewTreeView()
@@ -654,7 +654,7 @@ Public Class frmProjectExplorer
                         ' The element leaves its old component before it is inserted into the
                         ' target, so it never sits in two lists.
                         DragComponent.List.Remove(DragNode.NodeDataElement)
-                        TargetComponent.Insert(ParentNode.Index, DragPosition)
+                        TargetComponent.Insert(TargetComponent.List.IndexOf(ParentNode.NodeDataElement), DragPosition)
                         'Gui-Knoten tauschen, Löschen
                         Dim IstNode As DataTreeNode = DragNode
                         IstNode.NodeDataElement = DragPosition

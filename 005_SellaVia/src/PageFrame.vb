@@ -378,7 +378,12 @@ Public Class PageFrame
 
         ' Measured on the printer's own graphics in millimetres, so the row height matches
         ' ClientBounds.
-        g = _Printer.PrintDocument.PrinterSettings.CreateMeasurementGraphics()
+        ' Without a printer (or on Mono, which lacks it) a bitmap measures the same in millimetres.
+        Try
+            g = _Printer.PrintDocument.PrinterSettings.CreateMeasurementGraphics()
+        Catch ex As Exception
+            g = Graphics.FromImage(New Bitmap(1, 1))
+        End Try
         g.PageUnit = GraphicsUnit.Millimeter
         g.PageScale = 1
         _HeightRow = g.MeasureString("ABC", _Font).Height
@@ -1085,9 +1090,10 @@ Public Class PageFrame
 #Region "   M e a s u r e   S t r i n g  -  T A B   "
 
     Private Function GetPurText(ByVal text As String) As String
-        ' Tags have the form </name/content/> and are replaced by their content. Any match
-        ' containing TAB, in the name or the content, is removed entirely. Example: "</B/Sum/>"
-        ' becomes "Sum", and "</TAB/13.5/>" becomes "".
+        ' Tags have the form </name/content/> and are replaced by their content. Tab stops
+        ' </tab[x]/> (any case) are removed entirely. Example: "</B/Sum/>" becomes "Sum", and
+        ' "</tab[13.5]/>" becomes "".
+        text = Regex.Replace(text, "</TAB\[[0-9.]*\]/>", "", RegexOptions.IgnoreCase)
         Dim matches As MatchCollection = Regex.Matches(text, "</ *\w* */( *[^/]* *)/>")
         For Each match As System.Text.RegularExpressions.Match In matches
             Dim s1 As String = match.Value
@@ -1119,8 +1125,8 @@ Public Class PageFrame
         If measureWithTAB = True Then
             ' is the worth including tabulators 
             Dim Matches As MatchCollection
-            ' </TAB/13.5/>
-            Matches = Regex.Matches(text, "</TAB/([0-9.]*)/>")
+            ' </tab[13.5]/>, any case
+            Matches = Regex.Matches(text, "</TAB\[([0-9.]*)\]/>", RegexOptions.IgnoreCase)
             ' Tab tags become this single character before splitting. Text that already contains
             ' U+00FF shifts the chunks against their tab positions.
             Dim separator As Char = ChrW(255)
@@ -1139,7 +1145,7 @@ Public Class PageFrame
             For Each match As System.Text.RegularExpressions.Match In Matches
                 Dim zahl As String
                 ' Tab values are parsed with the neutral culture, so '.' is always the decimal
-                ' separator. An empty value as in "</TAB//>" or a malformed one such as "1.2.3"
+                ' separator. An empty value as in "</tab[]/>" or a malformed one such as "1.2.3"
                 ' throws FormatException.
                 Dim cue As Double
 
@@ -1151,7 +1157,7 @@ Public Class PageFrame
                 i = i + 1
                 ' Each tab value is an absolute position in the units of g. The width is the
                 ' largest tab position plus the width of the chunk after that tag. Example: in
-                ' "Name</TAB/40/>Value", with "Value" 10 mm wide, the width is 50.
+                ' "Name</tab[40]/>Value", with "Value" 10 mm wide, the width is 50.
                 theMax = Max(theMax, cue + g.MeasureString(teile(i), font, _ptf, _strfmt).Width)
             Next
             ' Without any tab tag the plain tag-free width is kept.

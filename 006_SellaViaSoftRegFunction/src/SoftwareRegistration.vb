@@ -29,7 +29,7 @@ Public Class SoftwareRegistration
             Return _isDemoVersion
         End Get
     End Property
-    Public Property Answerkey() As String Implements IHDSoftReg.Answerkey, IHDSoftReg3rdParty.Answerkey
+    Public Property Answerkey() As String Implements IHDSoftReg.Answerkey
         Get
             Return _Answerkey
         End Get
@@ -37,12 +37,12 @@ Public Class SoftwareRegistration
             _Answerkey = value
         End Set
     End Property
-    Public ReadOnly Property ExpirationDate() As Date Implements IHDSoftReg.ExpirationDate, IHDSoftReg3rdParty.ExpirationDate
+    Public ReadOnly Property ExpirationDate() As Date Implements IHDSoftReg.ExpirationDate
         Get
             Return _ExpirationDate
         End Get
     End Property
-    Public Property GeneralKey() As String Implements IHDSoftReg.GeneralKey, IHDSoftReg3rdParty.GeneralKey
+    Public Property GeneralKey() As String Implements IHDSoftReg.GeneralKey
         Get
             Return _GeneralKey
         End Get
@@ -50,22 +50,22 @@ Public Class SoftwareRegistration
             _GeneralKey = value
         End Set
     End Property
-    Public ReadOnly Property IsOk() As Boolean Implements IHDSoftReg.IsOk, IHDSoftReg3rdParty.IsOk
+    Public ReadOnly Property IsOk() As Boolean Implements IHDSoftReg.IsOk
         Get
             Return _IsOk
         End Get
     End Property
-    Public ReadOnly Property IsKeysOk() As Boolean Implements IHDSoftReg.IsKeysOk, IHDSoftReg3rdParty.IsKeysOk
+    Public ReadOnly Property IsKeysOk() As Boolean Implements IHDSoftReg.IsKeysOk
         Get
             Return _IsKeysOk
         End Get
     End Property
-    Public ReadOnly Property IsDateOk() As Boolean Implements IHDSoftReg.IsDateOk, IHDSoftReg3rdParty.IsDateOk
+    Public ReadOnly Property IsDateOk() As Boolean Implements IHDSoftReg.IsDateOk
         Get
             Return _IsDateOk
         End Get
     End Property
-    Public Property ProgramID() As String Implements IHDSoftReg.ProgramID, IHDSoftReg3rdParty.ProgramID
+    Public Property ProgramID() As String Implements IHDSoftReg.ProgramID
         Get
             Return _ProgramID
         End Get
@@ -73,12 +73,12 @@ Public Class SoftwareRegistration
             _ProgramID = value
         End Set
     End Property
-    Public ReadOnly Property RemainingTerm() As Integer Implements IHDSoftReg.RemainingTerm, IHDSoftReg3rdParty.RemainingTerm
+    Public ReadOnly Property RemainingTerm() As Integer Implements IHDSoftReg.RemainingTerm
         Get
             Return _RemainingTerm
         End Get
     End Property
-    Public ReadOnly Property Requestkey() As String Implements IHDSoftReg.Requestkey, IHDSoftReg3rdParty.Requestkey
+    Public ReadOnly Property Requestkey() As String Implements IHDSoftReg.Requestkey
         Get
             _Requestkey = GenerateRequestKey()
             Return _Requestkey
@@ -94,7 +94,7 @@ Public Class SoftwareRegistration
     End Property
     Private _isDemoVersion As Boolean
     Private _exitCode As Integer
-    Public Property ExitCode() As Integer Implements IHDSoftReg.ExitCode, IHDSoftReg3rdParty.ExitCode
+    Public Property ExitCode() As Integer Implements IHDSoftReg3rdParty.ExitCode
         Get
             Return _exitCode
         End Get
@@ -121,7 +121,7 @@ Public Class SoftwareRegistration
     ''' </para>
     '''<para>The Aswerkey can be submitted with property <c>Answerkey</c>.</para>
     ''' </remarks>
-    Public Function Check() As Boolean Implements IHDSoftReg.Check, IHDSoftReg3rdParty.Check
+    Public Function Check() As Boolean Implements IHDSoftReg.Check
         _Requestkey = GenerateRequestKey()
         Return Check(_Requestkey, _Answerkey)
     End Function
@@ -134,7 +134,7 @@ Public Class SoftwareRegistration
     ''' <para>Call this method if you want to check the validity of the keys.</para>
     ''' <para>The value of the <c>answerKey</c> will be assigned to the <see cref="Answerkey"/> property.</para>
     ''' </remarks>
-    Public Function Check(ByVal answerKey As String) As Boolean Implements IHDSoftReg.Check, IHDSoftReg3rdParty.Check
+    Public Function Check(ByVal answerKey As String) As Boolean Implements IHDSoftReg.Check
         _Answerkey = answerKey
         _Requestkey = GenerateRequestKey()
         Return Check(_Requestkey, _Answerkey)
@@ -210,7 +210,7 @@ Public Class SoftwareRegistration
     '''End Sub</example>
     ''' </para>
     ''' </remarks>
-    Function CheckFromSettings() As Boolean Implements IHDSoftReg.CheckFromSettings, IHDSoftReg3rdParty.CheckFromSettings
+    Function CheckFromSettings() As Boolean Implements IHDSoftReg.CheckFromSettings
         Return CheckFromSettings(3)
     End Function
     ''' <summary>
@@ -242,7 +242,7 @@ Public Class SoftwareRegistration
     '''End Sub</example>
     ''' </para>
     ''' </remarks>
-    Function CheckFromSettings(ByVal waitingPeriod As Integer) As Boolean Implements IHDSoftReg.CheckFromSettings, IHDSoftReg3rdParty.CheckFromSettings
+    Function CheckFromSettings(ByVal waitingPeriod As Integer) As Boolean Implements IHDSoftReg.CheckFromSettings
         Dim _isThirdPartyCall As Boolean = True
 
         _Requestkey = GenerateRequestKey()
@@ -277,7 +277,7 @@ Public Class SoftwareRegistration
     ''' the validity will be turned back to "demo" until <c>waitingPeriod</c> expires or a vailid answer- and requestkey will
     ''' be found.</para>
     ''' </remarks>
-    Function CheckFromSettings(ByVal waitingPeriod As Integer, Optional ByVal ProgramName3rdParty As String = "") As Boolean
+    Function CheckFromSettings(ByVal waitingPeriod As Integer, Optional ByVal ProgramName3rdParty As String = "") As Boolean Implements IHDSoftReg3rdParty.CheckFromSettings
         _Requestkey = GenerateRequestKey()
         Setting.Load(ProgramName3rdParty)
         CheckFromSettings_Partial(waitingPeriod)
@@ -581,7 +581,7 @@ Public Class SoftwareRegistration
         End If
         Return False
     End Function
-    Public Function GetAnswerKeyForeign(ByVal foreignRequestKey As String, ByVal expirationDate As Date) As String
+    Public Function GetAnswerKeyForeign(ByVal foreignRequestKey As String, ByVal expirationDate As Date) As String Implements IHDSoftReg.GetAnswerKeyForeign
 
         ' Wandelt ein Ablaufdatum und den Requestkey des Fremdprogramms
         ' in den kompletten AnswerKey um.
@@ -597,12 +597,12 @@ Public Class SoftwareRegistration
         exp = exp & Pruefzeichen_Code(exp)     ' Prüfziffer 
         Return exp.Insert(4, "-")
     End Function
-    Public Sub Save() Implements IHDSoftReg.Save, IHDSoftReg3rdParty.Save
+    Public Sub Save() Implements IHDSoftReg.Save
         Setting.SetValue("ProductKey", "AnswerKey", _Requestkey, Answerkey)
         Setting.Save("")
     End Sub
 
-    Public Sub Save(ByVal FileName As String) Implements IHDSoftReg.Save, IHDSoftReg3rdParty.Save
+    Public Sub Save(ByVal FileName As String) Implements IHDSoftReg.Save
         Setting.m_FileName = FileName
         Setting.SetValue("ProductKey", "AnswerKey", _Requestkey, Answerkey)
         Setting.Save(FileName)

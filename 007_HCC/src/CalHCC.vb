@@ -1883,7 +1883,7 @@ Public Class CalHCC
 
             a(5) = "1."
             Select Case _Norm
-                Case Data_Element.eNorm.EC2
+                Case Data_Element.eNorm.EC2_GER, Data_Element.eNorm.EC2_ITA
                     a(6) = "1"
                 Case Data_Element.eNorm.ETA, Data_Element.eNorm.EOTA_TR20_2012
                     a(6) = "2"
@@ -2513,7 +2513,7 @@ Public Class CalHCC
             a(0) = ToTex(_Fuge + ds / 2, 1).Trim
             'Norm
             Select Case _Norm
-                Case Data_Element.eNorm.EC2
+                Case Data_Element.eNorm.EC2_GER, Data_Element.eNorm.EC2_ITA
                     a(1) = "1"
                 Case Data_Element.eNorm.ETA, Data_Element.eNorm.EOTA_TR20_2012
                     a(1) = "2"
@@ -2705,12 +2705,12 @@ Public Class CalHCC
 
             ' The geometry check runs on the selected caption. Information 3001 appears only
             ' when that check passes, the type is H or MH, there is no tension reinforcement
-            ' (Bew_Zug = 0), and N_SA governs neither state.
+            ' (Bew_Zug = 0), and steel failure governs neither state.
             If check_ab_ar(_SelectedBolt.Caption) Then
                 If (_Bolzen_Typ = eBolzenTyp.HAB_H Or _Bolzen_Typ = eBolzenTyp.HAB_MH) And _
                    _Bew_Zug = 0 And _
-                   _SelectedBolt.MONTAGE.Definitive_FailureMode <> eFailureMode.N_SA And _
-                   _SelectedBolt.END_CONDITION.Definitive_FailureMode <> eFailureMode.N_SA Then
+                   _SelectedBolt.MONTAGE.Definitive_FailureMode <> eFailureMode.Steel_Failure And _
+                   _SelectedBolt.END_CONDITION.Definitive_FailureMode <> eFailureMode.Steel_Failure Then
                     _msgList.SetInformation(3001)
                 End If
             End If

@@ -22,6 +22,9 @@ Imports System.IO
         DIN = 0
         EC2_GER = 1
         EC2_ITA = 2
+        ' Code 2 of the solver input; no form of this version selects them.
+        ETA = 3
+        EOTA_TR20_2012 = 4
     End Enum
 
     ''' <summary>
@@ -302,11 +305,11 @@ Imports System.IO
     ''' Gibt alle Lastfälle aus oder setzt sie
     ''' </summary>
     ''' <remarks></remarks>
-    Public Property Loads() As DataLoadTable
+    Public Property Loads() As LoadBasis
         Get
             Return _Loads
         End Get
-        Set(ByVal Value As DataLoadTable)
+        Set(ByVal Value As LoadBasis)
             _Loads = Value
         End Set
     End Property

@@ -311,13 +311,13 @@ Public Class PageResult
 
         Table.Draw(g)
 
-        Table.AlignText = Table.eAlignText.Vertikal
+        Table.AlignText = Table.eAlignText.BottomToTop
         Table.StrFormat.Alignment = StringAlignment.Near
         For K1 As Integer = 0 To Table.Cols - 1
           Table.TextMatrix(g, 0, K1, _TabStatus(K1))
         Next
 
-        Table.AlignText = Table.eAlignText.Mitte
+        Table.AlignText = Table.eAlignText.LeftToRight
         Table.StrFormat.Alignment = StringAlignment.Center
         For K As Integer = I1 To LineInX
           CountOutResults = K + 1 - I1
@@ -828,8 +828,8 @@ Public Class PageResult
             _Viewport.OptimizedForFax = _PrintOptions.OptimizedForFax
             _Viewport.ColorBlackWhite = _PrintOptions.ColorBlackWhite
             _Viewport.SetMargin(1, 1)
-            _Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.TatsaechlichMillimeter
-            _Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.TatsaechlichMillimeter
+            _Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.e_MM
+            _Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.e_MM
 
             'Draw Plan_NL
             WidthPlanView = .ClientBound.Width / 2 - LeftPLAN
@@ -927,10 +927,10 @@ Public Class PageResult
             ' becomes 0.3 in all three channels.
             _ColorMatrix = New ColorMatrix(New Single()() {
                                                      New Single() {0.3F, 0.3F, 0.3F, 0, 0},
-                                                                  {0.59F, 0.59F, 0.59F, 0, 0},
-                                                                  {0.11F, 0.11F, 0.11F, 0, 0},
-                                                                  {0, 0, 0, 1, 0},
-                                                                  {0, 0, 0, 0, 1}
+                                                                  New Single() {0.59F, 0.59F, 0.59F, 0, 0},
+                                                                  New Single() {0.11F, 0.11F, 0.11F, 0, 0},
+                                                                  New Single() {0, 0, 0, 1, 0},
+                                                                  New Single() {0, 0, 0, 0, 1}
                                                                    })
           Else
             _ColorMatrix = New ColorMatrix
@@ -1448,8 +1448,8 @@ Public Class PageResult
           _Viewport.OptimizedForFax = _PrintOptions.OptimizedForFax
           _Viewport.ColorBlackWhite = _PrintOptions.ColorBlackWhite
           _Viewport.SetMargin(1, 1)
-          _Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.TatsaechlichMillimeter
-          _Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.TatsaechlichMillimeter
+          _Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.e_MM
+          _Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.e_MM
           Dim X1 As Single
           Dim Y1 As Single
 
@@ -1574,7 +1574,7 @@ Public Class PageResult
 #Region "Parts_Existing_Position"
 
     _PageFrame.OutTextRow(g, _Caption(0))
-    _PageFrame.OutTextRow(g, _Caption(1) & " HCC, Version " & Version)
+    _PageFrame.OutTextRow(g, _Caption(1) & " HCC, Version " & [Global].Version)
     _PageFrame.OutTextRow()
 
     _PageFrame.OutTextRowf(g, "</UNL/" & _txtPartsList(0) & "/>")

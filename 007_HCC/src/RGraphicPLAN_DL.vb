@@ -251,7 +251,7 @@ Public Class RGraphicPLAN_DL
             If indexColumn <> 5 And indexColumn <> 6 Then
                 VDimL = New vp_Dimensional_Line(Viewport)
                 Me.Add(VDimL)
-                VDimL.SetValue(_ColumMin.X, pX0, _ColumMin.X + NBcp, pX0, "hL", vp_DimensionalObject.DL_TextAlign.Left)
+                VDimL.SetValue(_ColumMin.X, pX0, _ColumMin.X + NBcp, pX0, "hL", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
             End If
 
             Select Case indexColumn
@@ -281,7 +281,7 @@ Public Class RGraphicPLAN_DL
                 Case 6 ' D dx e SX
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMin.X, pX0, _ColumMin.X + dxc + Cal.DataElement.deltaCover, pX0, "hL", vp_DimensionalObject.DL_TextAlign.Left)
+                    VDimL.SetValue(_ColumMin.X, pX0, _ColumMin.X + dxc + Cal.DataElement.deltaCover, pX0, "hL", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
@@ -289,7 +289,7 @@ Public Class RGraphicPLAN_DL
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMax.X - dxc - Cal.DataElement.deltaCover, pX0, _ColumMax.X, pX0, "hR", vp_DimensionalObject.DL_TextAlign.Right)
+                    VDimL.SetValue(_ColumMax.X - dxc - Cal.DataElement.deltaCover, pX0, _ColumMax.X, pX0, "hR", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
 
                 Case 8 ' N xd e yd coincidenti e tutto dx verso sx
                     ' The inner span is split into three equal parts. A width of 600 with NBcp =
@@ -310,12 +310,12 @@ Public Class RGraphicPLAN_DL
             If indexColumn <> 5 And indexColumn <> 6 Then
                 VDimL = New vp_Dimensional_Line(Viewport)
                 Me.Add(VDimL)
-                VDimL.SetValue(_ColumMax.X - NBcp, pX0, _ColumMax.X, pX0, "hR", vp_DimensionalObject.DL_TextAlign.Right)
+                VDimL.SetValue(_ColumMax.X - NBcp, pX0, _ColumMax.X, pX0, "hR", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
             End If
             If indexColumn <> 5 And indexColumn <> 6 Then
                 VDimL = New vp_Dimensional_Line(Viewport)
                 Me.Add(VDimL)
-                VDimL.SetValue(pY0, _ColumMin.Y, pY0, _ColumMin.Y + NBcp, "vB", vp_DimensionalObject.DL_TextAlign.Left)
+                VDimL.SetValue(pY0, _ColumMin.Y, pY0, _ColumMin.Y + NBcp, "vB", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
             End If
 
             Select Case indexColumn
@@ -336,7 +336,7 @@ Public Class RGraphicPLAN_DL
                 Case 5
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMin.Y, pY0, _ColumMin.Y + dxc + Cal.DataElement.deltaCover, "v1", vp_DimensionalObject.DL_TextAlign.Left)
+                    VDimL.SetValue(pY0, _ColumMin.Y, pY0, _ColumMin.Y + dxc + Cal.DataElement.deltaCover, "v1", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
@@ -344,7 +344,7 @@ Public Class RGraphicPLAN_DL
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMax.Y - dxc - Cal.DataElement.deltaCover, pY0, _ColumMax.Y, "v3", vp_DimensionalObject.DL_TextAlign.Right)
+                    VDimL.SetValue(pY0, _ColumMax.Y - dxc - Cal.DataElement.deltaCover, pY0, _ColumMax.Y, "v3", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
 
                 Case 6
                     VDimL = New vp_Dimensional_Line(Viewport)
@@ -376,7 +376,7 @@ Public Class RGraphicPLAN_DL
             If indexColumn <> 5 And indexColumn <> 6 Then
                 VDimL = New vp_Dimensional_Line(Viewport)
                 Me.Add(VDimL)
-                VDimL.SetValue(pY0, _ColumMax.Y - NBcp, pY0, _ColumMax.Y, "vT", vp_DimensionalObject.DL_TextAlign.Right)
+                VDimL.SetValue(pY0, _ColumMax.Y - NBcp, pY0, _ColumMax.Y, "vT", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
             End If
 
             ' The overall height "a" is moved right by one dimension height so it clears the

@@ -759,7 +759,7 @@ Public Class RGraphicPLAN_Shoes
             If ART_BEF <> 5 And ART_BEF <> 6 Then
                 OneDimLine = New vp_Dimensional_Line(Viewport)
                 Me.Add(OneDimLine)
-                OneDimLine.SetValue(_ColumMin.X, MyY, _ColumMin.X + dMOffset, MyY, "hL", vp_DimensionalObject.DL_TextAlign.Right)
+                OneDimLine.SetValue(_ColumMin.X, MyY, _ColumMin.X + dMOffset, MyY, "hL", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
             End If
 
 
@@ -793,13 +793,13 @@ Public Class RGraphicPLAN_Shoes
                 Case 6
                     OneDimLine = New vp_Dimensional_Line(Viewport)
                     Me.Add(OneDimLine)
-                    OneDimLine.SetValue(_ColumMin.X, MyY, _ColumMin.X + offx + Cal.DataElement.deltaCover, MyY, "hL", vp_DimensionalObject.DL_TextAlign.Right)
+                    OneDimLine.SetValue(_ColumMin.X, MyY, _ColumMin.X + offx + Cal.DataElement.deltaCover, MyY, "hL", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
                     OneDimLine = New vp_Dimensional_Line(Viewport)
                     Me.Add(OneDimLine)
                     OneDimLine.SetValue(_ColumMin.X + offx + Cal.DataElement.deltaCover, MyY, _ColumMax.X - offx - Cal.DataElement.deltaCover, MyY, "h1")
                     OneDimLine = New vp_Dimensional_Line(Viewport)
                     Me.Add(OneDimLine)
-                    OneDimLine.SetValue(_ColumMax.X - offx - Cal.DataElement.deltaCover, MyY, _ColumMax.X, MyY, "hR", vp_DimensionalObject.DL_TextAlign.Left)
+                    OneDimLine.SetValue(_ColumMax.X - offx - Cal.DataElement.deltaCover, MyY, _ColumMax.X, MyY, "hR", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
 
                 Case 8
 
@@ -825,14 +825,14 @@ Public Class RGraphicPLAN_Shoes
             If ART_BEF <> 5 And ART_BEF <> 6 Then
                 OneDimLine = New vp_Dimensional_Line(Viewport)
                 Me.Add(OneDimLine)
-                OneDimLine.SetValue(_ColumMax.X - dMOffset, MyY, _ColumMax.X, MyY, "hR", vp_DimensionalObject.DL_TextAlign.Left)
+                OneDimLine.SetValue(_ColumMax.X - dMOffset, MyY, _ColumMax.X, MyY, "hR", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
 
             End If
 
             If ART_BEF <> 5 And ART_BEF <> 6 Then
                 OneDimLine = New vp_Dimensional_Line(Viewport)
                 Me.Add(OneDimLine)
-                OneDimLine.SetValue(MyX, _ColumMin.Y, MyX, _ColumMin.Y + dMOffset, "vB", vp_DimensionalObject.DL_TextAlign.Right)
+                OneDimLine.SetValue(MyX, _ColumMin.Y, MyX, _ColumMin.Y + dMOffset, "vB", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
             End If
 
             Select Case ART_BEF
@@ -851,14 +851,14 @@ Public Class RGraphicPLAN_Shoes
 
                     OneDimLine = New vp_Dimensional_Line(Viewport)
                     Me.Add(OneDimLine)
-                    OneDimLine.SetValue(MyX, _ColumMin.Y, MyX, _ColumMin.Y + offx + Cal.DataElement.deltaCover, "v1", vp_DimensionalObject.DL_TextAlign.Right)
+                    OneDimLine.SetValue(MyX, _ColumMin.Y, MyX, _ColumMin.Y + offx + Cal.DataElement.deltaCover, "v1", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
                     OneDimLine = New vp_Dimensional_Line(Viewport)
                     Me.Add(OneDimLine)
                     OneDimLine.SetValue(MyX, _ColumMin.Y + offx + Cal.DataElement.deltaCover, MyX, _ColumMax.Y - offx - Cal.DataElement.deltaCover, "v2")
 
                     OneDimLine = New vp_Dimensional_Line(Viewport)
                     Me.Add(OneDimLine)
-                    OneDimLine.SetValue(MyX, _ColumMax.Y - offx - Cal.DataElement.deltaCover, MyX, _ColumMax.Y, "v3", vp_DimensionalObject.DL_TextAlign.Left)
+                    OneDimLine.SetValue(MyX, _ColumMax.Y - offx - Cal.DataElement.deltaCover, MyX, _ColumMax.Y, "v3", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
                 Case 6
 
                     OneDimLine = New vp_Dimensional_Line(Viewport)
@@ -887,7 +887,7 @@ Public Class RGraphicPLAN_Shoes
             If ART_BEF <> 5 And ART_BEF <> 6 Then
                 OneDimLine = New vp_Dimensional_Line(Viewport)
                 Me.Add(OneDimLine)
-                OneDimLine.SetValue(MyX, _ColumMax.Y - dMOffset, MyX, _ColumMax.Y, "vT", vp_DimensionalObject.DL_TextAlign.Left)
+                OneDimLine.SetValue(MyX, _ColumMax.Y - dMOffset, MyX, _ColumMax.Y, "vT", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
 
             End If
             ' Every rectangular layout has set OneDimLine by this point, so the overall dimension
@@ -920,7 +920,7 @@ Public Class RGraphicPLAN_Shoes
             Me.Add(OneDimLine)
             ' e is drawn along +X from xd + deltaCover inside the rim, then turned by StartAngle.
             ' The first shoe got the same rotation, so e lies along that shoe.
-            OneDimLine.SetValue(_ColumMax.X - dMOffset - Cal.DataElement.deltaCover, 0, _ColumMax.X, 0, "e", vp_DimensionalObject.DL_TextAlign.Left)
+            OneDimLine.SetValue(_ColumMax.X - dMOffset - Cal.DataElement.deltaCover, 0, _ColumMax.X, 0, "e", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
             OneDimLine.Drive(New vp_Point(0, 0), Cal.DataElement.CircleColumn_StartAngle)
 
             Dim Angle1 As New vp_DimensionalAngle(Viewport)

@@ -71,8 +71,8 @@ Public Class ResultGraphic
         Me._Calculation = Calculation
 
         ' Both measures are millimetres.
-        Me._Picture.Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.mm
-        Me._Picture.Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.mm
+        Me._Picture.Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.e_MM
+        Me._Picture.Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.e_MM
 
     End Sub
     Private Sub _Calculation_DoClear(ByVal sender As Object, ByVal e As EventArgs) Handles _Calculation.DoClear

@@ -42,7 +42,7 @@ Public Class ShoesGeoData
   ''' <summary>
   ''' Name
   ''' </summary>
-  Default Public ReadOnly Property Name(ByVal Row As Integer) As String
+  Default Public ReadOnly Property ShoesName(ByVal Row As Integer) As String
     Get
       Dim _DrV As DataRowView = _Dv.Item(Row)
       ' Row indexes the filtered view, not the table, so after Init index 0 is the selected entry.

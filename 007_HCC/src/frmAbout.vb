@@ -67,7 +67,7 @@ Public Class frmAbout
       ' Cleared first so one held combination opens the dialog once.
       Key_ShiftAlt_Press = False
       Dim frmPlusFree As New frmPlusFree
-      If frmPlusFree.ShowDialog = Windows.Forms.DialogResult.OK Then
+      If frmPlusFree.ShowDialog = System.Windows.Forms.DialogResult.OK Then
       End If
     End If
   End Sub

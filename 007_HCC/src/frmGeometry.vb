@@ -300,7 +300,7 @@ Public Class frmGeometry
         Dim FileDialog As New SaveFileDialog
         FileDialog.Filter = "DXF-Format (*.DXF)|*.DXF"
         FileDialog.FileName = ""
-        If FileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If FileDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             _Graphic.Graphic.DXF(FileDialog.FileName)
         End If
     End Sub
@@ -309,7 +309,7 @@ Public Class frmGeometry
         Dim FileDialog As New SaveFileDialog
         FileDialog.Filter = "GIF-(Graphics Interchange Format) (*.gif)|*.gif"
         FileDialog.FileName = ""
-        If FileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If FileDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             _Graphic.Graphic.Save(FileDialog.FileName, System.Drawing.Imaging.ImageFormat.Gif)
         End If
     End Sub
@@ -347,7 +347,7 @@ Public Class frmGeometry
             _Printer.SetMarginBounds(PrintDocument1, .Left, .Right, .Top, .Bottom)
         End With
 
-        Return (ScaleWindow.Display(_Graphic.Graphic, _Printer) = Windows.Forms.DialogResult.OK)
+        Return (ScaleWindow.Display(_Graphic.Graphic, _Printer) = System.Windows.Forms.DialogResult.OK)
     End Function
 
 

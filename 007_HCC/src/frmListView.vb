@@ -317,7 +317,8 @@ Public Class frmListView
         If e.Alt And e.KeyCode = Keys.E Then
             If System.IO.File.Exists([Global].StartupPath & TreeView1.SelectedNode.Text) = True Then
                 Dim iProcess As New Process
-                iProcess.StartInfo.Arguments = [Global].StartupPath & TreeView1.SelectedNode.Text
+                ' Quoted, so a space or (under Mono) a backslash in the path reaches the editor unchanged.
+                iProcess.StartInfo.Arguments = """" & [Global].StartupPath & TreeView1.SelectedNode.Text & """"
                 iProcess.StartInfo.FileName = "notepad.exe"
                 iProcess.Start()
             End If

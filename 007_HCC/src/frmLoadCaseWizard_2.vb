@@ -407,7 +407,7 @@ Public Class frmLoadCaseWizard_2
                     ' the table style is rebuilt below, which drops the red again.
                     DataGrid_LoadTable.TableStyles(0).SelectionBackColor = Color.Red
                     DataGrid_LoadTable.Select(DataGrid_LoadTable.CurrentCell.RowNumber)
-                    If MessageBox.Show(_msgtxt(2), _Language.Warning, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                    If MessageBox.Show(_msgtxt(2), _Language.Warning, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                         Dim iRow As Integer = DataGrid_LoadTable.CurrentCell.RowNumber
                         ' Deleting the last row would leave the current cell past the end, so it
                         ' moves up one row first.

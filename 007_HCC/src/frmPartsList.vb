@@ -73,7 +73,7 @@ Public Class frmPartsList
 
 
   Public Function Display(ByVal PList As PartsList, _
-                          ByVal PrintDoc As Drawing.Printing.PrintDocument) As windows.forms.DialogResult
+                          ByVal PrintDoc As Drawing.Printing.PrintDocument) As System.Windows.Forms.DialogResult
     Dim Dv As New DataView(PList.Ds.Tables("Positions"))
     Dv.AllowEdit = False
     Dv.AllowNew = False
@@ -225,7 +225,7 @@ Public Class frmPartsList
 
   Private Sub Btn_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click
     Me.Close()
-    Me.DialogResult = Windows.Forms.DialogResult.Cancel
+    Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
   End Sub
 
   Private Sub frmPartsList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -290,7 +290,7 @@ Public Class frmPartsList
       PrintPreviewControl1.Visible = True
       PrintPreviewControl1.InvalidatePreview()
     Else
-      Me.DialogResult = Windows.Forms.DialogResult.OK
+      Me.DialogResult = System.Windows.Forms.DialogResult.OK
       Me.Close()
     End If
 
@@ -299,7 +299,7 @@ Public Class frmPartsList
   Private Sub _PrintDocument_EndPrint(ByVal sender As Object, _
                               ByVal e As System.Drawing.Printing.PrintEventArgs) Handles _PrintDocument.EndPrint
     Cursor.Current = System.Windows.Forms.Cursors.Default
-    Me.DialogResult = Windows.Forms.DialogResult.OK
+    Me.DialogResult = System.Windows.Forms.DialogResult.OK
     Me.Close()
   End Sub
 

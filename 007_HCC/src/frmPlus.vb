@@ -23,7 +23,7 @@ Public Class frmPlus
         End If
 
         ' Any nonzero value shows PEIKKO, but OK writes back only 0 or 1.
-        If _Calculation.HCC_PEIKKO = 0 Then RBtn_HCC.Checked = True Else RBtn_PEIKKO.Checked = True
+        If _Calculation.HCC_TELRARIA = 0 Then RBtn_HCC.Checked = True Else RBtn_PEIKKO.Checked = True
 
 
 
@@ -35,7 +35,7 @@ Public Class frmPlus
         ' Setting Text in Load selects the matching item, so index 0 means design values; no
         ' selection stores False.
         _Calculation.CalWithDesignValues = CB_CalWithDesignValues.SelectedIndex = 0
-        If RBtn_PEIKKO.Checked Then _Calculation.HCC_PEIKKO = 1 Else _Calculation.HCC_PEIKKO = 0
+        If RBtn_PEIKKO.Checked Then _Calculation.HCC_TELRARIA = 1 Else _Calculation.HCC_TELRARIA = 0
 
 
         If RBtn_linear.Checked Then _Calculation.CalLinear = 1 Else _Calculation.CalLinear = 0

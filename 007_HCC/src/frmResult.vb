@@ -261,7 +261,7 @@ Public Class frmResult
             ' The grid is drawn before any cell text is written onto the same bitmap.
             .Draw(gr)
 
-            .AlignText = Table.eAlignText.LeftTop
+            .AlignText = Table.eAlignText.BottomToTop
             .StrFormat.Alignment = Drawing.StringAlignment.Near
 
             For i As Integer = 0 To .Cols - 1
@@ -269,7 +269,7 @@ Public Class frmResult
             Next
 
             ' Vertikalen Text Mittig einrichten
-            .AlignText = Table.eAlignText.CenterCenter
+            .AlignText = Table.eAlignText.LeftToRight
             .StrFormat.Alignment = Drawing.StringAlignment.Center
 
             ' Beschreibung Zeilenachse

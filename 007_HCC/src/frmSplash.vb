@@ -114,7 +114,7 @@ Public Class frmSplash
         If e.KeyCode = Keys.Escape Then
             ' OK ends the process at once.
             Dim wResult As DialogResult = MessageBox.Show(String.Format("{0}", _CloseApplicationQuestion), Application.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-            If wResult = Windows.Forms.DialogResult.OK Then
+            If wResult = System.Windows.Forms.DialogResult.OK Then
                 End
                 _warten = 1
                 close_Form()
@@ -158,11 +158,13 @@ Public Class frmSplash
     End Sub
 
     Private Sub DockWinInControl(ByVal wForm As Form, ByVal Cont As Control)
-        wForm.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        wForm.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         wForm.TopLevel = False
         wForm.Dock = DockStyle.Fill
 
         Cont.Controls.Add(wForm)
+        ' Mono hides a shown form when TopLevel is cleared, so it is shown again inside the panel.
+        wForm.Visible = True
     End Sub
 
     Private Sub CheckVersionLimit_New()
@@ -182,6 +184,7 @@ Public Class frmSplash
                             wFRE.Show()
                         End If
                         _Ref_frmRegistrationEx = wFRE
+                        wSplashRegistration = wFRE
                     End If
 
                     RegistrationPanel.Size = New System.Drawing.Size(wFRE.Width, wFRE.Height)

@@ -51,6 +51,7 @@ Partial Class frmSplashRegistration
         Me.lblPhone = New System.Windows.Forms.Label
         Me.lblRegKey2_2 = New System.Windows.Forms.Label
         Me.lblRegKey3_1 = New System.Windows.Forms.Label
+        Me.StartButton = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
         'lblRegKey1
@@ -223,6 +224,15 @@ Partial Class frmSplashRegistration
         Me.lblRegKey3_1.TabIndex = 22
         Me.lblRegKey3_1.Text = "The registration key will be send to you not later than the following working day."
         '
+        'StartButton
+        '
+        Me.StartButton.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.StartButton.Location = New System.Drawing.Point(424, 264)
+        Me.StartButton.Name = "StartButton"
+        Me.StartButton.Size = New System.Drawing.Size(72, 24)
+        Me.StartButton.TabIndex = 23
+        Me.StartButton.Text = "Start"
+        '
         'frmSplashRegistration
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
@@ -244,6 +254,7 @@ Partial Class frmSplashRegistration
         Me.Controls.Add(Me.lblRegDate)
         Me.Controls.Add(Me.CancelBtn)
         Me.Controls.Add(Me.UnLockButton)
+        Me.Controls.Add(Me.StartButton)
         Me.Controls.Add(Me.lblRegKey1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "frmSplashRegistration"
@@ -254,4 +265,5 @@ Partial Class frmSplashRegistration
     Friend WithEvents CancelBtn As System.Windows.Forms.Button
     Friend WithEvents lblRegKey2_2 As System.Windows.Forms.Label
     Friend WithEvents lblRegKey3_1 As System.Windows.Forms.Label
+    Friend WithEvents StartButton As System.Windows.Forms.Button
 End Class

@@ -4,11 +4,18 @@ Imports SellaVia
 
 
 Public Class frmSplashRegistration
+    Implements SoftRegAuto.ISoftRegAuto_frmRegistrationEx
     Private _SoftReg As IHDSoftReg = SRFactory.SoftReg
 
-    Public Event UnLock(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Event UnLock(ByVal sender As Object, ByVal e As System.EventArgs) Implements SoftRegAuto.ISoftRegAuto_frmRegistration.UnLock
+    Public Event Start As EventHandler Implements SoftRegAuto.ISoftRegAuto_frmRegistration.Start
+    Public Event OnRegistrationCancelled As EventHandler Implements SoftRegAuto.ISoftRegAuto_frmRegistrationEx.OnRegistrationCancelled
     Private _msgText(1) As String
 
+    Public Sub New(ByVal softReg As IHDSoftReg)
+        InitializeComponent()
+        _SoftReg = softReg
+    End Sub
 
     Public Sub SetLanguage()
         Dim L As SellaVia.Language = SellaVia.Language.Obj
@@ -47,6 +54,8 @@ Public Class frmSplashRegistration
     End Sub
     Private Sub frmSplashRegistration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.RequestKeyTextBox.Text = _SoftReg.Requestkey
+        ' Start is offered only while the licence is valid (the demo included).
+        StartButton.Visible = _SoftReg.IsOk
         ' The expiry notice takes lblRegKey1's spot, and only one of the two is visible.
         lblRegDate.Location = lblRegKey1.Location
         ' A valid key whose remaining term is below 1 (for example 0) counts as expired, so the
@@ -63,6 +72,7 @@ Public Class frmSplashRegistration
     Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelBtn.Click
         ' Environment.Exit then ends the process with code 0, so startup cannot go on past this
         ' dialog.
+        RaiseEvent OnRegistrationCancelled(Me, EventArgs.Empty)
         Application.Exit()
         Environment.Exit(0)
     End Sub
@@ -71,13 +81,17 @@ Public Class frmSplashRegistration
         If _SoftReg.Check(AnswerKeyTextBox.Text) Then
             ' The key from _SoftReg is stored, not the typed text, and it is saved before UnLock
             ' is raised.
-            Setting.SetValue("ProductKey", "AnswerKey", _SoftReg.Answerkey)
-            Setting.Save()
+            _SoftReg.Save()
             OnUnLock()
             Me.Close()
         Else
+            StartButton.Visible = _SoftReg.IsOk
             MessageBox.Show(_msgText(1))
         End If
+    End Sub
+
+    Private Sub StartButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartButton.Click
+        If _SoftReg.IsOk Then RaiseEvent Start(Me, EventArgs.Empty)
     End Sub
 
     Protected Sub OnUnLock()

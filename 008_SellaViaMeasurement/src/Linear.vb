@@ -14,8 +14,8 @@ Public Class Linear
     Public Shared ReadOnly Inch As New MeasurementUnit(Of Linear)("in.", "Zoll", 39.37007874015748)
     Public Shared ReadOnly Feet As New MeasurementUnit(Of Linear)("ft", "Fuß", 3.2808398950131235)
     Public Shared ReadOnly Yard As New MeasurementUnit(Of Linear)("yard", "Yard", 1.0936132983377078)
-    Public Shared ReadOnly Mile As New MeasurementUnit(Of Linear)("mi", "Landmeile", 0.0006215040397762585)
-    Public Shared ReadOnly NauticalMile As New MeasurementUnit(Of Linear)("nm", "Nautische Meile", 0.0005399276496949409)
+    Public Shared ReadOnly Mile As New MeasurementUnit(Of Linear)("mi", "Landmeile", 0.000621371192237334)
+    Public Shared ReadOnly NauticalMile As New MeasurementUnit(Of Linear)("nm", "Nautische Meile", 0.000539956803455724)
     Public Shared ReadOnly Point As New MeasurementUnit(Of Linear)("pt", "Punkt", 2834.645669291339)
 
 #End Region 'PUBLIC SECTION
@@ -29,14 +29,12 @@ Public Class Linear
     Public Shared Shadows Function Parse(ByVal text As String) As Linear
         If (text.Contains("'")) Then
             Try
-                ' origText tracks what has not been consumed yet. The trailing space lets a feet
-                ' pattern, which needs one non-apostrophe character after ', match at the very
-                ' end.
-                Dim origText As String = text : text &= " "
+                ' origText tracks what has not been consumed yet.
+                Dim origText As String = text
                 ' The four alternatives are decimal feet, fractional feet, decimal inches and
                 ' fractional inches. A feet alternative fails on 5'' because the next character is
                 ' an apostrophe, so the inch alternative matches instead.
-                Dim measureRegex As New System.Text.RegularExpressions.Regex("(\d+[,|\.]?\d*'[^'])|(\d*\s*\(*\d+\/\d+\)*'[^'])|(\d+[,|\.]?\d*'')|(\d*\s*\(*\d+\/\d+\)*'')")
+                Dim measureRegex As New System.Text.RegularExpressions.Regex("(\d+[,|\.]?\d*'(?!'))|(\d*\s*\(*\d+\/\d+\)*'(?!'))|(\d+[,|\.]?\d*'')|(\d*\s*\(*\d+\/\d+\)*'')")
                 Dim feets = 0.0
                 For Each inchMatch As Match In measureRegex.Matches(text)
                     Dim inchText As String = inchMatch.Value

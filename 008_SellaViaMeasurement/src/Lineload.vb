@@ -61,6 +61,7 @@ Public Class Lineload
                 Case "Meganewton pro Meter" : Return String.Format("{0:0.###}", Me(unit))
                 Case "Pounds pro inch" : Return String.Format("{0:0.###}", Me(unit))
                 Case "Pounds pro feet" : Return String.Format("{0:0.###}", Me(unit))
+                Case "Kilopounds per feet" : Return String.Format("{0:0.###}", Me(unit))
                 Case Else : Return String.Format("{0}", Me(unit))
             End Select
         End If

@@ -17,6 +17,15 @@ Public Class NumEdit
         Num_IntegerPlus
         Text
         Varia
+        ' Used by the forms: integers, reals (Decimal, Both signs, Positive, Between Min and Max,
+        ' Scale1 geometry values) and free text, each checked like its Num_/Text counterpart.
+        [Integer]
+        [Decimal]
+        Positive
+        Both
+        Between
+        Scale1
+        GermanText
     End Enum
 
     Public Event AfterChanged(sender As Object, e As EventArgs)
@@ -63,9 +72,9 @@ Public Class NumEdit
             Try
                 If Me.Text <> "" Then
                     Select Case _RangeOfValue
-                        Case RangeValue.Num_Integer, RangeValue.Num_IntegerPlus
+                        Case RangeValue.Num_Integer, RangeValue.Num_IntegerPlus, RangeValue.Integer
                             Return (CInt(Me.Text)).ToString
-                        Case RangeValue.Num_Real, RangeValue.Num_RealPlus
+                        Case RangeValue.Num_Real, RangeValue.Num_RealPlus, RangeValue.Decimal, RangeValue.Positive, RangeValue.Both, RangeValue.Between, RangeValue.Scale1
                             Return (CDbl(Me.Text)).ToString
                         Case RangeValue.Varia
                             If _unit IsNot Nothing Then
@@ -84,14 +93,14 @@ Public Class NumEdit
                             Return Me.Text
                     End Select
                 Else
-                    If _RangeOfValue = RangeValue.Text Then
+                    If _RangeOfValue = RangeValue.Text OrElse _RangeOfValue = RangeValue.GermanText Then
                         Return ""
                     Else
                         Return "0"
                     End If
                 End If
             Catch
-                If _RangeOfValue = RangeValue.Text Then
+                If _RangeOfValue = RangeValue.Text OrElse _RangeOfValue = RangeValue.GermanText Then
                     Return ""
                 Else
                     Return "0"
@@ -183,7 +192,7 @@ Public Class NumEdit
         ' A hidden control is never validated, so it cannot block a focus change.
         If Me.Visible = False Then Exit Sub
         Try
-            If _RangeOfValue = RangeValue.Text Then Exit Sub
+            If _RangeOfValue = RangeValue.Text OrElse _RangeOfValue = RangeValue.GermanText Then Exit Sub
 
             If Me.Text = "" Then
                 ' Example: empty text with Min = 5 becomes "5", and with Min = -3 it becomes
@@ -210,9 +219,9 @@ Public Class NumEdit
                 ' integer ranges.
                 If ADFormularParser.Obj.IsOneValue = False Then
                     Select Case _RangeOfValue
-                        Case RangeValue.Num_Integer, RangeValue.Num_IntegerPlus
+                        Case RangeValue.Num_Integer, RangeValue.Num_IntegerPlus, RangeValue.Integer
                             Me.Text = Math.Round(V).ToString("0")
-                        Case RangeValue.Num_Real, RangeValue.Num_RealPlus, RangeValue.Varia
+                        Case RangeValue.Num_Real, RangeValue.Num_RealPlus, RangeValue.Varia, RangeValue.Decimal, RangeValue.Positive, RangeValue.Both, RangeValue.Between, RangeValue.Scale1
                             Me.Text = V.ToString
                     End Select
                 End If
@@ -250,6 +259,7 @@ Public Class NumEdit
     Private Sub NumEdit_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         Changed = True
         If RangeOfValue = RangeValue.Text Or _
+            RangeOfValue = RangeValue.GermanText Or _
             RangeOfValue = RangeValue.Varia Then
             ' Do nothing
         Else
@@ -259,7 +269,8 @@ Public Class NumEdit
                 Case 8 ' Backspace
                 Case 44, 46 ' , , .
                     If RangeOfValue = RangeValue.Num_Integer Or _
-                        RangeOfValue = RangeValue.Num_IntegerPlus Then
+                        RangeOfValue = RangeValue.Num_IntegerPlus Or _
+                        RangeOfValue = RangeValue.Integer Then
                         e.Handled = True
                     Else
                         ' A comma or period that is not the culture separator is dropped. The

@@ -143,7 +143,7 @@ Option Strict On
         ymin = Math.Min(ymin, mEndAnglePoint.Y)
         ymax = Math.Max(ymax, mEndAnglePoint.Y)
         Me._Bounds.X = CType(xmin, Single)
-        Me._Bounds.Y = CType(ymin - _Radius, Single)
+        Me._Bounds.Y = CType(ymin, Single)
         Me._Bounds.Height = CType(ymax - ymin, Single)
         Me._Bounds.Width = CType(xmax - xmin, Single)
     End Sub

@@ -118,7 +118,7 @@ Public Class vp_Viewport
         End Set
     End Property
 
-    Public Delegate Sub MouseDownDelegate(ByVal sender As Object, ByVal e As Windows.Forms.MouseEventArgs)
+    Public Delegate Sub MouseDownDelegate(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
     Public Event MouseDown As MouseDownDelegate
 
@@ -464,7 +464,6 @@ Public Class vp_Viewport
     Public Sub SetPictureControls(ByVal VPCover As PictureBox, Optional ByVal VPUnderCover As Bitmap = Nothing)
         m_Cover = VPCover
         m_UnderCover = VPUnderCover
-        AddHandler m_Cover.KeyDown, New KeyEventHandler(AddressOf m_Cover_KeyDown)
     End Sub
 
     Public Sub Escape()
