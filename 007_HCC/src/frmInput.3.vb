@@ -465,7 +465,7 @@ Partial Public Class frmInput
 
     End Sub
 
-    Private Sub Btn_Cal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cal.Click
+    Friend Sub Btn_Cal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cal.Click
         Cursor.Current = Cursors.WaitCursor
         Calculation()
         Cursor.Current = Cursors.Default

@@ -179,7 +179,7 @@ Partial Class frmInput
                 Case 4 : RadioButton12.Checked = True
             End Select
             set_Tab()
-            cb_HCCType.SelectedIndex = Math.Max(0, cb_HCCType.Items.IndexOf(.Bolzen_Name))
+            cb_HCCType.SelectedIndex = Math.Max(0, cb_HCCType.Items.IndexOf(If(.Bolzen_Name, "Auto")))
 
             Select Case .Bew_Zug
                 Case 0 : rd_Rhb_none.Checked = True
@@ -332,10 +332,11 @@ Partial Class frmInput
         ElseIf a Or D Then
             DrawDimension(bkGraphics, SRect.Left, Y_M, SRect.Right, Y_M, "D")
         End If
-        If a1 Then DrawDimension(bkGraphics, X_M - 130, SRect.Bottom + 20, SRect.Left, SRect.Bottom + 20, "a1")
-        If a2 Then DrawDimension(bkGraphics, SRect.Right, SRect.Bottom + 20, X_M + 130, SRect.Bottom + 20, "a2")
-        If a3 Then DrawDimension(bkGraphics, SRect.Left - 30, Y_M - 100, SRect.Left - 30, SRect.Top, "a3")
-        If a4 Then DrawDimension(bkGraphics, SRect.Left - 30, SRect.Bottom, SRect.Left - 30, Y_M + 100, "a4")
+        ' The edge distances continue the chains of a and b.
+        If a1 Then DrawDimension(bkGraphics, X_M - 130, SRect.Top - 20, SRect.Left, SRect.Top - 20, "a1")
+        If a2 Then DrawDimension(bkGraphics, SRect.Right, SRect.Top - 20, X_M + 130, SRect.Top - 20, "a2")
+        If a3 Then DrawDimension(bkGraphics, SRect.Right + 20, Y_M - 100, SRect.Right + 20, SRect.Top, "a3")
+        If a4 Then DrawDimension(bkGraphics, SRect.Right + 20, SRect.Bottom, SRect.Right + 20, Y_M + 100, "a4")
 
         bkGraphics.Dispose()
         ' The bitmap no longer shows a numbered picture, so the next zeig_Bild or zeig_last draws.
@@ -375,7 +376,7 @@ Partial Class frmInput
 
     ''' <summary>
     ''' A red dimension line from (x1, y1) to (x2, y2), horizontal or vertical, running
-    ''' _MLine_Outstand past both ends, with end ticks and the name beside its middle.
+    ''' _MLine_Outstand past both ends, with end ticks and the name above or left of its middle.
     ''' </summary>
     Private Sub DrawDimension(ByVal g As Graphics, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer, ByVal Text As String)
         Dim RedPen As New Pen(Color.Red, 1)
@@ -388,7 +389,7 @@ Partial Class frmInput
             g.DrawLine(RedPen, x1, y1 - _MLine_Outstand, x2, y2 + _MLine_Outstand)
             g.DrawLine(RedPen, x1 - 3, y1 + 3, x1 + 3, y1 - 3)
             g.DrawLine(RedPen, x2 - 3, y2 + 3, x2 + 3, y2 - 3)
-            g.DrawString(Text, New Font("Arial", 12), New SolidBrush(Color.Black), x1 + 3, CInt((y1 + y2) / 2) - 9)
+            g.DrawString(Text, New Font("Arial", 12), New SolidBrush(Color.Black), x1 - 18, CInt((y1 + y2) / 2) - 9)
         End If
     End Sub
 
