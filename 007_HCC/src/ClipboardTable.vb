@@ -40,7 +40,8 @@ Public Class ClipboardTable
     Dim LineIndex As Integer
     _ErrorCode = 0
     _StringList.Clear()
-    Lines = _TextBox.Lines
+    ' Rows end with CR alone (see CopyToClipboard); Mono's TextBox.Lines breaks only at LF.
+    Lines = _TextBox.Text.Split(New Char() {Convert.ToChar(13), Convert.ToChar(10)})
     For LineIndex = 0 To Lines.GetUpperBound(0)
       SubStrings = Lines(LineIndex).Split(_SplitChar)
       ' A single empty field means the line was blank; lines of only tabs are kept as empty

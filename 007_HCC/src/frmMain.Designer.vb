@@ -182,11 +182,11 @@ Partial Class frmMain
         Me.Splitter1.Dock = System.Windows.Forms.DockStyle.Left
         Me.Splitter1.Name = "Splitter1"
         '
-        'pnlInput: frmInput is laid out for about 296 pixels
+        'pnlInput: frmInput is laid out for about 296 pixels at the designer's font, wider here
         '
         Me.pnlInput.Dock = System.Windows.Forms.DockStyle.Left
         Me.pnlInput.Name = "pnlInput"
-        Me.pnlInput.Width = 300
+        Me.pnlInput.Width = 330
         Me.Splitter2.Dock = System.Windows.Forms.DockStyle.Left
         Me.Splitter2.Name = "Splitter2"
         '

@@ -95,7 +95,6 @@ Public Class frmMain
 
     ''' <summary>The panes load once the main window has its handle.</summary>
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        pnlInput.Width = _frmInput.Width
         HelpFunction.DockWinInControl(_frmExplorer, pnlExplorer)
         HelpFunction.DockWinInControl(_frmInput, pnlInput)
         HelpFunction.DockWinInControl(_frmProject, pnlInput)

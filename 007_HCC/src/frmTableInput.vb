@@ -244,6 +244,9 @@ Public Class frmTableInput
 		' Fügt die DataGridTableStyle-Objekte zur DataGrid-Steuerung hinzu.
 		DataGrid_LoadTable.TableStyles.Clear()
 		DataGrid_LoadTable.TableStyles.Add(myGridTableStyle)
+		' The list gives no change notice; Mono's grid recounts its rows only on a refresh,
+		' which it refuses before the grid has its handle.
+		If DataGrid_LoadTable.IsHandleCreated Then CType(DataGrid_LoadTable.BindingContext(_DataLoadTable), CurrencyManager).Refresh()
 
 	End Sub
 
