@@ -66,7 +66,7 @@ Public Class DataTests
     Assert.Equal(0, e.ErrorId)
     Assert.Equal("P-7", e.Project.PrNr)
     Dim c = CType(e.RootComponent.List(0), StructureComponent)
-    Assert.Equal("Neue Komponente", c.Text)
+    Assert.Equal(hall.Text, c.Text)
     Assert.Equal("Column B,Column A", Texts(c.List))
     Assert.Equal(12.5, CType(c.List(0), Pos).Force)
     Assert.Equal(7.25, CType(c.List(1), Pos).Force)

@@ -55,8 +55,8 @@ Public Class FString
             If r.Text.Length = 0 Then Continue For
             Using f As New Font(font.FontFamily, If(r.Subscript, font.Size * 0.7F, font.Size), font.Style Or r.Style, font.Unit)
                 Dim dy As Single = If(r.Subscript, font.GetHeight(g) * 0.45F, 0)
-                If brush IsNot Nothing Then g.DrawString(r.Text, f, brush, x + pos, y + dy, _Format)
-                pos += g.MeasureString(r.Text, f, New PointF(0, 0), _Format).Width
+                If brush IsNot Nothing Then PageGraphics.DrawString(g, r.Text, f, brush, x + pos, y + dy, _Format)
+                pos += PageGraphics.MeasureString(g, r.Text, f, New PointF(0, 0), _Format).Width
             End Using
         Next
         Return pos

@@ -71,6 +71,8 @@ Public Class PageFrame
         ' Assigning FormatFlags replaces the typographic defaults with MeasureTrailingSpaces
         ' alone. Widths therefore include trailing spaces, and _Current.X lands after them.
         _strfmt.FormatFlags = StringFormatFlags.MeasureTrailingSpaces
+        ' Mono gives a new bitmap 0 dpi, which Draw divides by; .NET gives the screen's 96.
+        _LogoBitmap.SetResolution(96, 96)
         [Date] = Date.Today
     End Sub
 
@@ -386,7 +388,7 @@ Public Class PageFrame
         End Try
         g.PageUnit = GraphicsUnit.Millimeter
         g.PageScale = 1
-        _HeightRow = g.MeasureString("ABC", _Font).Height
+        _HeightRow = PageGraphics.MeasureString(g, "ABC", _Font).Height
         ' Partial rows at the bottom are dropped: 234 / 4.6 = 50.9 gives 50 rows. A font taller
         ' than the body gives 0 rows, which breaks every row-to-page calculation.
         _RowsPage = Int(_ClientBounds.Height / _HeightRow)
@@ -444,12 +446,12 @@ Public Class PageFrame
 
     Public Sub OutTextRow(ByVal g As Graphics, ByVal Text As String, ByVal CrLf As Boolean)
         If IsPage() Then
-            g.DrawString(Text, _Font, Brushes.Black, _
+            PageGraphics.DrawString(g, Text, _Font, Brushes.Black, _
                                  _ClientBounds.Left, _
                                  _ClientBounds.Top + (_Row - _StartRow) * _HeightRow)
             ' Measured with _strfmt so X follows trailing spaces; X is an absolute page
             ' coordinate.
-            _Current.X = _ClientBounds.Left + g.MeasureString(Text, _Font, _ptf, _strfmt).Width
+            _Current.X = _ClientBounds.Left + PageGraphics.MeasureString(g, Text, _Font, _ptf, _strfmt).Width
         End If
         If CrLf Then
             _Row += 1
@@ -468,10 +470,10 @@ Public Class PageFrame
         ' Visibility depends on _Row, not on the Row argument. The argument only sets y, and CrLf
         ' advances _Row. x is a page coordinate, not relative to the body.
         If IsPage() Then
-            g.DrawString(Text, _Font, Brushes.Black, _
+            PageGraphics.DrawString(g, Text, _Font, Brushes.Black, _
                                 x, _
                                 _ClientBounds.Top + (Row - _StartRow) * _HeightRow)
-            _Current.X = x + g.MeasureString(Text, _Font, _ptf, _strfmt).Width
+            _Current.X = x + PageGraphics.MeasureString(g, Text, _Font, _ptf, _strfmt).Width
         End If
         If CrLf Then
             _Row += 1
@@ -719,18 +721,18 @@ Public Class PageFrame
                     ' The line limit in characters comes from average glyph width: client width
                     ' over the width of ten sample letters, times ten. Example: 170 mm over 20 mm
                     ' gives 85 characters. Bold text also loses four characters as a reserve.
-                    maxLenght = CInt(Fix((Me.ClientBound.Width / (g.MeasureString("abcdefghij", FontBOLD).Width)) * 10))
+                    maxLenght = CInt(Fix((Me.ClientBound.Width / (PageGraphics.MeasureString(g, "abcdefghij", FontBOLD).Width)) * 10))
                     Dim s As String = GetPurText(text)
                     ' For text longer than ten visible characters, its own average width replaces
                     ' the sample, so narrow or wide text gets a matching limit.
-                    If s.Length > 10 Then maxLenght = CInt(Fix((Me.ClientBound.Width / (g.MeasureString(s, FontBOLD).Width)) * s.Length))
+                    If s.Length > 10 Then maxLenght = CInt(Fix((Me.ClientBound.Width / (PageGraphics.MeasureString(g, s, FontBOLD).Width)) * s.Length))
 
                     maxLenght = maxLenght - 4
                 End Using
             Else
-                maxLenght = CInt(Fix((Me.ClientBound.Width / (g.MeasureString("abcdefghij", Me.Font).Width)) * 10))
+                maxLenght = CInt(Fix((Me.ClientBound.Width / (PageGraphics.MeasureString(g, "abcdefghij", Me.Font).Width)) * 10))
                 Dim s As String = GetPurText(text)
-                If s.Length > 10 Then maxLenght = CInt(Fix((Me.ClientBound.Width / (g.MeasureString(s, Me.Font).Width)) * s.Length))
+                If s.Length > 10 Then maxLenght = CInt(Fix((Me.ClientBound.Width / (PageGraphics.MeasureString(g, s, Me.Font).Width)) * s.Length))
             End If
 
             ' Rows break only at CR. LF characters are dropped, so CRLF and CR both start a row
@@ -927,14 +929,14 @@ Public Class PageFrame
                                     CInt(h))
         Dim imageAttributes As New ImageAttributes
         imageAttributes.SetColorMatrix(_ColorMatrix)
-        g.DrawImage(_LogoBitmap, rcDest, _
+        PageGraphics.DrawImage(g, _LogoBitmap, rcDest, _
                     0, 0, _
                     CInt(_LogoBitmap.Width), CInt(_LogoBitmap.Height), _
                     GraphicsUnit.Pixel, imageAttributes)
 
         g.DrawRectangle(pen, _Printer.MarginBounds)
         ' The file name sits just below the frame, outside the margin bounds.
-        g.DrawString(_FileName, textFont, Brushes.Black, rcm.Left, rcm.Top + rcm.Height)
+        PageGraphics.DrawString(g, _FileName, textFont, Brushes.Black, rcm.Left, rcm.Top + rcm.Height)
 
         ' The project column takes what remains: a 190 mm frame gives 190 - 45 - 60 = 85 mm.
         _BV_Width = rcm.Width - _Logo_Width - _Pos_Width
@@ -974,7 +976,7 @@ Public Class PageFrame
         Dim sDate As String = String.Format("{0}", [Date].ToShortDateString)
         ' The date column is at least 25 mm, otherwise the wider of title and date plus 2 mm,
         ' rounded. Example: a 31.4 mm title gives 33.
-        _Date_Width = Max(25, 2 + Round(Max(g.MeasureString(Text, textFont).Width, g.MeasureString(sDate, textFont).Width), 0))
+        _Date_Width = Max(25, 2 + Round(Max(PageGraphics.MeasureString(g, Text, textFont).Width, PageGraphics.MeasureString(g, sDate, textFont).Width), 0))
         pt1.X = pt1.X + (rcm.Width - _Date_Width)
         pt2.X = pt1.X
 
@@ -984,7 +986,7 @@ Public Class PageFrame
 
 
         ' Line pitch for all header and footer texts is one line of the 8 pt font.
-        Dim fontSize As SizeF = g.MeasureString("ABC", textFont)
+        Dim fontSize As SizeF = PageGraphics.MeasureString(g, "ABC", textFont)
 
         ' " Project", start with "BV"
         field.X = rcm.Left + _Logo_Width + 1
@@ -995,15 +997,15 @@ Public Class PageFrame
         ' Each field is inset 1 mm and clipped, so long text is cut at the cell border. SetClip
         ' replaces the previous field's clip.
         g.SetClip(field)
-        g.DrawString(Project_Heading, textFont, Brushes.Black, field.X, field.Y)
+        PageGraphics.DrawString(g, Project_Heading, textFont, Brushes.Black, field.X, field.Y)
         If Not _Project Is Nothing Then
-            g.DrawString(_Project(0), textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
-            g.DrawString(_Project(1), textFont, Brushes.Black, field.X, field.Y + 2 * fontSize.Height)
-            g.DrawString(_Project(2), textFont, Brushes.Black, field.X, field.Y + 3 * fontSize.Height)
+            PageGraphics.DrawString(g, _Project(0), textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+            PageGraphics.DrawString(g, _Project(1), textFont, Brushes.Black, field.X, field.Y + 2 * fontSize.Height)
+            PageGraphics.DrawString(g, _Project(2), textFont, Brushes.Black, field.X, field.Y + 3 * fontSize.Height)
         End If
 
         ' Additional info goes on the fifth line even when there is no project.
-        g.DrawString(_addInfo, textFont, Brushes.Black, field.X, field.Y + 4 * fontSize.Height)
+        PageGraphics.DrawString(g, _addInfo, textFont, Brushes.Black, field.X, field.Y + 4 * fontSize.Height)
 
         ' " ProNr", start with "POS"
         field.X = field.X + _BV_Width
@@ -1011,9 +1013,9 @@ Public Class PageFrame
         field.Height = _Header_Height / 2 - 2
 
         g.SetClip(field)
-        g.DrawString(ProNr_Heading, textFont, Brushes.Black, field.X, field.Y)
+        PageGraphics.DrawString(g, ProNr_Heading, textFont, Brushes.Black, field.X, field.Y)
         If Not _Project Is Nothing Then
-            g.DrawString(_Project.PrNr, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+            PageGraphics.DrawString(g, _Project.PrNr, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
         End If
 
         ' " Side"
@@ -1021,8 +1023,8 @@ Public Class PageFrame
         field.Width = _Pos_Width / 2 - 2
 
         g.SetClip(field)
-        g.DrawString(Side_Heading, textFont, Brushes.Black, field.X, field.Y)
-        g.DrawString(Side, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+        PageGraphics.DrawString(g, Side_Heading, textFont, Brushes.Black, field.X, field.Y)
+        PageGraphics.DrawString(g, Side, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
 
         ' " Position", start with "BV"
         field.X = field.X - (_Pos_Width / 2)
@@ -1031,8 +1033,8 @@ Public Class PageFrame
         field.Height = _Header_Height / 2 - 2
 
         g.SetClip(field)
-        g.DrawString(Pos_Heading, textFont, Brushes.Black, field.X, field.Y)
-        g.DrawString(Position, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+        PageGraphics.DrawString(g, Pos_Heading, textFont, Brushes.Black, field.X, field.Y)
+        PageGraphics.DrawString(g, Position, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
 
         field.X = rcm.Left + 1
         field.Y = rcm.Top + rcm.Height - _Footer_Height + 1
@@ -1042,8 +1044,8 @@ Public Class PageFrame
         ' " Adresse"
         g.SetClip(field)
         If Not _Project Is Nothing Then
-            g.DrawString(_Project.Adr(0), textFont, Brushes.Black, field.X, field.Y)
-            g.DrawString(_Project.Adr(1), textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+            PageGraphics.DrawString(g, _Project.Adr(0), textFont, Brushes.Black, field.X, field.Y)
+            PageGraphics.DrawString(g, _Project.Adr(1), textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
         End If
 
         ' " Date"
@@ -1051,16 +1053,16 @@ Public Class PageFrame
         field.Width = _Date_Width - 2
 
         g.SetClip(field)
-        g.DrawString(Text, textFont, Brushes.Black, field.X, field.Y)
-        g.DrawString(sDate, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+        PageGraphics.DrawString(g, Text, textFont, Brushes.Black, field.X, field.Y)
+        PageGraphics.DrawString(g, sDate, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
 
         g.Restore(oldState)
         oldState = g.Save()
         ' After the -90° turn the text runs upward from the footer line. Its one line height
         ' extends toward the frame, so it fills the strip just left of the frame.
-        g.TranslateTransform(rcm.Left - g.MeasureString("ABC", textFont).Height, rcm.Top + rcm.Height - _Footer_Height)
+        g.TranslateTransform(rcm.Left - PageGraphics.MeasureString(g, "ABC", textFont).Height, rcm.Top + rcm.Height - _Footer_Height)
         g.RotateTransform(-90)
-        g.DrawString(_TextDALNONO_LANLADEX & Copyright, textFont, Brushes.Black, 0, 0)
+        PageGraphics.DrawString(g, _TextDALNONO_LANLADEX & Copyright, textFont, Brushes.Black, 0, 0)
 
         g.Restore(oldState)
     End Sub
@@ -1111,7 +1113,7 @@ Public Class PageFrame
 
     Public Function MeasureString(ByVal g As Graphics, ByVal text As String, ByVal font As Font) As SizeF
         ' Measures only the visible text, with trailing spaces counted through _strfmt.
-        Return g.MeasureString(GetPurText(text), font, _ptf, _strfmt)
+        Return PageGraphics.MeasureString(g, GetPurText(text), font, _ptf, _strfmt)
     End Function
 
     Public Function MeasureString(ByVal g As Graphics, ByVal text As String, ByVal measureWithTAB As Boolean) As SizeF
@@ -1158,7 +1160,7 @@ Public Class PageFrame
                 ' Each tab value is an absolute position in the units of g. The width is the
                 ' largest tab position plus the width of the chunk after that tag. Example: in
                 ' "Name</tab[40]/>Value", with "Value" 10 mm wide, the width is 50.
-                theMax = Max(theMax, cue + g.MeasureString(teile(i), font, _ptf, _strfmt).Width)
+                theMax = Max(theMax, cue + PageGraphics.MeasureString(g, teile(i), font, _ptf, _strfmt).Width)
             Next
             ' Without any tab tag the plain tag-free width is kept.
             If i > 0 Then

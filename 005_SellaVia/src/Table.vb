@@ -410,7 +410,7 @@ Public Class Table
 				g.DrawRectangle(PenBorder, x, y, w, _HeadColCombineHeight)
 				' The text box is stretched by one line width so the bottom border does not clip
 				' the text.
-				g.DrawString(thcc.Text, New Font(_Font.Name, _Font.Size, FontStyle.Bold), Brushes.Black, New RectangleF(x, y, w, _HeadColCombineHeight + _LineWidth), _StringFormat)
+				PageGraphics.DrawString(g, thcc.Text, New Font(_Font.Name, _Font.Size, FontStyle.Bold), Brushes.Black, New RectangleF(x, y, w, _HeadColCombineHeight + _LineWidth), _StringFormat)
 			Next
 			' Every label shares one band, so overlapping ranges draw over each other.
 			y += _HeadColCombineHeight
@@ -534,15 +534,15 @@ Public Class Table
 				' sets the box, with sides row height by column width, over the cell.
 				g.RotateTransform(-90)
 				g.TranslateTransform(-CSng(_RowHeight.Item(Row)), 0)
-				g.DrawString(Text, f, Brushes.Black, New RectangleF(0, 0, CSng(_RowHeight.Item(Row)), CSng(_ColWidth.Item(Col))), _StringFormat)
+				PageGraphics.DrawString(g, Text, f, Brushes.Black, New RectangleF(0, 0, CSng(_RowHeight.Item(Row)), CSng(_ColWidth.Item(Col))), _StringFormat)
 			Case eAlignText.TopToBottom
 				' After a 90 degree turn the y axis points left, so moving by the column width
 				' brings the box back over the cell.
 				g.RotateTransform(90)
 				g.TranslateTransform(0, -CSng(_ColWidth.Item(Col)))
-				g.DrawString(Text, f, Brushes.Black, New RectangleF(0, 0, CSng(_RowHeight.Item(Row)), CSng(_ColWidth.Item(Col))), _StringFormat)
+				PageGraphics.DrawString(g, Text, f, Brushes.Black, New RectangleF(0, 0, CSng(_RowHeight.Item(Row)), CSng(_ColWidth.Item(Col))), _StringFormat)
 			Case eAlignText.LeftToRight
-				g.DrawString(Text, f, Brushes.Black, New RectangleF(0, 0, CSng(_ColWidth.Item(Col)), CSng(_RowHeight.Item(Row))), _StringFormat)
+				PageGraphics.DrawString(g, Text, f, Brushes.Black, New RectangleF(0, 0, CSng(_ColWidth.Item(Col)), CSng(_RowHeight.Item(Row))), _StringFormat)
 		End Select
 		
 		'ripristina lo stato grafico
@@ -555,7 +555,7 @@ Public Class Table
 		Dim x As Single = _Left
 		Dim y As Single = _Top
 		' The line height is measured with the table font, not the styled one.
-		Dim srVariato As SizeF = g.MeasureString(Text, _Font)
+		Dim srVariato As SizeF = PageGraphics.MeasureString(g, Text, _Font)
 		
 		If _HeadColCombineList.Count > 0 Then
 			y += _HeadColCombineHeight
@@ -585,7 +585,7 @@ Public Class Table
 		y += CSng(CSng(_RowHeight(Row)) / 2 - ((multiCell.GetUpperBound(0) + 1) * srVariato.Height / 1.5))
 		' nCol is reused here as the line index. This method ignores AlignText.
 		For nCol = 0 To multiCell.GetUpperBound(0)
-			srVariato = g.MeasureString(multiCell(nCol), _Font)
+			srVariato = PageGraphics.MeasureString(g, multiCell(nCol), _Font)
 			FString.Draw(multiCell(nCol), g, f, Brushes.Black, x + (CSng(_ColWidth(Col)) / 2), y + (nCol + 1) * srVariato.Height)
 		Next
 		f.Dispose()

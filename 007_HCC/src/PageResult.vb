@@ -228,7 +228,8 @@ Public Class PageResult
     ' All coordinates below are in millimetres at scale 1.
     g.PageUnit = GraphicsUnit.Millimeter
     g.PageScale = 1
-    If _Printer.PrintDocument.DefaultPageSettings.Landscape Then
+    ' A landscape frame is wider than high; unlike PageSettings.Landscape this needs no printer.
+    If _Printer.MarginBounds.Width > _Printer.MarginBounds.Height Then
       _Printer.Drive270(g)
     End If
 
@@ -906,8 +907,8 @@ Public Class PageResult
       With _PageFrame
         'Title -------------------------------------------------------
         .OutTextRow(g, _Caption(0) & " - " & GetNormText)
-        ' The version shown is that of the entry assembly, i.e. the running program.
-        .OutTextRow(g, _Caption(1) & " HCC, Version " & GetEntryAssembly.GetName.Version.ToString)
+        ' The version shown is that of the program's own assembly (the entry assembly when HCC runs).
+        .OutTextRow(g, _Caption(1) & " HCC, Version " & GetExecutingAssembly.GetName.Version.ToString)
         .OutTextRow()
 
         ' Guarded blocks must leave Row unchanged in total. The blank row here and the Row -= 1
@@ -937,7 +938,7 @@ Public Class PageResult
           End If
           Dim Att As New ImageAttributes
           Att.SetColorMatrix(_ColorMatrix)
-          g.DrawImage(BmP, DestinationRectangle, 0, 0, BmP.Width, BmP.Height, GraphicsUnit.Pixel, Att)
+          PageGraphics.DrawImage(g, BmP, DestinationRectangle, 0, 0, BmP.Width, BmP.Height, GraphicsUnit.Pixel, Att)
           BmP.Dispose()
           .Row -= 1
         End If
@@ -1072,7 +1073,7 @@ Public Class PageResult
           ' Image size in mm from pixels and resolution: 120 px at 96 dpi gives 31.75 mm. The
           ' implicit conversion to Integer rounds this to 32.
           Dim DestinationRectangle As New Rectangle(.Current.X - 15, .Current.Y, BmP.Width / BmP.HorizontalResolution * 25.4, BmP.Height / BmP.VerticalResolution * 25.4)
-          g.DrawImage(BmP, DestinationRectangle, 0, 0, BmP.Width, BmP.Height, GraphicsUnit.Pixel, Att)
+          PageGraphics.DrawImage(g, BmP, DestinationRectangle, 0, 0, BmP.Width, BmP.Height, GraphicsUnit.Pixel, Att)
           BmP.Dispose()
         End If
 

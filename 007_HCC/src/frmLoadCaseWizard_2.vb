@@ -143,6 +143,9 @@ Public Class frmLoadCaseWizard_2
         ' added.
         DataGrid_LoadTable.TableStyles.Clear()
         DataGrid_LoadTable.TableStyles.Add(ts)
+        ' The list gives no change notice; Mono's grid recounts its rows only on a refresh,
+        ' which it refuses before the grid has its handle.
+        If DataGrid_LoadTable.IsHandleCreated Then CType(DataGrid_LoadTable.BindingContext(_Wizard.Loads), CurrencyManager).Refresh()
     End Sub
     Private Function Check_Formula(ByVal Formula As String) As Boolean
         Formula = Formula.Replace(" ", "")

@@ -63,6 +63,7 @@ Public Class frmMain
         _frmStatus.Calculation = _Calculation
         _Printer = New Print_PHYSICAL
         _Printer.PrintDocument = PrintDocument1
+        _PrintController = PrintDocument1.PrintController
         _frmGeometry = New frmGeometry
         _frmGeometry.Calculation = _Calculation
         _frmGeometry.Printer = _Printer
@@ -315,6 +316,12 @@ Public Class frmMain
 #End Region
 
 #Region " Printing "
+    ''' <summary>
+    ''' The document's own print controller. Mono's previews leave theirs on the document (.NET puts
+    ''' the old one back), which would send the printout to the preview again.
+    ''' </summary>
+    Private _PrintController As Drawing.Printing.PrintController
+
     Private Function PrinterOk() As Boolean
         If _Printer.InvalidPrinterException Then
             MessageBox.Show(_msgNoPrinter, [Global].ProductName(), MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -330,6 +337,7 @@ Public Class frmMain
         Dim wOptions As New frmPrintOptions
         If sender Is mnuPrint Then
             If wOptions.Display(_PageResult.PrintOptions, PrintDocument1) = DialogResult.OK Then
+                PrintDocument1.PrintController = _PrintController
                 PrintDocument1.Print()
             End If
         ElseIf wOptions.Display(_PageResult.PrintOptions, Nothing) = DialogResult.OK Then
@@ -347,6 +355,7 @@ Public Class frmMain
         Dim wPartsList As New frmPartsList
         If wPartsList.Display(_PartsList, PrintDocument1) = DialogResult.OK Then
             If wPartsList.DoPrint Then
+                PrintDocument1.PrintController = _PrintController
                 PrintDocument1.Print()
             Else
                 PrintPreviewDialog1.ShowDialog(Me)
@@ -361,6 +370,9 @@ Public Class frmMain
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         _PrintPage += 1
+        ' Mono hands every page the same Graphics, with the last page's transform and clip.
+        e.Graphics.ResetTransform()
+        e.Graphics.ResetClip()
         _PageFrame.Page = _PrintPage
         Dim wPos As String = String.Empty
         If _PageResult.PageType = PageResult.ePageTape.Result Then

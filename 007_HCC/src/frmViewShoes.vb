@@ -110,7 +110,9 @@ Public Class frmViewShoes
         ' This is cleared before the current cell is reset, so the CurrentCellChanged event raised
         ' by that reset does not redraw.
         _AllShoesVisible = False
-        DataGrid1.CurrentCell = New DataGridCell()
+        ' Mono scrolls to the cell and indexes past its rows when none shows (unbound, or a group
+        ' node filtered the view empty); .NET ignores the reset then.
+        If DataGrid1.VisibleRowCount > 0 Then DataGrid1.CurrentCell = New DataGridCell()
 
         ' Size leaves carry the "Bolt" tag, and their text (e.g. "HAB H16") is the drawing
         ' caption.
@@ -135,6 +137,9 @@ Public Class frmViewShoes
             ' Root and group nodes have no tag and end here, leaving the drawing cleared.
             ShoesGeoData.Obj.Init("-")
         End If
+        ' The view's filter changed above; Mono's grid neither recounts nor repaints its rows for it.
+        CType(DataGrid1.BindingContext(ShoesGeoData.Obj.Dv), CurrencyManager).Refresh()
+        DataGrid1.Invalidate()
     End Sub
 
     Private Sub ContextMenu_ViewBox_Popup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContextMenu_ViewBox.Popup

@@ -58,13 +58,13 @@ Imports System.Drawing.Printing
         Next
     End Sub
     Public Overloads Sub Print(ByRef Printer As SellaVia.Print_PHYSICAL, ByRef objG As System.Drawing.Graphics)
-        Dim r As RectangleF
+        Dim r As Region
 
         ' Margins are applied in millimetres at scale 1. The clip is read after the unit change,
         ' so restoring it later gives the same units.
         objG.PageUnit = GraphicsUnit.Millimeter
         objG.PageScale = 1
-        r = objG.VisibleClipBounds
+        r = objG.Clip
         ' The previous clip is kept in r and restored after drawing, so later drawing on the same
         ' Graphics is not limited to the margins.
         objG.SetClip(Printer.MarginBounds)
@@ -73,7 +73,7 @@ Imports System.Drawing.Printing
         Draw(objG)
         mViewPort.EndDoc()
 
-        objG.SetClip(r)
+        objG.Clip = r
     End Sub
     Public Overloads Sub Print(ByRef objG As System.Drawing.Graphics)
         mViewPort.StartDoc()

@@ -113,7 +113,7 @@ Option Strict On
     End Property
 
     Public Function MeasureString(ByVal objG As Graphics) As SizeF
-        Return objG.MeasureString(_Text, CurrentFont)
+        Return SellaVia.PageGraphics.MeasureString(objG, _Text, CurrentFont)
     End Function
 
     ''' <summary>
@@ -135,7 +135,7 @@ Option Strict On
         Dim State As Drawing2D.GraphicsState = objG.Save()
         objG.TranslateTransform(_InsertPoint.XDraw, _InsertPoint.YDraw)
         objG.RotateTransform(CSng(-Deg))
-        objG.DrawString(_Text, CurrentFont, myBrush, 0, 0, myFormat)
+        SellaVia.PageGraphics.DrawString(objG, _Text, CurrentFont, myBrush, 0, 0, myFormat)
         objG.Restore(State)
         myFormat.Dispose()
         myBrush.Dispose()

@@ -13,7 +13,6 @@
 '   Ft/N_Rd,s + V·e/M_Rd,s · interaction (Ft/min N_Rd)^1.5 + (V/min V_Rd)^1.5.
 ' Loads are taken as they stand; the characteristic factor, design-value, norm and linear flags and the
 ' edge distances are not used. Other checks are written as 0 (not checked).
-Imports System.Text
 
 Public Module Solver
     Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture

@@ -1,0 +1,88 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports SellaVia.Data
+
+Public Class MainWindowTests
+
+  ' A WithEvents variable compiles to a property of its name.
+  Private Shared Function Field(o As Object, name As String) As Object
+    Return o.GetType.GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
+  End Function
+
+  Private Shared Function Find(Of T As Control)(c As Control) As T
+    For Each child As Control In c.Controls
+      If TypeOf child Is T Then Return CType(child, T)
+      Dim found = Find(Of T)(child)
+      If found IsNot Nothing Then Return found
+    Next
+    Return Nothing
+  End Function
+
+  Private Shared Sub Invoke(o As Object, name As String, ParamArray args As Object())
+    o.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, args)
+  End Sub
+
+  ' The main window's constructor waits in the splash until its Start: with a new user's settings the
+  ' licence object gives the demo, and the registration panel's Start is offered, as a user sees it.
+  Private Shared Function StartMainWindow(workDir As String) As HCC.frmMain
+    ' The working folder as Global.Main prepares it, since opening a file recalculates its first position.
+    Dim bin As String = Path.Combine(Path.GetDirectoryName(GetType(HCC.CalHCC).Assembly.Location), "..", "..", "bin")
+    For Each f As String In {"dalnono.bib", "dblw-bp.exe", "dblw-mon.exe", "dblw-end.exe"}
+      File.Copy(Path.Combine(bin, f), Path.Combine(workDir, f))
+    Next
+    HCC.Global.StartupPath = workDir & Path.DirectorySeparatorChar
+    ' The tags come from the product name, which is the runner's here.
+    StructurePosition.PositionTag = "HCC_CALCULATION"
+    StructureComponent.ComponentTag = "HCC_COMPONENT"
+    SellaVia.Setting.Load("")
+    File.Delete(SellaVia.Setting.m_FileName)
+    SellaVia.Setting.Load("")
+    Dim t As New Timer With {.Interval = 200}
+    AddHandler t.Tick, Sub()
+                         For Each f As Form In Application.OpenForms
+                           Dim registration = If(TypeOf f Is HCC.frmSplash, Find(Of HCC.frmSplashRegistration)(f), Nothing)
+                           If registration IsNot Nothing Then
+                             Dim start = CType(Field(registration, "StartButton"), Button)
+                             If start.Visible Then t.Stop() : start.PerformClick()
+                           End If
+                         Next
+                       End Sub
+    t.Start()
+    Dim main As New HCC.frmMain
+    main.Show()
+    Application.DoEvents()
+    Return main
+  End Function
+
+  <Fact>
+  Public Sub NewSaveOpenThroughTheMainWindowsHandlers()
+    Dim workDir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))).FullName
+    Dim currentDir = Directory.GetCurrentDirectory()
+    Dim file = Path.Combine(workDir, "project.hcc")
+    Dim main = StartMainWindow(workDir)
+    Try
+      Dim data = CType(Field(main, "_Data"), StructureData)
+      Dim input = Field(main, "_frmInput")
+      For Each name In {"P1", "P2"}
+        CType(Field(input, "TextPosition"), TextBox).Text = name
+        CType(Field(input, "btnPosInsert"), Button).PerformClick()
+      Next
+      data.FileName = file
+      Invoke(main, "mnuSave_Click", Field(main, "mnuSave"), EventArgs.Empty)
+      Assert.True(IO.File.Exists(file))
+      Assert.False(data.Changed)
+
+      Invoke(main, "mnuNew_Click", Field(main, "mnuNew"), EventArgs.Empty)
+      Assert.Equal(0, data.RootComponent.List.Count)
+
+      Invoke(main, "OpenProject", file)
+      Assert.Equal({"P1", "P2"}, data.RootComponent.List.Cast(Of DataElement).Select(Function(e) e.Text).ToArray())
+    Finally
+      StructureComponent.SpecificationForNewPosition = Nothing
+      main.Close()
+      main.Dispose()
+      Directory.SetCurrentDirectory(currentDir)
+      Directory.Delete(workDir, True)
+    End Try
+  End Sub
+End Class
