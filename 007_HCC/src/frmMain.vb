@@ -159,11 +159,8 @@ Public Class frmMain
         Me.Text = [Global].ProductName() & wFile & If(_Data.Changed, " *", "")
     End Sub
 
-    Private Sub _Data_PropertyChanged(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs) Handles _Data.PropertyChanged
-        SetCaption()
-    End Sub
-
-    Private Sub _Data_Updating(ByVal sender As Object, ByVal e As EventArgs) Handles _Data.Updating
+    ''' <summary>The changed flag is shared by all data elements and raises nothing itself.</summary>
+    Private Sub _Data_Changed(ByVal sender As Object, ByVal e As EventArgs) Handles _Data.PropertyChanged, _Data.Updating, _Data.AddNewElement, _Data.ElementReplaced, _Data.SelectedElementChanged
         SetCaption()
     End Sub
 
@@ -203,6 +200,7 @@ Public Class frmMain
         For Each wForm As Form In Application.OpenForms
             If TypeOf wForm Is frmMain Then
                 DirectCast(wForm, frmMain).Calculate()
+                Exit For
             End If
         Next
     End Sub
