@@ -347,7 +347,12 @@ Public Class frmGeometry
             _Printer.SetMarginBounds(PrintDocument1, .Left, .Right, .Top, .Bottom)
         End With
 
-        Return (ScaleWindow.Display(_Graphic.Graphic, _Printer) = System.Windows.Forms.DialogResult.OK)
+        ' As in frmViewEdit: the dialog sets the orientation of this form's page, not of the
+        ' printer's own document.
+        Dim hstp As Printing.PrintDocument = _Printer.PrintDocument
+        _Printer.PrintDocument = PrintDocument1
+        Show_ScaleWindow = (ScaleWindow.Display(_Graphic.Graphic, _Printer) = System.Windows.Forms.DialogResult.OK)
+        _Printer.PrintDocument = hstp
     End Function
 
 
@@ -356,7 +361,10 @@ Public Class frmGeometry
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim hstp As Printing.PrintDocument = _Printer.PrintDocument
+        _Printer.PrintDocument = PrintDocument1
         _Graphic.Graphic.Print(_Printer, e.Graphics)
+        _Printer.PrintDocument = hstp
     End Sub
 
     Private Sub _Calculation_DoClear(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _Calculation.DoClear

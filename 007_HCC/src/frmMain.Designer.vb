@@ -186,7 +186,7 @@ Partial Class frmMain
         '
         Me.pnlInput.Dock = System.Windows.Forms.DockStyle.Left
         Me.pnlInput.Name = "pnlInput"
-        Me.pnlInput.Width = 330
+        Me.pnlInput.Width = 370
         Me.Splitter2.Dock = System.Windows.Forms.DockStyle.Left
         Me.Splitter2.Name = "Splitter2"
         '

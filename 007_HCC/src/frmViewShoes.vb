@@ -378,7 +378,12 @@ Public Class frmViewShoes
             _Printer.SetMarginBounds(Me.PrintDocument1, .Left, .Right, .Top, .Bottom)
         End With
 
-        Return (frmScale.Display(_Graphic.Graphic, _Printer) = DialogResult.OK)
+        ' As in frmViewEdit: the dialog sets the orientation of this form's page, not of the
+        ' printer's own document.
+        Dim hstp As Printing.PrintDocument = _Printer.PrintDocument
+        _Printer.PrintDocument = Me.PrintDocument1
+        Show_ScaleWindow = (frmScale.Display(_Graphic.Graphic, _Printer) = DialogResult.OK)
+        _Printer.PrintDocument = hstp
 
     End Function
 
@@ -387,6 +392,9 @@ Public Class frmViewShoes
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim hstp As Printing.PrintDocument = _Printer.PrintDocument
+        _Printer.PrintDocument = Me.PrintDocument1
         _Graphic.Graphic.Print(_Printer, e.Graphics)
+        _Printer.PrintDocument = hstp
     End Sub
 End Class

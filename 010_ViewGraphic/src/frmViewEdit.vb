@@ -204,7 +204,11 @@ Partial Public Class frmViewEdit
         End If
     End Sub
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' The frame is that of this form's page, whose orientation the scale dialog set.
+        Dim hstp As PrintDocument = _Printer.PrintDocument
+        _Printer.PrintDocument = Me.PrintDocument1
         _Picture.Print(Printer, e.Graphics)
+        _Printer.PrintDocument = hstp
     End Sub
 
     Public Sub DoEdit(ByVal Caption As String, ByVal Text As String, ByVal Min As Double, ByVal Max As Double, ByVal RangeOfValue As SellaVia.Windows.NumEdit.RangeValue)
