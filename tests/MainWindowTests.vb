@@ -74,6 +74,10 @@ Public Class MainWindowTests
 
       Invoke(main, "mnuNew_Click", Field(main, "mnuNew"), EventArgs.Empty)
       Assert.Equal(0, data.RootComponent.List.Count)
+      ' The explorer's "new position" clones frmInput's position, which must write its XML.
+      Dim created = data.CurrentComponent.AddPosition()
+      Assert.IsType(Of HCC.Data_Element)(created)
+      Assert.Contains("<Bolzen_Name value=""Auto"" />", created.GetXML())
 
       Invoke(main, "OpenProject", file)
       Assert.Equal({"P1", "P2"}, data.RootComponent.List.Cast(Of DataElement).Select(Function(e) e.Text).ToArray())

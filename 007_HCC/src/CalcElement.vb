@@ -95,7 +95,7 @@ Imports System.IO
     '--> Optionen
     Private _KoSta As Integer = 1
     Private _Bolzen_Typ As Integer = 0
-    Private _Bolzen_Name As String
+    Private _Bolzen_Name As String = "Auto"
     Private _Bew_Zug As Integer = 0
     Private _Bew_Quer As Integer = 0
     Private _Bew_Typ As Integer = 0

@@ -66,7 +66,9 @@ Public Class frmMain
         _PrintController = PrintDocument1.PrintController
         _frmGeometry = New frmGeometry
         _frmGeometry.Calculation = _Calculation
-        _frmGeometry.Printer = _Printer
+        ' Each graphic window has a printer of its own: the scale dialog sets orientation and
+        ' margins on it, which must not reach the report's page.
+        _frmGeometry.Printer = New Print_PHYSICAL
         _frmListView = New frmListView
         _frmListView.Calculation = _Calculation
         _frmMessage = New frmMessage
@@ -75,9 +77,9 @@ Public Class frmMain
         _frmViewEdit = New frmViewEdit_HCC
         _frmViewEdit.Picture = _ResultGraphic.Picture
         _frmViewEdit.ResultGraphic = _ResultGraphic
-        _frmViewEdit.Printer = _Printer
+        _frmViewEdit.Printer = New Print_PHYSICAL
         _frmViewShoes = New frmViewShoes
-        _frmViewShoes.Printer = _Printer
+        _frmViewShoes.Printer = New Print_PHYSICAL
         _frmExplorer = New frmProjectExplorer
         _frmExplorer.Language = Language.Obj
 
@@ -230,6 +232,12 @@ Public Class frmMain
         _Data.Project.Adr(0) = Setting.GetValue("Options", "User_1", "")
         _Data.Project.Adr(1) = Setting.GetValue("Options", "User_2", "")
         _Data.Changed = False
+        SetTemplate()
+    End Sub
+
+    ''' <summary>Clear drops the template of a new position, which is frmInput's position.</summary>
+    Private Sub SetTemplate()
+        StructureComponent.SpecificationForNewPosition = _frmInput.LocalData
         SetCaption()
     End Sub
 
@@ -238,7 +246,7 @@ Public Class frmMain
         If _Data.ErrorId = 100 Then
             MessageBox.Show(_msgLoadError, [Global].ProductName(), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
-        SetCaption()
+        SetTemplate()
     End Sub
 
     Friend Function SaveProject(ByVal saveAs As Boolean, Optional ByVal fileName As String = "") As Boolean
@@ -287,7 +295,7 @@ Public Class frmMain
         For Each wFile As IO.FileInfo In _Data.RestorationFiles
             If IO.File.Exists(wFile.FullName) AndAlso MessageBox.Show(String.Format(_msgRestoration, wFile.LastWriteTime), [Global].ProductName(), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 _Data.LoadRestoration(wFile.FullName)
-                SetCaption()
+                SetTemplate()
                 Exit For
             End If
         Next
@@ -396,7 +404,7 @@ Public Class frmMain
         ElseIf sender Is mnuShoes Then
             If _frmViewShoes.IsDisposed Then
                 _frmViewShoes = New frmViewShoes
-                _frmViewShoes.Printer = _Printer
+                _frmViewShoes.Printer = New Print_PHYSICAL
             End If
             wForm = _frmViewShoes
         ElseIf sender Is mnuListView Then
