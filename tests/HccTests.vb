@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports SellaVia.Data
 
 Public Class HccTests

@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports SellaVia
 
 ' The calculation report as frmMain prints it: PageResult's pages of one calculated position, drawn

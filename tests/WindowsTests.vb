@@ -1,7 +1,6 @@
 Imports System.ComponentModel
 Imports System.Globalization
 Imports System.Threading
-Imports System.Windows.Forms
 Imports SellaVia.Windows
 
 Public Class WindowsTests
