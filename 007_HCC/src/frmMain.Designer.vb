@@ -163,7 +163,6 @@ Partial Class frmMain
         Me.mnuHelp.Text = "&Hilfe"
         Me.mnuHelpTopics.Index = 0
         Me.mnuHelpTopics.Name = "mnuHelpTopics"
-        Me.mnuHelpTopics.Shortcut = System.Windows.Forms.Shortcut.F1
         Me.mnuHelpTopics.Text = "&Hilfe"
         Me.mnuAbout.Index = 1
         Me.mnuAbout.Name = "mnuAbout"
