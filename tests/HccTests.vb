@@ -3,26 +3,21 @@ Imports SellaVia.Data
 Public Class HccTests
   Implements IDisposable
 
-  Private ReadOnly _Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "HccTests" & Guid.NewGuid.ToString("N"))).FullName
-  Private ReadOnly _CurrentDir As String = Directory.GetCurrentDirectory()
+  Private ReadOnly _Work As New WorkingFolder
   Private ReadOnly _PositionTag As String = StructurePosition.PositionTag
 
   Public Sub New()
     ' The test runner's product name has blanks, which no XML tag may hold.
     StructurePosition.PositionTag = "HCC_CALCULATION"
-    ' The calculation's working folder with the bolt library, as Global.Main prepares it.
-    [Global].StartupPath = _Dir & Path.DirectorySeparatorChar
-    File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CalHCC).Assembly.Location), "dalnono.bib"), Path.Combine(_Dir, "dalnono.bib"))
     ' The texts (messages of the calculation) are loaded when the language changes.
     SellaVia.Language.Obj.SetLanguage(SellaVia.Language.eLanguage.English, True)
   End Sub
 
   Public Sub Dispose() Implements IDisposable.Dispose
-    Directory.SetCurrentDirectory(_CurrentDir)
     ' frmInput makes its position the template of every new position, shared by all.
     StructureComponent.SpecificationForNewPosition = Nothing
     StructurePosition.PositionTag = _PositionTag
-    Directory.Delete(_Dir, True)
+    _Work.Dispose()
   End Sub
 
   Private Shared Function Ctl(Of T As Control)(ByVal frm As Form, ByVal name As String) As T
@@ -108,7 +103,7 @@ Public Class HccTests
       .Calculation()
     End With
 
-    Dim lines = File.ReadAllLines(Path.Combine(_Dir, "input"))
+    Dim lines = File.ReadAllLines(Path.Combine(_Work.Dir, "input"))
     Dim starts = Enumerable.Range(13, lines.Length - 16).Where(Function(i) lines(i) = "    1" AndAlso lines(i + 2) = "    2").ToList()
     Assert.Equal(5, starts.Count)
     starts.Add(lines.Length - 3)

@@ -23,13 +23,7 @@ Public Class MainWindowTests
 
   ' The main window's constructor waits in the splash until its Start: with a new user's settings the
   ' licence object gives the demo, and the registration panel's Start is offered, as a user sees it.
-  Private Shared Function StartMainWindow(workDir As String) As HCC.frmMain
-    ' The working folder as Global.Main prepares it, since opening a file recalculates its first position.
-    Dim bin As String = Path.Combine(Path.GetDirectoryName(GetType(HCC.CalHCC).Assembly.Location), "..", "..", "bin")
-    For Each f As String In {"dalnono.bib", "dblw-bp.exe", "dblw-mon.exe", "dblw-end.exe"}
-      File.Copy(Path.Combine(bin, f), Path.Combine(workDir, f))
-    Next
-    HCC.Global.StartupPath = workDir & Path.DirectorySeparatorChar
+  Private Shared Function StartMainWindow() As HCC.frmMain
     ' The tags come from the product name, which is the runner's here.
     StructurePosition.PositionTag = "HCC_CALCULATION"
     StructureComponent.ComponentTag = "HCC_COMPONENT"
@@ -55,10 +49,10 @@ Public Class MainWindowTests
 
   <Fact>
   Public Sub NewSaveOpenThroughTheMainWindowsHandlers()
-    Dim workDir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))).FullName
-    Dim currentDir = Directory.GetCurrentDirectory()
-    Dim file = Path.Combine(workDir, "project.hcc")
-    Dim main = StartMainWindow(workDir)
+    ' Opening a file recalculates its first position, in the working folder Global.Main prepares.
+    Dim work As New WorkingFolder
+    Dim file = Path.Combine(work.Dir, "project.hcc")
+    Dim main = StartMainWindow()
     Try
       Dim data = CType(Field(main, "_Data"), StructureData)
       Dim input = Field(main, "_frmInput")
@@ -84,8 +78,7 @@ Public Class MainWindowTests
       StructureComponent.SpecificationForNewPosition = Nothing
       main.Close()
       main.Dispose()
-      Directory.SetCurrentDirectory(currentDir)
-      Directory.Delete(workDir, True)
+      work.Dispose()
     End Try
   End Sub
 End Class

@@ -5,21 +5,10 @@ Imports SellaVia
 Public Class PrintTests
   Implements IDisposable
 
-  Private ReadOnly _Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "PrintTests" & Guid.NewGuid.ToString("N"))).FullName
-  Private ReadOnly _CurrentDir As String = Directory.GetCurrentDirectory()
-
-  Public Sub New()
-    ' The working folder as Global.Main prepares it: the bolt library and the three solvers from bin/.
-    Dim bin As String = Path.Combine(Path.GetDirectoryName(GetType(CalHCC).Assembly.Location), "..", "..", "bin")
-    For Each f As String In {"dalnono.bib", "dblw-bp.exe", "dblw-mon.exe", "dblw-end.exe"}
-      File.Copy(Path.Combine(bin, f), Path.Combine(_Dir, f))
-    Next
-    [Global].StartupPath = _Dir & Path.DirectorySeparatorChar
-  End Sub
+  Private ReadOnly _Work As New WorkingFolder
 
   Public Sub Dispose() Implements IDisposable.Dispose
-    Directory.SetCurrentDirectory(_CurrentDir)
-    Directory.Delete(_Dir, True)
+    _Work.Dispose()
   End Sub
 
   ' Column 0.4 × 0.4 m on C20/25, HAB H, two design load cases and the erection row.

@@ -3,24 +3,15 @@
 Public Class SolverTests
   Implements IDisposable
 
-  Private ReadOnly _Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "SolverTests" & Guid.NewGuid.ToString("N"))).FullName
-  Private ReadOnly _CurrentDir As String = Directory.GetCurrentDirectory()
+  Private ReadOnly _Work As New WorkingFolder
 
   Public Sub New()
-    ' The working folder as Global.Main prepares it: the bolt library and the three solvers from bin/.
-    Dim bin As String = Path.Combine(Path.GetDirectoryName(GetType(CalHCC).Assembly.Location), "..", "..", "bin")
-    For Each f As String In {"dalnono.bib", "dblw-bp.exe", "dblw-mon.exe", "dblw-end.exe"}
-      File.Copy(Path.Combine(bin, f), Path.Combine(_Dir, f))
-    Next
-    [Global].StartupPath = _Dir & Path.DirectorySeparatorChar
     ' The message texts are loaded when the language changes.
     SellaVia.Language.Obj.SetLanguage(SellaVia.Language.eLanguage.English, True)
   End Sub
 
   Public Sub Dispose() Implements IDisposable.Dispose
-    ' The calculation makes its working folder the current one.
-    Directory.SetCurrentDirectory(_CurrentDir)
-    Directory.Delete(_Dir, True)
+    _Work.Dispose()
   End Sub
 
   ' Column 0.4 × 0.4 m, 4 bolts 50 mm in from the faces (±150 mm), HAB H on C20/25, no erection loads.
