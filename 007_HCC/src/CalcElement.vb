@@ -34,8 +34,8 @@ Imports System.IO
     Shared ReadOnly Property Data_TAG As String = String.Concat(Application.ProductName, "_CALCULATION")
 
     ''' <summary>
-    ''' Loads and Bolzen_Name start as Nothing. GetXMLValues calls members on both, so set them
-    ''' first; setting Norm creates a load list.
+    ''' Loads starts as Nothing and Bolzen_Name as "Auto". GetXMLValues calls members on both, so
+    ''' set Norm first; setting Norm creates a load list.
     ''' </summary>
     Public Sub New()
     End Sub
@@ -749,7 +749,7 @@ Imports System.IO
     ''' <summary>
     ''' Returns the inner fragment without an enclosing element. Element and attribute names
     ''' must match SetXMLValues. Loads must be a LoadBasis (Loads_GER or Loads_ITA) and
-    ''' Bolzen_Name must be set, or the cast or the ToString below throws.
+    ''' Bolzen_Name must not be Nothing, or the cast or the ToString below throws.
     ''' </summary>
     Public Overrides Function GetXMLValues() As String
         Dim str As String = String.Empty
