@@ -32,16 +32,16 @@ Public Class FString
 
     Public Sub Draw(ByVal text As String, ByVal g As Graphics, ByVal font As Font, ByVal brush As Brush, ByVal x As Single, ByVal y As Single)
         Dim runs As List(Of Markup.Run) = Markup.Parse(text)
-        _TextWidth = Layout(runs, g, font, Nothing, 0, 0)
-        Select Case HorizontalAlignment
-            Case HorizontalAlignment.Center : x -= _TextWidth / 2
-            Case HorizontalAlignment.Right : x -= _TextWidth
-        End Select
+        ' Only a centred or right-aligned line needs its width before it is drawn.
+        If HorizontalAlignment <> HorizontalAlignment.Left Then
+            Dim width As Single = Layout(runs, g, font, Nothing, 0, 0)
+            x -= If(HorizontalAlignment = HorizontalAlignment.Center, width / 2, width)
+        End If
         Select Case VerticalAlignment
             Case StringAlignment.Center : y -= font.GetHeight(g) / 2
             Case StringAlignment.Far : y -= font.GetHeight(g)
         End Select
-        Layout(runs, g, font, brush, x, y)
+        _TextWidth = Layout(runs, g, font, brush, x, y)
     End Sub
 
     ''' <summary>

@@ -105,7 +105,7 @@ Public Class Language
 
     Public ReadOnly Property HelpFile() As String
         Get
-            Return Path.Combine(Path.Combine(Path.GetDirectoryName(GetType(Language).Assembly.Location), "Help"), cFileName & FileExtension & ".chm")
+            Return BesideAssembly("Help", cFileName & FileExtension & ".chm")
         End Get
     End Property
 
@@ -191,7 +191,11 @@ Public Class Language
     End Function
 
     Private Shared Function FilePath(ByVal lang As eLanguage) As String
-        Return Path.Combine(Path.Combine(Path.GetDirectoryName(GetType(Language).Assembly.Location), "Language"), cFileName & _Extensions(lang))
+        Return BesideAssembly("Language", cFileName & _Extensions(lang))
+    End Function
+
+    Private Shared Function BesideAssembly(ByVal folder As String, ByVal fileName As String) As String
+        Return Path.Combine(Path.Combine(Path.GetDirectoryName(GetType(Language).Assembly.Location), folder), fileName)
     End Function
 
     Private Shared Sub ReadFile()

@@ -26,7 +26,7 @@ Public Module PageGraphics
         Dim k As Single = DevicePerUnit(g, dpi)
         Dim state As GraphicsState = g.Save()
         g.TranslateTransform(layout.X, layout.Y)
-        Using f As New Font(font.FontFamily, font.SizeInPoints * dpi / 72, font.Style, GraphicsUnit.Pixel)
+        Using f As Font = DeviceFont(font, dpi)
             g.DrawString(s, f, brush, New RectangleF(0, 0, layout.Width * k, layout.Height * k), format)
         End Using
         g.Restore(state)
@@ -40,7 +40,7 @@ Public Module PageGraphics
         If Not _Mono Then Return g.MeasureString(s, font, origin, format)
         Dim dpi As Single = DeviceDpi(g)
         Dim k As Single = DevicePerUnit(g, dpi)
-        Using f As New Font(font.FontFamily, font.SizeInPoints * dpi / 72, font.Style, GraphicsUnit.Pixel)
+        Using f As Font = DeviceFont(font, dpi)
             Dim size As SizeF = g.MeasureString(s, f, origin, format)
             Return New SizeF(size.Width / k, size.Height / k)
         End Using
@@ -67,6 +67,10 @@ Public Module PageGraphics
         Dim printer As Boolean = g.IsVisibleClipEmpty
         g.Restore(state)
         Return If(printer, 72, g.DpiX)
+    End Function
+
+    Private Function DeviceFont(ByVal font As Font, ByVal dpi As Single) As Font
+        Return New Font(font.FontFamily, font.SizeInPoints * dpi / 72, font.Style, GraphicsUnit.Pixel)
     End Function
 
     Private Function DevicePerUnit(ByVal g As Graphics, ByVal dpi As Single) As Single

@@ -179,7 +179,7 @@ Partial Class frmInput
                 Case 4 : RadioButton12.Checked = True
             End Select
             set_Tab()
-            cb_HCCType.SelectedIndex = Math.Max(0, cb_HCCType.Items.IndexOf(If(.Bolzen_Name, "Auto")))
+            cb_HCCType.SelectedIndex = Math.Max(0, cb_HCCType.Items.IndexOf(.Bolzen_Name))
 
             Select Case .Bew_Zug
                 Case 0 : rd_Rhb_none.Checked = True
