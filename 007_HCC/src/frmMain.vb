@@ -31,8 +31,9 @@ Public Class frmMain
     Private _Printer As Print_PHYSICAL
     Private _PageFrame As PageFrame
     Private _PageResult As PageResult
-    Private _PartsList As PartsList
     Private _PrintPage As Integer
+    ''' <summary>The restoration copy this run saved, deleted at a normal end.</summary>
+    Private _RestorationFile As String = String.Empty
     Private _msgSave As String = "Änderungen speichern?"
     Private _msgRestoration As String = "Es gibt eine Wiederherstellungskopie vom {0}. Laden?"
     Private _msgLoadError As String = "Die Datei konnte nicht geladen werden."
@@ -306,18 +307,18 @@ Public Class frmMain
         If _Data.Changed Then
             Dim wFileName As String = _Data.FileName
             _Data.SaveRestoration()
+            _RestorationFile = _Data.FileName
             _Data.FileName = wFileName
             _Data.Changed = True
         End If
     End Sub
 
+    ''' <summary>The copies offered at the start and the one this run saved.</summary>
     Private Sub DeleteRestoration()
-        Dim wPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), IO.Path.GetFileNameWithoutExtension(Application.ExecutablePath), "Restoration")
-        If IO.Directory.Exists(wPath) Then
-            For Each wFile As String In IO.Directory.GetFiles(wPath, "~*")
-                IO.File.Delete(wFile)
-            Next
-        End If
+        For Each wFile As IO.FileInfo In _Data.RestorationFiles
+            If IO.File.Exists(wFile.FullName) Then IO.File.Delete(wFile.FullName)
+        Next
+        If IO.File.Exists(_RestorationFile) Then IO.File.Delete(_RestorationFile)
     End Sub
 #End Region
 
@@ -353,13 +354,13 @@ Public Class frmMain
 
     Private Sub mnuPartsList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPartsList.Click
         If Not PrinterOk() Then Return
-        _PartsList = New PartsList
-        _PartsList.Init(_Data)
+        Dim wList As New PartsList
+        wList.Init(_Data)
         _PageResult.PageType = PageResult.ePageTape.PartsList
-        _PageResult.PartsList = _PartsList
+        _PageResult.PartsList = wList
         _PageFrame.Data_Project = _Data.Project
         Dim wPartsList As New frmPartsList
-        If wPartsList.Display(_PartsList, PrintDocument1) = DialogResult.OK Then
+        If wPartsList.Display(wList, PrintDocument1) = DialogResult.OK Then
             If wPartsList.DoPrint Then
                 PrintDocument1.PrintController = _PrintController
                 PrintDocument1.Print()
