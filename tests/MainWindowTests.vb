@@ -81,4 +81,27 @@ Public Class MainWindowTests
       work.Dispose()
     End Try
   End Sub
+
+  ' After New, and after an Open of a file that is no project, a Save must ask for a file name.
+  <Fact>
+  Public Sub NewAndAFailedOpenLeaveAProjectWithoutFileName()
+    Dim bad = Path.GetTempFileName()
+    File.WriteAllText(bad, "no project")
+    Dim main = StartMainWindow()
+    Try
+      Dim data = CType(Field(main, "_Data"), StructureData)
+      data.FileName = "p1.hcc"
+      Invoke(main, "mnuNew_Click", Field(main, "mnuNew"), EventArgs.Empty)
+      Assert.Equal("", data.FileName)
+      data.MessageBoxHide = True
+      Invoke(main, "OpenProject", bad)
+      Assert.Equal(100, data.ErrorId)
+      Assert.Equal("", data.FileName)
+    Finally
+      StructureComponent.SpecificationForNewPosition = Nothing
+      main.Close()
+      main.Dispose()
+      File.Delete(bad)
+    End Try
+  End Sub
 End Class

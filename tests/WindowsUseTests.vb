@@ -39,11 +39,10 @@ Public Class WindowsUseTests
   ' (Mono's grid throws when moved to its first cell while it shows no row).
   <Fact>
   Public Sub ShoeChosenAfterAGroupIsListed()
+    ' Loading binds the grid: under xvfb-run Mono raises no Activated.
     Dim form As New HCC.frmViewShoes
     form.Show()
     Application.DoEvents()
-    ' Activation binds the grid; under xvfb-run no window manager activates a window.
-    form.GetType.GetMethod("frmViewShoes_Activated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {form, EventArgs.Empty})
     Dim tree = Control(Of TreeView)(form, "TreeView1")
     tree.SelectedNode = tree.Nodes(0).Nodes(0)
     tree.SelectedNode = tree.Nodes(0).Nodes(0).Nodes(1)
@@ -51,5 +50,32 @@ Public Class WindowsUseTests
     Assert.Equal("HAB H20", grid(0, 0).ToString)
     Assert.True(grid.GetCellBounds(0, 0).Height > 0)
     form.Close()
+  End Sub
+
+  ' An OK that fails on a formula (L1/L3 with L3 = 0) keeps the wizard open; the next OK, without
+  ' that formula, writes just the listed combinations.
+  <Fact>
+  Public Sub OkAfterAFailedOkWritesOnlyTheListedCombinations()
+    Dim wizard As New HCC.LoadCombi_Wizard_2
+    wizard.Loads(0).N = 100
+    wizard.Loads.Add(New HCC.LoadCase With {.N = -30})
+    wizard.Loads.Add(New HCC.LoadCase)
+    Dim element As New HCC.Data_Element With {.Norm = HCC.Data_Element.eNorm.EC2_GER}
+    element.Loads.LoadCombiWizard = wizard
+    Dim form As New HCC.frmLoadCaseWizard_2
+    Dim t As New Timer With {.Interval = 200}
+    AddHandler t.Tick, Sub()
+                         t.Stop()
+                         For Each formula In {"1.35*L1+1.5*L2", "(L1+L2)*1.2", "L1-L2", "L1/L3"}
+                           Control(Of TextBox)(form, "TextBox_Combi").Text = formula
+                           Control(Of Button)(form, "Btn_Insert").PerformClick()
+                         Next
+                         Control(Of Button)(form, "Btn_OK").PerformClick()
+                         Control(Of Button)(form, "Btn_Delete").PerformClick()
+                         Control(Of Button)(form, "Btn_OK").PerformClick()
+                       End Sub
+    t.Start()
+    Assert.Equal(DialogResult.OK, form.Display(Nothing, element))
+    Assert.Equal({90.0, 84.0, 130.0}, form.Loads.Cast(Of HCC.LoadCase).Select(Function(l) l.N).ToArray())
   End Sub
 End Class

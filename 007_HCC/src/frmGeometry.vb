@@ -332,16 +332,14 @@ Public Class frmGeometry
 
     Private Sub mnuPicPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPicPrint.Click
         If Show_ScaleWindow() Then
-            Dim Preview As New PrintPreviewDialog
-            Preview.Document = PrintDocument1
-            Preview.ShowDialog()
+            PrintDocument1.Print()
         End If
     End Sub
 
     Private Function Show_ScaleWindow() As Boolean
         Dim ScaleWindow As New frmPrintScale
 
-        ' Margins are applied to PrintDocument1 before each scale dialog, so the preview uses the
+        ' Margins are applied to PrintDocument1 before each scale dialog, so the page uses the
         ' values taken from the Printer property.
         With _PrinterMargins
             _Printer.SetMarginBounds(PrintDocument1, .Left, .Right, .Top, .Bottom)

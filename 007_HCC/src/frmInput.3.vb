@@ -922,4 +922,14 @@ Partial Public Class frmInput
 
     End Sub
 
+    ''' <summary>
+    ''' The explorer renames the selected position through its Text; the data reports that as
+    ''' "(type).TextChanged", and Apply pos. then stores the position under its new name.
+    ''' </summary>
+    Private Sub _DataList_PropertyChanged(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs) Handles _DataList.PropertyChanged
+        If e.PropertyName.EndsWith(".TextChanged") AndAlso TypeOf _DataList.SelectedElement Is SellaVia.Data.StructurePosition Then
+            TextPosition.Text = _DataList.SelectedElement.Text
+        End If
+    End Sub
+
 End Class

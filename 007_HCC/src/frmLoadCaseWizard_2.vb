@@ -175,13 +175,14 @@ Public Class frmLoadCaseWizard_2
         Return (True)
     End Function
     ''' <summary>
-    ''' Fills _Loads with one combined LoadCase per formula in TSF. _Loads.Item(i) assumes _Loads
-    ''' was empty before the first loop. Any parser error is caught and gives False, with _Loads
-    ''' possibly part filled.
+    ''' Fills _Loads with one combined LoadCase per formula in TSF. _Loads is emptied first, so
+    ''' the rows of an earlier failed OK do not stay. Any parser error is caught and gives False,
+    ''' with _Loads possibly part filled.
     ''' </summary>
     Private Function CreateLoads() As Boolean
         Try
             Dim LC As LoadCase
+            _Loads.Clear()
             For i As Integer = 0 To _Wizard.TSF.Count - 1
                 LC = New LoadCase
                 _Loads.Add(LC)

@@ -227,9 +227,10 @@ Partial Class frmMain
         '
         Me.RestorationTimer.Interval = 300000
         '
-        'frmMain
+        'frmMain: the right pane (pnlRight) fits frmResult, laid out for 656 pixels at the
+        'designer's font and 840 here
         '
-        Me.ClientSize = New System.Drawing.Size(1200, 800)
+        Me.ClientSize = New System.Drawing.Size(1436, 800)
         Me.Controls.Add(Me.pnlRight)
         Me.Controls.Add(Me.Splitter2)
         Me.Controls.Add(Me.pnlInput)

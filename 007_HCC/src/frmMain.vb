@@ -36,7 +36,6 @@ Public Class frmMain
     Private _RestorationFile As String = String.Empty
     Private _msgSave As String = "Änderungen speichern?"
     Private _msgRestoration As String = "Es gibt eine Wiederherstellungskopie vom {0}. Laden?"
-    Private _msgLoadError As String = "Die Datei konnte nicht geladen werden."
     Private _msgNoPrinter As String = "Kein Drucker verfügbar."
 #End Region
 
@@ -136,7 +135,6 @@ Public Class frmMain
             Next
             _msgSave = .GetString("msgSave", _msgSave)
             _msgRestoration = .GetString("msgRestoration", _msgRestoration)
-            _msgLoadError = .GetString("msgLoadError", _msgLoadError)
             _msgNoPrinter = .GetString("msgNoPrinter", _msgNoPrinter)
             .Clear()
         End With
@@ -229,7 +227,9 @@ Public Class frmMain
     End Function
 
     Private Sub NewProject()
+        ' Clear keeps the file name, which Load sets before it clears; a new project has none.
         _Data.Clear()
+        _Data.FileName = String.Empty
         _Data.Project.Adr(0) = Setting.GetValue("Options", "User_1", "")
         _Data.Project.Adr(1) = Setting.GetValue("Options", "User_2", "")
         _Data.Changed = False
@@ -242,12 +242,14 @@ Public Class frmMain
         SetCaption()
     End Sub
 
+    ''' <summary>StructureData tells why a file can't be read; the window then holds a new project.</summary>
     Friend Sub OpenProject(ByVal fileName As String)
         _Data.Load(fileName)
         If _Data.ErrorId = 100 Then
-            MessageBox.Show(_msgLoadError, [Global].ProductName(), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            NewProject()
+        Else
+            SetTemplate()
         End If
-        SetTemplate()
     End Sub
 
     Friend Function SaveProject(ByVal saveAs As Boolean, Optional ByVal fileName As String = "") As Boolean

@@ -80,6 +80,8 @@ Public Class frmViewShoes
             TreeView1.ContextMenu = ContextMenu_TreeView
         End If
 
+        ' Bound here as well: Mono does not raise Activated for every shown window.
+        DataGrid1.DataSource = ShoesGeoData.Obj.Dv
         RefreshTreeView()
     End Sub
 
@@ -359,14 +361,9 @@ Public Class frmViewShoes
     End Sub
 
     Private Sub mnuPicPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPicPrint.Click
-        Dim PrintPreviewDlg As PrintPreviewDialog
-
-        ' The preview is shown only when the scale dialog returns OK.
+        ' The page is printed only when the scale dialog returns OK.
         If Show_ScaleWindow() Then
-            PrintPreviewDlg = New PrintPreviewDialog()
-            PrintPreviewDlg.Document = PrintDocument1
-
-            PrintPreviewDlg.ShowDialog()
+            PrintDocument1.Print()
         End If
     End Sub
 
