@@ -125,10 +125,10 @@ namespace HCCLib {
             // Angle between bars; Count 4 gives 90 degrees. Count 0 makes this infinite and the
             // loop draws nothing.
             float PointAngle = (float)(360d / _Count);
-            // Bar rectangle placed right of centre, its outer edge Cover short of Width/2 and
-            // centred on the x axis. It uses Width, not the circle size, so on a wide control bars
-            // fall outside the circle.
-            ElRect = new RectangleF(this.Width / 2f - _Cover - _ReinSize, (0 - _ReinSize) / 2f, _ReinSize - 1, _ReinSize - 1);
+            // Bar rectangle placed right of centre, its outer edge Cover short of Size/2 and
+            // centred on the x axis. It uses the circle size, so bars stay on a ring inside
+            // the circle.
+            ElRect = new RectangleF(Size / 2f - _Cover - _ReinSize, (0 - _ReinSize) / 2f, _ReinSize - 1, _ReinSize - 1);
             // Negative angles turn counter-clockwise on screen, so StartAngle and the spacing run
             // counter-clockwise from the right.
             g.RotateTransform(0 - _StartAngle);
