@@ -66,6 +66,8 @@ namespace SellaVia.Windows
 				// The image index is the value's position in Items. Items and images must
 				// therefore line up one to one.
 				int index = this.Items.IndexOf(this.GetValue(rowIndex));
+				if (index < 0 || index >= imgs.Images.Count)
+					return;
 
 				Image img = imgs.Images[index];
 				Point pt = new Point(
