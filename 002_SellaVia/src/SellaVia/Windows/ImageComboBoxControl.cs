@@ -98,8 +98,8 @@ namespace SellaVia.Windows
 
 		public object EditingControlFormattedValue
 		{
-			// Returns the item text. This will fail while nothing is selected.
-			get {return this.SelectedItem.ToString();}
+			// Returns the item text, or an empty string while nothing is selected.
+			get {return this.SelectedItem == null ? String.Empty : this.SelectedItem.ToString();}
 			set {this.SelectedItem = value;}
 		}
 
