@@ -26,7 +26,7 @@ namespace UtilCSharp
 				DataTable dt=null;
 
 				// データソースがデータセットの場合
-				if(dg.DataSource.GetType() == typeof(DataSet))
+				if(dg.DataSource is DataSet)
 				{
 					DataSet ds = (DataSet)dg.DataSource;
 					if(ds.Tables.Contains(tableName))
@@ -35,7 +35,7 @@ namespace UtilCSharp
 					}
 				}
 				//データソースがデータテーブルの場合
-				else if(dg.DataSource.GetType() == typeof(System.Data.DataTable))
+				else if(dg.DataSource is System.Data.DataTable)
 				{
 					dt=(DataTable)dg.DataSource;
 					if(dt.TableName != tableName)
@@ -58,7 +58,7 @@ namespace UtilCSharp
 			if (dg.DataSource != null)
 			{
 				// データソースがDataSetの場合
-				if(dg.DataSource.GetType().BaseType == typeof(DataSet))
+				if(dg.DataSource is DataSet)
 				{
 					DataSet ds = (DataSet)dg.DataSource;
 					if(ds.Tables.Count > 0)
@@ -73,7 +73,7 @@ namespace UtilCSharp
 						if(str != string.Empty) Clipboard.SetDataObject(str, true);
 					}
 				}
-				else if(dg.DataSource.GetType().BaseType == typeof(DataTable))
+				else if(dg.DataSource is DataTable)
 				{
 					//データソースがデータテーブルの場合
 					DataTable table = (DataTable)dg.DataSource;
