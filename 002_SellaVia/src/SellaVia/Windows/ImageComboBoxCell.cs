@@ -84,7 +84,7 @@ namespace SellaVia.Windows
 		}
 
 
-		private ImageComboBoxColumn OwningTextAndImageColumn
+		private ImageComboBoxColumn OwningImageComboBoxColumn
 		{
 			get { return this.OwningColumn as ImageComboBoxColumn; }
 		}

@@ -68,9 +68,7 @@ namespace SellaVia.Windows
 		/// </summary>
 		public override object Clone()
 		{
-			ImageComboBoxColumn columnClone = base.Clone() as ImageComboBoxColumn;
-			
-			return columnClone;
+			return base.Clone() as ImageComboBoxColumn;
 		}
 	}
 }
