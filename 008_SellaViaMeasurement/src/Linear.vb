@@ -29,55 +29,55 @@ Public Class Linear
     Public Shared Shadows Function Parse(ByVal text As String) As Linear
         If (text.Contains("'")) Then
             Try
-                ' origText tracks what has not been consumed yet.
-                Dim origText As String = text
+                ' unparsedText tracks what has not been consumed yet.
+                Dim unparsedText As String = text
                 ' The four alternatives are decimal feet, fractional feet, decimal inches and
                 ' fractional inches. A feet alternative fails on 5'' because the next character is
                 ' an apostrophe, so the inch alternative matches instead.
                 Dim measureRegex As New System.Text.RegularExpressions.Regex("(\d+[,|\.]?\d*'(?!'))|(\d*\s*\(*\d+\/\d+\)*'(?!'))|(\d+[,|\.]?\d*'')|(\d*\s*\(*\d+\/\d+\)*'')")
-                Dim feets = 0.0
-                For Each inchMatch As Match In measureRegex.Matches(text)
-                    Dim inchText As String = inchMatch.Value
+                Dim totalCm = 0.0
+                For Each partMatch As Match In measureRegex.Matches(text)
+                    Dim partText As String = partMatch.Value
                     ' All parts are summed in centimetres. An inch is 2.54 cm and a foot is 12 ×
                     ' 2.54 = 30.48 cm.
                     Dim factor As Double = 2.54
-                    If (Not inchText.Contains("''")) Then factor = 12 * 2.54
+                    If (Not partText.Contains("''")) Then factor = 12 * 2.54
                     ' Fractions
                     Dim fracpattern As String = "\(*\d+\/\d+\)*"
-                    Dim inchValue As Double = 0.0
-                    Dim match1 As Match = Regex.Match(inchText, fracpattern)
+                    Dim partValue As Double = 0.0
+                    Dim match1 As Match = Regex.Match(partText, fracpattern)
                     If (match1.Success) Then
-                        origText = origText.ReplaceFirst(match1.Value, "")
+                        unparsedText = unparsedText.ReplaceFirst(match1.Value, "")
                         ' Removing the fraction keeps the decimal pattern from reading its
                         ' numerator as a whole number.
-                        inchText = inchText.ReplaceFirst(match1.Value, "")
+                        partText = partText.ReplaceFirst(match1.Value, "")
                         Dim part1 As String = match1.Value.Replace("(", "").Replace(")", "").Trim()
                         Dim values = part1.Split("/"c)
                         ' For example, 1 1/2'' gives 0.5 from the fraction and 1 from the whole
                         ' part, so 1.5 in becomes 3.81 cm. A zero denominator gives Infinity.
-                        If values.Length = 2 Then inchValue = CDbl(values(0)) / CDbl(values(1))
+                        If values.Length = 2 Then partValue = CDbl(values(0)) / CDbl(values(1))
                     End If
                     ' Decimals
                     Dim decpattern As String = "\d+[,|\.]?\d*"
-                    Dim match2 As Match = Regex.Match(inchText, decpattern)
+                    Dim match2 As Match = Regex.Match(partText, decpattern)
                     If (match2.Success) Then
-                        ' Consumed text is removed from origText so that only unparsed characters
+                        ' Consumed text is removed from unparsedText so that only unparsed characters
                         ' remain.
-                        origText = origText.ReplaceFirst(match2.Value, "")
+                        unparsedText = unparsedText.ReplaceFirst(match2.Value, "")
                         ' CDbl reads the number with the current culture, so whether ',' or '.' is
                         ' taken as the decimal separator depends on it.
-                        inchValue += CDbl(match2.Value)
+                        partValue += CDbl(match2.Value)
                     End If
                     ' Build together
-                    inchValue *= factor : feets += inchValue
+                    partValue *= factor : totalCm += partValue
                 Next
                 ' Only apostrophes and spaces may be left over. Any other remaining character
                 ' means part of the text was not understood.
-                origText = origText.Replace("'", "").Replace(" ", "")
-                If origText.Length = 0 Then
+                unparsedText = unparsedText.Replace("'", "").Replace(" ", "")
+                If unparsedText.Length = 0 Then
                     Dim result As New Linear()
                     ' The sum was built in centimetres, so it is assigned through cm.
-                    result(cm) = feets
+                    result(cm) = totalCm
 
                     Return result
                 Else
