@@ -264,7 +264,7 @@ Public Class StructureComponent
     ''' </summary>
     Public Overloads Function AddPosition(ByVal t As Type) As StructurePosition
         If GetType(StructurePosition).IsAssignableFrom(t) Then
-            Dim newPos As StructurePosition = CObj(Activator.CreateInstance(t))
+            Dim newPos As StructurePosition = Activator.CreateInstance(t)
             newPos.Parent = Me
             newPos.Text = StructurePosition.DefaulText
             m_StructureList.Add(newPos)
@@ -294,7 +294,7 @@ Public Class StructureComponent
     ''' </summary>
     Public Overloads Function AddComponent(ByVal t As Type) As StructureComponent
         If GetType(StructureComponent).IsAssignableFrom(t) Then
-            Dim newComp As StructureComponent = CObj(Activator.CreateInstance(t))
+            Dim newComp As StructureComponent = Activator.CreateInstance(t)
             newComp.Parent = Me
             newComp.PositionType = PositionType
             newComp.Text = DefaulText
@@ -371,8 +371,7 @@ Public Class StructureComponent
         Dim culture = New CultureInfo("")
         Dim tasks As New List(Of Task)
 
-        Dim nodesCount As Integer = xmlNode.ChildNodes.Count - 1
-        For nodeCounter As Integer = 0 To nodesCount
+        For nodeCounter As Integer = 0 To xmlNode.ChildNodes.Count - 1
             Select Case xmlNode.ChildNodes(nodeCounter).Name
                 Case ComponentTag
                     Dim comp = AddComponent()

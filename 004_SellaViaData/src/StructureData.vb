@@ -291,7 +291,7 @@ Public MustInherit Class StructureData
     ''' </summary>
     Sub New(ByVal ass As Reflection.Assembly, ByVal myNameSpace As String)
         MyClass.New()
-        Dim RootType As Type = Nothing
+        Dim positionType As Type = Nothing
 
         For Each classType As Type In ass.GetTypes()
             If (myNameSpace = Nothing OrElse classType.FullName.StartsWith(myNameSpace)) _
@@ -306,7 +306,7 @@ Public MustInherit Class StructureData
 
             If (myNameSpace = Nothing OrElse classType.FullName.StartsWith(myNameSpace)) _
                 And GetType(StructurePosition).IsAssignableFrom(classType) Then
-                RootType = classType
+                positionType = classType
             End If
 
 
@@ -321,7 +321,7 @@ Public MustInherit Class StructureData
         End If
 
         ' Set unconditionally, so it happens even when the default StructureComponent is used.
-        _RootComponent.PositionType = RootType
+        _RootComponent.PositionType = positionType
 
         _CurrentComponent = _RootComponent
 
@@ -712,7 +712,7 @@ Public MustInherit Class StructureData
     Public Function GetDataXML(ByVal data As IDataXMLValues) As String
         Dim sb As New System.Text.StringBuilder
         Try
-            Dim temp As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
+            Dim oldCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
             ' The invariant culture, so numbers are written culture-independently.
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("")
             sb.Append("<?xml version='1.0' encoding='ISO-8859-1'?><DOCUMENT >")
@@ -745,7 +745,7 @@ Public MustInherit Class StructureData
             End If
 
             sb.Append("</DOCUMENT>")
-            System.Threading.Thread.CurrentThread.CurrentCulture = temp
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCulture
             Return sb.ToString.Replace("'", Convert.ToChar(34).ToString)
         Catch
         End Try
@@ -879,7 +879,6 @@ Public MustInherit Class StructureData
 
 
     Public Function ReplaceElement(ByVal oldElement As StructureElement, ByVal newElement As StructureElement, Optional ByVal InsertAsAClone As Boolean = True) As StructureElement
-        Dim s As StructureCollection = oldElement.Parent.List
         ' The index is taken before removal so the new element takes the old one's place.
         Dim index = oldElement.Parent.List.IndexOf(oldElement)
         If InsertAsAClone Then newElement = newElement.Clone

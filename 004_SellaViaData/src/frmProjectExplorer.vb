@@ -355,16 +355,16 @@ Public Class frmProjectExplorer
         For i As Integer = 0 To StatusIconImageList.Images.Count - 1
             For z As Integer = 5 To 6
                 With TreeViewProject.ImageList
-                    Dim I2 As Image = .Images(z)
-                    Dim g As Graphics = Graphics.FromImage(I2)
-                    Dim nI As Image = StatusIconImageList.Images(i)
-                    Dim A As New System.Drawing.Imaging.ImageAttributes
+                    Dim positionImage As Image = .Images(z)
+                    Dim g As Graphics = Graphics.FromImage(positionImage)
+                    Dim statusIcon As Image = StatusIconImageList.Images(i)
+                    Dim keyAttributes As New System.Drawing.Imaging.ImageAttributes
                     ' The colour of the icon's top-left pixel is keyed out, so only the icon shape
                     ' is drawn onto the position image.
-                    A.SetColorKey(BackgroundImageColor(nI), BackgroundImageColor(nI))
-                    Dim r As New Rectangle(0, 0, I2.Width, I2.Height)
-                    g.DrawImage(nI, r, 0, 0, I2.Width, I2.Height, GraphicsUnit.Pixel, A)
-                    .Images.Add(I2)
+                    keyAttributes.SetColorKey(BackgroundImageColor(statusIcon), BackgroundImageColor(statusIcon))
+                    Dim r As New Rectangle(0, 0, positionImage.Width, positionImage.Height)
+                    g.DrawImage(statusIcon, r, 0, 0, positionImage.Width, positionImage.Height, GraphicsUnit.Pixel, keyAttributes)
+                    .Images.Add(positionImage)
                 End With
             Next
         Next
@@ -468,7 +468,7 @@ Public Class frmProjectExplorer
                     TreeViewProject.SelectedNode = TreeViewProject.Nodes(0)
                 Else
                     ' If the element has no node, the line below falls back to the top node.
-                    TreeViewProject.SelectedNode = CType(GetDataTreeNode(TreeViewProject.Nodes(0), CType(_Data.SelectedElement, StructureElement)), TreeNode)
+                    TreeViewProject.SelectedNode = GetDataTreeNode(TreeViewProject.Nodes(0), CType(_Data.SelectedElement, StructureElement))
                 End If
                 If TreeViewProject.SelectedNode Is Nothing Then TreeViewProject.SelectedNode = TreeViewProject.Nodes(0)
             Else
@@ -489,8 +489,8 @@ Public Class frmProjectExplorer
             Index = ParentNode.Nodes.Add(New DataTreeNode(NewElement.Text, 3, 4))
             NewNode = CType(ParentNode.Nodes(Index), DataTreeNode)
             NewNode.NodeDataElement = NewElement
-            Dim DEC As StructureComponent = CType(NewElement, StructureComponent)
-            For Each W As StructureElement In DEC.List
+            Dim newComponent As StructureComponent = CType(NewElement, StructureComponent)
+            For Each W As StructureElement In newComponent.List
                 AddDataTreeNode(NewNode, W)
             Next
         ElseIf TypeOf NewElement Is StructurePosition Then
@@ -524,8 +524,8 @@ Public Class frmProjectExplorer
             NewNode = New DataTreeNode(NewElement.Text, 3, 4)
             ParentNode.Nodes.Insert(AtNode.Index, NewNode)
             NewNode.NodeDataElement = NewElement
-            Dim DEC As StructureComponent = CType(NewElement, StructureComponent)
-            For Each W As StructureElement In DEC.List
+            Dim newComponent As StructureComponent = CType(NewElement, StructureComponent)
+            For Each W As StructureElement In newComponent.List
                 AddDataTreeNode(NewNode, W)
             Next
         ElseIf TypeOf NewElement Is StructurePosition Then
@@ -632,50 +632,50 @@ Public Class frmProjectExplorer
     Private Sub TreeView_List_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeViewProject.DragDrop
         Try
             If e.Data.GetDataPresent(GetType(DataTreeNode)) Then
-                Dim ParentNode, DragNode As DataTreeNode
+                Dim TargetNode, DragNode As DataTreeNode
                 Dim DropPoint As Point = TreeViewProject.PointToClient(New Point(e.X, e.Y))
-                ParentNode = CType(TreeViewProject.GetNodeAt(DropPoint), DataTreeNode)
+                TargetNode = CType(TreeViewProject.GetNodeAt(DropPoint), DataTreeNode)
                 DragNode = CType(e.Data.GetData(GetType(DataTreeNode)), DataTreeNode)
                 ' The drop target must hold a StructureElement and differ from the dragged node,
                 ' so the folder, project and positions nodes reject drops.
-                If Not ParentNode Is Nothing AndAlso (Not ParentNode.Equals(DragNode) And TypeOf ParentNode.NodeDataElement Is StructureElement) Then
+                If Not TargetNode Is Nothing AndAlso (Not TargetNode.Equals(DragNode) And TypeOf TargetNode.NodeDataElement Is StructureElement) Then
                     If TypeOf DragNode.NodeDataElement Is StructureComponent Then
                         ' A component may not be dropped onto one of its own descendants, which
                         ' would cut its subtree off the tree.
-                        If IsParentItSelf(ParentNode, DragNode) Then Exit Sub
+                        If IsParentItSelf(TargetNode, DragNode) Then Exit Sub
                     End If
                     ' KeyState 8 means Ctrl alone. With Ctrl held, the element is inserted before
                     ' a component instead of into it. Ctrl with Shift gives 12 and does not count.
-                    If TypeOf ParentNode.NodeDataElement Is StructurePosition Or e.KeyState = 8 Then 'CTRL pressed? 8 = Ctrl-Key
+                    If TypeOf TargetNode.NodeDataElement Is StructurePosition Or e.KeyState = 8 Then 'CTRL pressed? 8 = Ctrl-Key
                         'Fall 1: Einfügen vor einer Position
-                        Dim TargetComponent As StructureComponent = CType(ParentNode.NodeDataElement, StructureElement).Parent
-                        Dim DragPosition As StructureElement = CType(DragNode.NodeDataElement, StructureElement)
+                        Dim TargetComponent As StructureComponent = CType(TargetNode.NodeDataElement, StructureElement).Parent
+                        Dim DragElement As StructureElement = CType(DragNode.NodeDataElement, StructureElement)
                         Dim DragComponent As StructureComponent = CType(DragNode.NodeDataElement, StructureElement).Parent
                         ' The element leaves its old component before it is inserted into the
                         ' target, so it never sits in two lists.
                         DragComponent.List.Remove(DragNode.NodeDataElement)
-                        TargetComponent.Insert(TargetComponent.List.IndexOf(ParentNode.NodeDataElement), DragPosition)
+                        TargetComponent.Insert(TargetComponent.List.IndexOf(TargetNode.NodeDataElement), DragElement)
                         'Gui-Knoten tauschen, Löschen
                         Dim IstNode As DataTreeNode = DragNode
-                        IstNode.NodeDataElement = DragPosition
+                        IstNode.NodeDataElement = DragElement
                         DragNode.Remove()
-                        ParentNode.Parent.Nodes.Insert(ParentNode.Index, IstNode)
+                        TargetNode.Parent.Nodes.Insert(TargetNode.Index, IstNode)
                         ' Keeps the label in step with the element text.
                         If Not IstNode.Text.Equals(IstNode.NodeDataElement.Text) Then IstNode.Text = IstNode.NodeDataElement.Text
-                    ElseIf TypeOf ParentNode.NodeDataElement Is StructureComponent Then
+                    ElseIf TypeOf TargetNode.NodeDataElement Is StructureComponent Then
                         'Fall 2: Einfügen in eine Komponente
-                        Dim TargetComponent As StructureComponent = CType(ParentNode.NodeDataElement, StructureComponent)
-                        Dim DragPosition As StructureElement = CType(DragNode.NodeDataElement, StructureElement)
+                        Dim TargetComponent As StructureComponent = CType(TargetNode.NodeDataElement, StructureComponent)
+                        Dim DragElement As StructureElement = CType(DragNode.NodeDataElement, StructureElement)
                         Dim DragComponent As StructureComponent = CType(DragNode.NodeDataElement, StructureElement).Parent
                         DragComponent.List.Remove(DragNode.NodeDataElement)
                         ' Add appends, so the node is appended at the end too, keeping tree order
                         ' and list order equal.
-                        TargetComponent.Add(DragPosition)
+                        TargetComponent.Add(DragElement)
                         'Gui-Knoten tauschen, Löschen
                         Dim IstNode As DataTreeNode = DragNode
-                        IstNode.NodeDataElement = DragPosition
+                        IstNode.NodeDataElement = DragElement
                         DragNode.Remove()
-                        ParentNode.Nodes.Add(IstNode)
+                        TargetNode.Nodes.Add(IstNode)
                         If Not IstNode.Text.Equals(IstNode.NodeDataElement.Text) Then IstNode.Text = IstNode.NodeDataElement.Text
                     End If
                 End If
@@ -705,18 +705,18 @@ Public Class frmProjectExplorer
     End Sub
 
     Private Sub Data_AddNewElement(ByVal sender As Object, ByVal e As AddNewStructureElementEventArgs)
-        Dim nMn As DataTreeNode = Nothing
+        Dim newNode As DataTreeNode = Nothing
         ' Elements of the root component go under the positions node. An element whose parent
         ' component has no node is not shown.
         If e.Element.Parent Is _Data.RootComponent Then
-            nMn = AddDataTreeNode(_NodePos, e.Element)
+            newNode = AddDataTreeNode(_NodePos, e.Element)
         Else
-            Dim MN As DataTreeNode = GetDataTreeNode(TreeViewProject.Nodes(0), e.Element.Parent)
-            If MN IsNot Nothing Then nMn = AddDataTreeNode(MN, e.Element)
+            Dim parentNode As DataTreeNode = GetDataTreeNode(TreeViewProject.Nodes(0), e.Element.Parent)
+            If parentNode IsNot Nothing Then newNode = AddDataTreeNode(parentNode, e.Element)
         End If
         ' During a paste _IsCopyFromClipBoard is True and the selection stays where it was.
         ' Otherwise the new node becomes the selection.
-        If (nMn IsNot Nothing) And Not _IsCopyFromClipBoard Then
+        If (newNode IsNot Nothing) And Not _IsCopyFromClipBoard Then
             ' The selection handlers are detached so that setting SelectedNode below does not run
             ' AfterSelect. The data selection is then set directly, with AllowingSendEvents off.
             ' Every RemoveHandler here must be matched by the AddHandler below, or a handler would
@@ -726,7 +726,7 @@ Public Class frmProjectExplorer
             If _Data.SelectedElement IsNot Nothing Then
                 RemoveHandler _Data.SelectedElement.TextEvent.TextChanged, AddressOf DataElement_TextChanged
             End If
-            TreeViewProject.SelectedNode = CType(nMn, TreeNode)
+            TreeViewProject.SelectedNode = newNode
             _Data.AllowingSendEvents = False
             _Data.SelectedElement = CType(TreeViewProject.SelectedNode, DataTreeNode).NodeDataElement
             _BeforeSelectNode = CType(TreeViewProject.SelectedNode, DataTreeNode)
@@ -741,12 +741,12 @@ Public Class frmProjectExplorer
     Private Sub Data_ElementReplaced(ByVal sender As Object, ByVal e As ElementReplacedEventArgs)
         ' Only nodes below the positions node are searched. Text and component images are left as
         ' they are.
-        Dim MN As DataTreeNode = GetDataTreeNode(_NodePos, e.OldElement)
-        If MN IsNot Nothing Then
-            MN.NodeDataElement = e.NewElement
+        Dim replacedNode As DataTreeNode = GetDataTreeNode(_NodePos, e.OldElement)
+        If replacedNode IsNot Nothing Then
+            replacedNode.NodeDataElement = e.NewElement
             If TypeOf e.NewElement Is StructurePosition And _ShowStatusInIcon Then
-                MN.ImageIndex = 5 + 2 * (CType(e.NewElement, StructurePosition).Status + 1)
-                MN.SelectedImageIndex = MN.ImageIndex + 1
+                replacedNode.ImageIndex = 5 + 2 * (CType(e.NewElement, StructurePosition).Status + 1)
+                replacedNode.SelectedImageIndex = replacedNode.ImageIndex + 1
             End If
         End If
     End Sub
@@ -822,7 +822,7 @@ Public Class frmProjectExplorer
             Try
                 ' Only elements below the positions node are searched, not the node itself.
                 For Each tn As TreeNode In _NodePos.Nodes
-                    SourceNode(tn, cbSearch.Text)
+                    SearchNode(tn, cbSearch.Text)
                 Next
                 ' A pattern joins the history at the top only once, and only if the search did not
                 ' throw.
@@ -834,7 +834,7 @@ Public Class frmProjectExplorer
         End If
     End Sub
 
-    Private Sub SourceNode(ByVal node As TreeNode, ByVal pattern As String)
+    Private Sub SearchNode(ByVal node As TreeNode, ByVal pattern As String)
         ' ToString gives the node text. The match is case-insensitive and may fall anywhere, so
         ' "pos" matches "Pos 12".
         Dim mat As Match = Regex.Match(node.ToString, pattern, RegexOptions.IgnoreCase)
@@ -843,7 +843,7 @@ Public Class frmProjectExplorer
             listboxSearch.Items.Add(node)
         End If
         For Each tn As TreeNode In node.Nodes
-            SourceNode(tn, pattern)
+            SearchNode(tn, pattern)
         Next
 
     End Sub

@@ -47,8 +47,7 @@ Public Class DescriptionAttribute
 	Public Shared Function GetDescription(ByVal o As Object) As String
 		Dim attrs As Object() = o.GetType.GetCustomAttributes(GetType(DescriptionAttribute), False)
 		If Not attrs Is Nothing AndAlso attrs.Length > 0 Then
-			Dim a As DescriptionAttribute = CType(attrs(0), DescriptionAttribute)
-			Return a.Text
+			Return CType(attrs(0), DescriptionAttribute).Text
 		End If
 		' Unlike the enum overload, there is no fallback to the type name.
 		Return Nothing

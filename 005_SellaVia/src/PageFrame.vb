@@ -198,7 +198,7 @@ Public Class PageFrame
             ' Rounds Row / _RowsPage up. Example with 50 rows per page: row 50 is page 1, row 51
             ' is page 2, and row 0 is page 0. A _RowsPage of 0 (no Init yet) makes the integer
             ' division throw.
-            Dim n As Int32 = CInt(Row \ _RowsPage)
+            Dim n As Int32 = Row \ _RowsPage
             If (Row / _RowsPage - n) > 0 Then
                 n += 1
             End If
@@ -931,7 +931,7 @@ Public Class PageFrame
         imageAttributes.SetColorMatrix(_ColorMatrix)
         PageGraphics.DrawImage(g, _LogoBitmap, rcDest, _
                     0, 0, _
-                    CInt(_LogoBitmap.Width), CInt(_LogoBitmap.Height), _
+                    _LogoBitmap.Width, _LogoBitmap.Height, _
                     GraphicsUnit.Pixel, imageAttributes)
 
         g.DrawRectangle(pen, _Printer.MarginBounds)
@@ -986,7 +986,7 @@ Public Class PageFrame
 
 
         ' Line pitch for all header and footer texts is one line of the 8 pt font.
-        Dim fontSize As SizeF = PageGraphics.MeasureString(g, "ABC", textFont)
+        Dim lineSize As SizeF = PageGraphics.MeasureString(g, "ABC", textFont)
 
         ' " Project", start with "BV"
         field.X = rcm.Left + _Logo_Width + 1
@@ -999,13 +999,13 @@ Public Class PageFrame
         g.SetClip(field)
         PageGraphics.DrawString(g, Project_Heading, textFont, Brushes.Black, field.X, field.Y)
         If Not _Project Is Nothing Then
-            PageGraphics.DrawString(g, _Project(0), textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
-            PageGraphics.DrawString(g, _Project(1), textFont, Brushes.Black, field.X, field.Y + 2 * fontSize.Height)
-            PageGraphics.DrawString(g, _Project(2), textFont, Brushes.Black, field.X, field.Y + 3 * fontSize.Height)
+            PageGraphics.DrawString(g, _Project(0), textFont, Brushes.Black, field.X, field.Y + lineSize.Height)
+            PageGraphics.DrawString(g, _Project(1), textFont, Brushes.Black, field.X, field.Y + 2 * lineSize.Height)
+            PageGraphics.DrawString(g, _Project(2), textFont, Brushes.Black, field.X, field.Y + 3 * lineSize.Height)
         End If
 
         ' Additional info goes on the fifth line even when there is no project.
-        PageGraphics.DrawString(g, _addInfo, textFont, Brushes.Black, field.X, field.Y + 4 * fontSize.Height)
+        PageGraphics.DrawString(g, _addInfo, textFont, Brushes.Black, field.X, field.Y + 4 * lineSize.Height)
 
         ' " ProNr", start with "POS"
         field.X = field.X + _BV_Width
@@ -1015,7 +1015,7 @@ Public Class PageFrame
         g.SetClip(field)
         PageGraphics.DrawString(g, ProNr_Heading, textFont, Brushes.Black, field.X, field.Y)
         If Not _Project Is Nothing Then
-            PageGraphics.DrawString(g, _Project.PrNr, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+            PageGraphics.DrawString(g, _Project.PrNr, textFont, Brushes.Black, field.X, field.Y + lineSize.Height)
         End If
 
         ' " Side"
@@ -1024,7 +1024,7 @@ Public Class PageFrame
 
         g.SetClip(field)
         PageGraphics.DrawString(g, Side_Heading, textFont, Brushes.Black, field.X, field.Y)
-        PageGraphics.DrawString(g, Side, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+        PageGraphics.DrawString(g, Side, textFont, Brushes.Black, field.X, field.Y + lineSize.Height)
 
         ' " Position", start with "BV"
         field.X = field.X - (_Pos_Width / 2)
@@ -1034,7 +1034,7 @@ Public Class PageFrame
 
         g.SetClip(field)
         PageGraphics.DrawString(g, Pos_Heading, textFont, Brushes.Black, field.X, field.Y)
-        PageGraphics.DrawString(g, Position, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+        PageGraphics.DrawString(g, Position, textFont, Brushes.Black, field.X, field.Y + lineSize.Height)
 
         field.X = rcm.Left + 1
         field.Y = rcm.Top + rcm.Height - _Footer_Height + 1
@@ -1045,7 +1045,7 @@ Public Class PageFrame
         g.SetClip(field)
         If Not _Project Is Nothing Then
             PageGraphics.DrawString(g, _Project.Adr(0), textFont, Brushes.Black, field.X, field.Y)
-            PageGraphics.DrawString(g, _Project.Adr(1), textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+            PageGraphics.DrawString(g, _Project.Adr(1), textFont, Brushes.Black, field.X, field.Y + lineSize.Height)
         End If
 
         ' " Date"
@@ -1054,7 +1054,7 @@ Public Class PageFrame
 
         g.SetClip(field)
         PageGraphics.DrawString(g, Text, textFont, Brushes.Black, field.X, field.Y)
-        PageGraphics.DrawString(g, sDate, textFont, Brushes.Black, field.X, field.Y + fontSize.Height)
+        PageGraphics.DrawString(g, sDate, textFont, Brushes.Black, field.X, field.Y + lineSize.Height)
 
         g.Restore(oldState)
         oldState = g.Save()
@@ -1149,18 +1149,18 @@ Public Class PageFrame
                 ' Tab values are parsed with the neutral culture, so '.' is always the decimal
                 ' separator. An empty value as in "</tab[]/>" or a malformed one such as "1.2.3"
                 ' throws FormatException.
-                Dim cue As Double
+                Dim tabPosition As Double
 
                 ' Extract Tab values from string like 12.3 
                 zahl = match.Groups(1).Value
                 ' is this a true number convertible ?
-                cue = Convert.ToDouble(zahl, _neutralCultur)
+                tabPosition = Convert.ToDouble(zahl, _neutralCultur)
                 ' Tabulator Value + string width of chunk 
                 i = i + 1
                 ' Each tab value is an absolute position in the units of g. The width is the
                 ' largest tab position plus the width of the chunk after that tag. Example: in
                 ' "Name</tab[40]/>Value", with "Value" 10 mm wide, the width is 50.
-                theMax = Max(theMax, cue + PageGraphics.MeasureString(g, teile(i), font, _ptf, _strfmt).Width)
+                theMax = Max(theMax, tabPosition + PageGraphics.MeasureString(g, teile(i), font, _ptf, _strfmt).Width)
             Next
             ' Without any tab tag the plain tag-free width is kept.
             If i > 0 Then
