@@ -215,7 +215,7 @@ Public Class NumComboBox
                     e.Handled = True
 
                 Else
-                    If e.KeyChar <> CChar(Me._NumberDecimalSeparator) Then
+                    If e.KeyChar <> Me._NumberDecimalSeparator Then
                         ' Nur einmal ein Komma
                         e.Handled = True
                         If Me.Text.IndexOf(Me._NumberDecimalSeparator) >= 0 And Me.Text.IndexOf(Me._NumberDecimalSeparator) < Me.Text.Length Then

@@ -24,9 +24,8 @@ Public Class NumEditNL
             ' 0.
             Dim ret As [Decimal] = 0
             Dim b As Boolean = [Decimal].TryParse(Text, ret)
-            Dim val As Double = ret
             If b Then
-                Return val
+                Return ret
             Else
                 Return 0
             End If
@@ -37,7 +36,7 @@ Public Class NumEditNL
         End Set
     End Property
 
-    Private Sub NumEdit2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub NumEditNL_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         If Char.IsControl(e.KeyChar) Then
             Return
         ElseIf (e.KeyChar = " " AndAlso Not ValueType = EditType.text) And Not ValueType = EditType.varia Then
@@ -73,7 +72,7 @@ Public Class NumEditNL
         Return CType(Convert.ChangeType(Text, GetType(T)), T)
     End Function
 
-    Private Sub NumEdit_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub NumEditNL_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Up
                 SendKeys.Send("+{TAB}")

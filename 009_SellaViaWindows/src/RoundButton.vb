@@ -308,10 +308,8 @@ Public Class RoundButton
     ''' twice per paint.
     ''' </summary>
     Private Function BackgroundImageColor(ByVal image As System.Drawing.Image) As System.Drawing.Color
-        Dim tempColor As Color
         Dim backColorBMP As Bitmap = New Bitmap(image)
-        tempColor = backColorBMP.GetPixel(0, 0)
-        Return tempColor
+        Return backColorBMP.GetPixel(0, 0)
 
     End Function
 

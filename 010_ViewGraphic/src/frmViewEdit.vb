@@ -55,7 +55,7 @@ Partial Public Class frmViewEdit
         End Set
     End Property
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmViewEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' If reading a setting fails, it and every later one keep the designer values.
         Try
             Me.Left = Setting.GetValue(Me.Name, "Left", Me.Left)
@@ -155,7 +155,7 @@ Partial Public Class frmViewEdit
         _Printer.PrintDocument = hstp
     End Function
 
-    Private Sub frmView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmViewEdit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyData
             Case Keys.Escape
                 _Picture.Viewport.Escape()
@@ -185,7 +185,7 @@ Partial Public Class frmViewEdit
             End Select
         End If
     End Sub
-    Private Sub frmView_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmViewEdit_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Unless DoClose is set, closing only hides the form so it can be shown again. Settings
         ' are written only on a real close.
         If Not _DoClose Then

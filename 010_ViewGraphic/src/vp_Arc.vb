@@ -72,7 +72,7 @@ Option Strict On
         Me.Viewport.TransformPoint(mRadiusPoint)
         ' The screen radius is the vertical draw-space distance from the centre to the point one
         ' radius above it.
-        Dim myrect As New RectangleF(CType(Me.mMPoint.XDraw - (mMPoint.YDraw - mRadiusPoint.YDraw), Single), CType(Me.mMPoint.YDraw - (mMPoint.YDraw - mRadiusPoint.YDraw), Single), CType(2 * (mMPoint.YDraw - mRadiusPoint.YDraw), Single), CType(2 * (mMPoint.YDraw - mRadiusPoint.YDraw), Single))
+        Dim myrect As New RectangleF(Me.mMPoint.XDraw - (mMPoint.YDraw - mRadiusPoint.YDraw), Me.mMPoint.YDraw - (mMPoint.YDraw - mRadiusPoint.YDraw), 2 * (mMPoint.YDraw - mRadiusPoint.YDraw), 2 * (mMPoint.YDraw - mRadiusPoint.YDraw))
         objG.DrawArc(myPen, myrect, CType(StartAngle, Single), CType(EndAngle - StartAngle, Single))
         myPen.Dispose()
     End Sub

@@ -54,7 +54,7 @@ Option Strict On
         mRadiusPoint.Y = mMPoint.Y + _Radius
         Me.Viewport.TransformPoint(mMPoint)
         Me.Viewport.TransformPoint(mRadiusPoint)
-        Dim myrect As New RectangleF(CType(mMPoint.XDraw - (mMPoint.YDraw - mRadiusPoint.YDraw), Single), CType(mMPoint.YDraw - (mMPoint.YDraw - mRadiusPoint.YDraw), Single), CType(2 * (mMPoint.YDraw - mRadiusPoint.YDraw), Single), CType(2 * (mMPoint.YDraw - mRadiusPoint.YDraw), Single))
+        Dim myrect As New RectangleF(mMPoint.XDraw - (mMPoint.YDraw - mRadiusPoint.YDraw), mMPoint.YDraw - (mMPoint.YDraw - mRadiusPoint.YDraw), 2 * (mMPoint.YDraw - mRadiusPoint.YDraw), 2 * (mMPoint.YDraw - mRadiusPoint.YDraw))
         objG.FillEllipse(myBrush, myrect)
         objG.DrawEllipse(myPen, myrect)
         myPen.Dispose()

@@ -106,13 +106,13 @@ Option Strict On
         ' Projection of the mouse onto the line, from the law of cosines. Example: line
         ' (0,0)-(10,0) and mouse (4,2) give (20-40+100)/20 = 4. The perpendicular distance is
         ' sqrt(20-16) = 2, which is below 3, so the result is True.
-        Dim sinAbschnitt As Double = (abstLine1 ^ 2 - abstLine2 ^ 2 + abstLine ^ 2) / (2 * abstLine)
+        Dim projLength As Double = (abstLine1 ^ 2 - abstLine2 ^ 2 + abstLine ^ 2) / (2 * abstLine)
         ' Nicht im Liniensegment
-        If sinAbschnitt < 0 Or sinAbschnitt > abstLine Then Return False
+        If projLength < 0 Or projLength > abstLine Then Return False
         ' If rounding makes the radicand slightly negative, Sqrt returns NaN and the test below
         ' yields False.
-        Dim asinAbschnitt As Double = Math.Sqrt(abstLine1 ^ 2 - sinAbschnitt ^ 2)
-        If asinAbschnitt < Me.maxAbstLine Then Return True
+        Dim perpDistance As Double = Math.Sqrt(abstLine1 ^ 2 - projLength ^ 2)
+        If perpDistance < Me.maxAbstLine Then Return True
         Return False
     End Function
 End Class

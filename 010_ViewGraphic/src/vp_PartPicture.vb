@@ -112,10 +112,10 @@ Imports System.Drawing.Printing
         ' If no child is visible, the bounds become zero-size at (0,0).
         For i = 0 To m_ObjList.Count - 1
             If m_ObjList.Item(i).Visible = True Then
-                P1.X = CSng(m_ObjList.Item(i).Bounds.X)
-                P1.Y = CSng(m_ObjList.Item(i).Bounds.Y)
-                P2.X = CSng(m_ObjList.Item(i).Bounds.X)
-                P2.Y = CSng(m_ObjList.Item(i).Bounds.Y)
+                P1.X = m_ObjList.Item(i).Bounds.X
+                P1.Y = m_ObjList.Item(i).Bounds.Y
+                P2.X = m_ObjList.Item(i).Bounds.X
+                P2.Y = m_ObjList.Item(i).Bounds.Y
                 Exit For
             End If
         Next
@@ -124,11 +124,11 @@ Imports System.Drawing.Printing
         ' 1..6 and Y 3..8, so width 5 and height 5.
         For i = 0 To m_ObjList.Count - 1
             If m_ObjList.Item(i).Visible = True Then
-                P1.X = CSng(System.Math.Min(P1.X, m_ObjList.Item(i).Bounds.X))
-                P2.X = CSng(System.Math.Max(P2.X, m_ObjList.Item(i).Bounds.X + m_ObjList.Item(i).Bounds.Width))
+                P1.X = System.Math.Min(P1.X, m_ObjList.Item(i).Bounds.X)
+                P2.X = System.Math.Max(P2.X, m_ObjList.Item(i).Bounds.X + m_ObjList.Item(i).Bounds.Width)
 
-                P1.Y = CSng(System.Math.Min(P1.Y, m_ObjList.Item(i).Bounds.Y))
-                P2.Y = CSng(System.Math.Max(P2.Y, m_ObjList.Item(i).Bounds.Y + m_ObjList.Item(i).Bounds.Height))
+                P1.Y = System.Math.Min(P1.Y, m_ObjList.Item(i).Bounds.Y)
+                P2.Y = System.Math.Max(P2.Y, m_ObjList.Item(i).Bounds.Y + m_ObjList.Item(i).Bounds.Height)
             End If
         Next
 

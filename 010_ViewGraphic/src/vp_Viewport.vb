@@ -831,14 +831,14 @@ Public Class vp_Viewport
 
             Dim cur_graph_2 As Graphics = m_Cover.CreateGraphics()
             Dim My_Pen As New Pen(Color.Black)
-            cur_graph_2.DrawRectangle(My_Pen, CInt(X), CInt(Y), Abs(e.X - m_MouseStart.X), Abs(e.Y - m_MouseStart.Y))
+            cur_graph_2.DrawRectangle(My_Pen, X, Y, Abs(e.X - m_MouseStart.X), Abs(e.Y - m_MouseStart.Y))
             cur_graph_2.Dispose()
             My_Pen.Dispose()
         Else
             If e.Button = MouseButtons.Middle Then
                 ' The start point is reset after each step, so every move pans only by the
                 ' increment since the last event and the drawing follows the mouse.
-                Move(CInt(m_MouseStart.X - e.X), CInt(m_MouseStart.Y - e.Y))
+                Move(m_MouseStart.X - e.X, m_MouseStart.Y - e.Y)
 
                 m_MouseStart.X = e.X
                 m_MouseStart.Y = e.Y

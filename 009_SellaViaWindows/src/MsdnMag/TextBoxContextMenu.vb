@@ -63,13 +63,13 @@ Namespace MsdnMag
         Private Sub TextBox_Delete(ByVal sender As Object, ByVal e As EventArgs)
             Dim SourceTextBox As System.Windows.Forms.TextBox = CType(SourceControl, System.Windows.Forms.TextBox)
             Dim sel As String = SourceTextBox.SelectedText
-            Dim selText As Integer = SourceTextBox.SelectionStart
+            Dim selStart As Integer = SourceTextBox.SelectionStart
             Dim str As String = SourceTextBox.Text
             ' Removes the selection and puts the caret where it began: "abcdef" with start 2 and
             ' length 3 becomes "abf", caret at 2.
-            str = str.Remove(selText, sel.Length)
+            str = str.Remove(selStart, sel.Length)
             SourceTextBox.Text = str
-            SourceTextBox.SelectionStart = selText
+            SourceTextBox.SelectionStart = selStart
         End Sub
 
         Private Sub TextBox_SelectAll(ByVal sender As Object, ByVal e As EventArgs)
