@@ -1524,7 +1524,7 @@ Public Class CalHCC
         Dim ds As Double
         Dim cc As Double
         Dim c As Double
-        Dim cmin As Double
+        Dim hn As Double
 
         Dim Index As Integer
 
@@ -1534,7 +1534,7 @@ Public Class CalHCC
         Dim f_s As Double
         Dim vws As Double
 
-        Dim CircleColumn_BoltCount As Integer = 5
+        Dim BoltSizeCount As Integer = 5
 
         j = 0
         BoltNr = 0
@@ -1586,7 +1586,7 @@ Public Class CalHCC
         _PrimaryBoltTyp = _Bolzen_Name
 
 
-        For Index = 1 To CircleColumn_BoltCount 'fünf Bolzengrößen je Bolzentyp
+        For Index = 1 To BoltSizeCount 'fünf Bolzengrößen je Bolzentyp
 
             Select Case _Bolzen_Typ
                 Case eBolzenTyp.HAB_H
@@ -1865,12 +1865,12 @@ Public Class CalHCC
                         a(2) = Id.Substring(145, 10).Trim
                         a(3) = Id.Substring(155, 10).Trim
                         a(4) = Id.Substring(165, 10).Trim
-                        cmin = Val(Id.Substring(35, 10).Trim)
+                        hn = Val(Id.Substring(35, 10).Trim)
                         cc = Val(Id.Substring(45, 10).Trim)
                         ' le_alpha_1 and le_a come from the fields at 35 and 45 with one
                         ' decimal. If the name is not found, they keep the value from the
                         ' previous size (Nothing on the first pass).
-                        le_alpha_1 = ToTex(cmin, 1).Trim
+                        le_alpha_1 = ToTex(hn, 1).Trim
                         le_a = ToTex(Val(Id.Substring(45, 10).Trim), 1)
                         Exit Do
                     End If
@@ -2231,7 +2231,7 @@ Public Class CalHCC
                 ' "0.78540".
                 a(0) = ToTex(_Stu_a * 1000 - 2 * c, 1).Trim
                 a(1) = ToTex(_CircleColumn_StartAngle * Math.PI / 180, 5).Trim ' begrenzung auf 5 Stellen nach dem Punkt
-                Text(29) = a(0).PadLeft(10, " ") + a(1).ToString.PadLeft(10, " ")
+                Text(29) = a(0).PadLeft(10, " ") + a(1).PadLeft(10, " ")
 
                 k = 30
             End If
@@ -2445,9 +2445,7 @@ Public Class CalHCC
                 Dim rad = _Stu_a * 1000 / 2 - c
                 'Winkel zwischen den Bolzen
                 Dim cAngleCircle = 360 / _CircleColumn_ReinCount
-                ' x_month first holds the angle. After that, y_month holds the x coordinate
-                ' (rad·cos) and x_month holds the y coordinate (rad·sin).
-                Dim x_month, y_month As Double
+                Dim boltAngle, boltX, boltY As Double
 
                 ' ReinIndex runs from 0 to n, giving n + 1 angles that start at StartAngle
                 ' minus one step. The first angle repeats the last bolt and does not change
@@ -2455,19 +2453,19 @@ Public Class CalHCC
                 ' coordinates are ±141.4.
                 For ReinIndex As Integer = 0 To _CircleColumn_ReinCount
                     'Winkel des Bolzens
-                    x_month = (_CircleColumn_StartAngle + cAngleCircle * (ReinIndex - 1)) * Math.PI / 180
+                    boltAngle = (_CircleColumn_StartAngle + cAngleCircle * (ReinIndex - 1)) * Math.PI / 180
                     'x-Koordinate vom Mittelpunkt der Kreisstütze
-                    y_month = rad * Math.Cos(x_month)
+                    boltX = rad * Math.Cos(boltAngle)
                     'y-Koordinate vom Mittelpunkt der Kreisstütze
-                    x_month = rad * Math.Sin(x_month)
+                    boltY = rad * Math.Sin(boltAngle)
 
                     'größte Koordinaten
-                    BB.X = Math.Max(BB.X, y_month)
-                    BB.Y = Math.Max(BB.Y, x_month)
+                    BB.X = Math.Max(BB.X, boltX)
+                    BB.Y = Math.Max(BB.Y, boltY)
 
                     'kleinste Koordinaten
-                    AA.X = Math.Min(AA.X, y_month)
-                    AA.Y = Math.Min(AA.Y, x_month)
+                    AA.X = Math.Min(AA.X, boltX)
+                    AA.Y = Math.Min(AA.Y, boltY)
                 Next
 
 
@@ -2531,7 +2529,7 @@ Public Class CalHCC
 
                 ' Only after the fifth block is the file closed off with "1" and two blank
                 ' lines.
-                If Index = CircleColumn_BoltCount Then
+                If Index = BoltSizeCount Then
                     PrintLine(1, Str(1).PadLeft(5, " "))
                     PrintLine(1, " ")
                     PrintLine(1, " ")

@@ -107,7 +107,7 @@ Public Class PointList
             Dim Buffer = Me.List.Item(index)
             ' An empty slot returns (0,0) instead of failing the cast.
             If Buffer Is Nothing Then
-                Dim dx As New PointF : Return dx
+                Return New PointF
             Else
                 Return CType(Buffer, PointF)
             End If
@@ -360,19 +360,19 @@ Public Class Geometry
     ''' -1150 and Y = 0. Only the pair after the semicolon is kept.
     ''' </summary>
     Private Function GetPoint(ByVal PointString$) As PointF
-        Dim dx As New PointF(0, 0)
+        Dim pt As New PointF(0, 0)
         Dim l$() = PointString.Substring(PointString.IndexOf(":"c) + 1).Trim.Split(New Char() {" "c})
         Dim lb = l.GetUpperBound(0)
         Dim i = lb - 1
         Try
             ' With fewer than three tokens the point stays (0,0). A blank line is one example.
             If lb > 1 Then
-                dx.Y = Convert.ToSingle(l(lb), nfi)
+                pt.Y = Convert.ToSingle(l(lb), nfi)
                 Do
                     ' Empty tokens come from repeated spaces, so they are skipped when looking for
                     ' X.
                     If l(i).Length > 0 Then
-                        dx.X = Convert.ToSingle(l(i), nfi)
+                        pt.X = Convert.ToSingle(l(i), nfi)
                         Exit Do
                     Else
                         i -= 1
@@ -380,7 +380,7 @@ Public Class Geometry
                 Loop While i >= 0
             End If
         Catch : End Try
-        Return dx
+        Return pt
     End Function
     ''' <summary>
     ''' Returns the last space-separated token after the colon, or 0 if it does not parse. For

@@ -71,7 +71,7 @@ Public Class OutResult
 
                     ' The caption is the first 10 characters of the line after the heading. That
                     ' line must have at least 10 characters.
-                    CurrentBolt_OutResult.Caption = Line_str.Substring(0, CInt(10)).Trim
+                    CurrentBolt_OutResult.Caption = Line_str.Substring(0, 10).Trim
 
                     Me.Add(CurrentBolt_OutResult)
 
@@ -283,13 +283,8 @@ Public Class OutResult
 
         Dim Index As Integer = sArr.GetUpperBound(0)
 
-        Dim Y As String
-
         Try
-            Y = sArr(Index)
-            Dim X As Double = Convert.ToDouble(Y, nfi)
-
-            Return X
+            Return Convert.ToDouble(sArr(Index), nfi)
         Catch
 
             Return 0
@@ -298,9 +293,9 @@ Public Class OutResult
     ''' <summary>
     ''' True only when the last token contains "JA", case-sensitive. Any other text gives False.
     ''' </summary>
-    Private Function GetBoolean(ByVal DoubleString As String) As Boolean
+    Private Function GetBoolean(ByVal BoolString As String) As Boolean
 
-        Dim sArr() As String = DoubleString.Substring(DoubleString.IndexOf(":"c) + 1).Trim.Split(" "c)
+        Dim sArr() As String = BoolString.Substring(BoolString.IndexOf(":"c) + 1).Trim.Split(" "c)
 
         Dim Index As Integer = sArr.GetUpperBound(0)
 

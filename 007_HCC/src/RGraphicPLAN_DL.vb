@@ -233,10 +233,10 @@ Public Class RGraphicPLAN_DL
         Dim indexColumn As Integer = Cal.Art_Bef
 
         Dim VDimL As vp_Dimensional_Line
-        ' Despite the names, pX0 is the Y of the horizontal dimensions (the column's bottom edge).
-        ' pY0 is the X of the vertical dimensions (the right edge).
-        Dim pX0 As Double = _ColumMin.Y
-        Dim pY0 As Double = _ColumMax.X
+        ' hDimY is the Y of the horizontal dimensions (the column's bottom edge), vDimX the X of
+        ' the vertical dimensions (the right edge).
+        Dim hDimY As Double = _ColumMin.Y
+        Dim vDimX As Double = _ColumMax.X
 
         Dim NBcp As Single = ShoesGeoData.Obj.xd
 
@@ -251,45 +251,45 @@ Public Class RGraphicPLAN_DL
             If indexColumn <> 5 And indexColumn <> 6 Then
                 VDimL = New vp_Dimensional_Line(Viewport)
                 Me.Add(VDimL)
-                VDimL.SetValue(_ColumMin.X, pX0, _ColumMin.X + NBcp, pX0, "hL", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
+                VDimL.SetValue(_ColumMin.X, hDimY, _ColumMin.X + NBcp, hDimY, "hL", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
             End If
 
             Select Case indexColumn
                 Case 1, 2 ' case B unico e C unico
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMin.X + NBcp, pX0, _ColumMax.X - NBcp, pX0, "h1")
+                    VDimL.SetValue(_ColumMin.X + NBcp, hDimY, _ColumMax.X - NBcp, hDimY, "h1")
 
                 Case 3, 4, 7 ' E due B divise, FodusCL2M e C diviso FocusCL1M
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMin.X + NBcp, pX0, (_ColumMax.X + _ColumMin.X) / 2, pX0, "h1")
+                    VDimL.SetValue(_ColumMin.X + NBcp, hDimY, (_ColumMax.X + _ColumMin.X) / 2, hDimY, "h1")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue((_ColumMax.X + _ColumMin.X) / 2, pX0, _ColumMax.X - NBcp, pX0, "h2")
+                    VDimL.SetValue((_ColumMax.X + _ColumMin.X) / 2, hDimY, _ColumMax.X - NBcp, hDimY, "h2")
 
                 Case 5 ' dx e sx
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMin.X, pX0, (_ColumMax.X + _ColumMin.X) / 2, pX0, "h1")
+                    VDimL.SetValue(_ColumMin.X, hDimY, (_ColumMax.X + _ColumMin.X) / 2, hDimY, "h1")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue((_ColumMax.X + _ColumMin.X) / 2, pX0, _ColumMax.X, pX0, "h2")
+                    VDimL.SetValue((_ColumMax.X + _ColumMin.X) / 2, hDimY, _ColumMax.X, hDimY, "h2")
 
                 Case 6 ' D dx e SX
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMin.X, pX0, _ColumMin.X + dxc + Cal.DataElement.deltaCover, pX0, "hL", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
+                    VDimL.SetValue(_ColumMin.X, hDimY, _ColumMin.X + dxc + Cal.DataElement.deltaCover, hDimY, "hL", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMin.X + dxc + Cal.DataElement.deltaCover, pX0, _ColumMax.X - dxc - Cal.DataElement.deltaCover, pX0, "h1")
+                    VDimL.SetValue(_ColumMin.X + dxc + Cal.DataElement.deltaCover, hDimY, _ColumMax.X - dxc - Cal.DataElement.deltaCover, hDimY, "h1")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMax.X - dxc - Cal.DataElement.deltaCover, pX0, _ColumMax.X, pX0, "hR", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
+                    VDimL.SetValue(_ColumMax.X - dxc - Cal.DataElement.deltaCover, hDimY, _ColumMax.X, hDimY, "hR", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
 
                 Case 8 ' N xd e yd coincidenti e tutto dx verso sx
                     ' The inner span is split into three equal parts. A width of 600 with NBcp =
@@ -297,63 +297,63 @@ Public Class RGraphicPLAN_DL
                     Dim NBc As Single = ((_ColumMax.X - _ColumMin.X) - 2 * NBcp) / 3
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMin.X + NBcp, pX0, _ColumMin.X + NBcp + NBc, pX0, "h1")
+                    VDimL.SetValue(_ColumMin.X + NBcp, hDimY, _ColumMin.X + NBcp + NBc, hDimY, "h1")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMin.X + NBcp + NBc, pX0, _ColumMin.X + NBcp + 2 * NBc, pX0, "h2")
+                    VDimL.SetValue(_ColumMin.X + NBcp + NBc, hDimY, _ColumMin.X + NBcp + 2 * NBc, hDimY, "h2")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(_ColumMin.X + NBcp + 2 * NBc, pX0, _ColumMax.X - NBcp, pX0, "h3")
+                    VDimL.SetValue(_ColumMin.X + NBcp + 2 * NBc, hDimY, _ColumMax.X - NBcp, hDimY, "h3")
             End Select
             If indexColumn <> 5 And indexColumn <> 6 Then
                 VDimL = New vp_Dimensional_Line(Viewport)
                 Me.Add(VDimL)
-                VDimL.SetValue(_ColumMax.X - NBcp, pX0, _ColumMax.X, pX0, "hR", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
+                VDimL.SetValue(_ColumMax.X - NBcp, hDimY, _ColumMax.X, hDimY, "hR", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
             End If
             If indexColumn <> 5 And indexColumn <> 6 Then
                 VDimL = New vp_Dimensional_Line(Viewport)
                 Me.Add(VDimL)
-                VDimL.SetValue(pY0, _ColumMin.Y, pY0, _ColumMin.Y + NBcp, "vB", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
+                VDimL.SetValue(vDimX, _ColumMin.Y, vDimX, _ColumMin.Y + NBcp, "vB", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
             End If
 
             Select Case indexColumn
                 Case 1, 3
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMin.Y + NBcp, pY0, _ColumMax.Y - NBcp, "v1")
+                    VDimL.SetValue(vDimX, _ColumMin.Y + NBcp, vDimX, _ColumMax.Y - NBcp, "v1")
 
                 Case 2, 4, 8
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMin.Y + NBcp, pY0, (_ColumMax.Y + _ColumMin.Y) / 2, "v2")
+                    VDimL.SetValue(vDimX, _ColumMin.Y + NBcp, vDimX, (_ColumMax.Y + _ColumMin.Y) / 2, "v2")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, (_ColumMax.Y + _ColumMin.Y) / 2, pY0, _ColumMax.Y - NBcp, "v2")
+                    VDimL.SetValue(vDimX, (_ColumMax.Y + _ColumMin.Y) / 2, vDimX, _ColumMax.Y - NBcp, "v2")
 
                 Case 5
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMin.Y, pY0, _ColumMin.Y + dxc + Cal.DataElement.deltaCover, "v1", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
+                    VDimL.SetValue(vDimX, _ColumMin.Y, vDimX, _ColumMin.Y + dxc + Cal.DataElement.deltaCover, "v1", vp_DimensionalObject.DL_TextAlign.eDLText_Left)
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMin.Y + dxc + Cal.DataElement.deltaCover, pY0, _ColumMax.Y - dxc - Cal.DataElement.deltaCover, "v2")
+                    VDimL.SetValue(vDimX, _ColumMin.Y + dxc + Cal.DataElement.deltaCover, vDimX, _ColumMax.Y - dxc - Cal.DataElement.deltaCover, "v2")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMax.Y - dxc - Cal.DataElement.deltaCover, pY0, _ColumMax.Y, "v3", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
+                    VDimL.SetValue(vDimX, _ColumMax.Y - dxc - Cal.DataElement.deltaCover, vDimX, _ColumMax.Y, "v3", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
 
                 Case 6
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMin.Y, pY0, (_ColumMax.Y + _ColumMin.Y) / 2, "v1")
+                    VDimL.SetValue(vDimX, _ColumMin.Y, vDimX, (_ColumMax.Y + _ColumMin.Y) / 2, "v1")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, (_ColumMax.Y + _ColumMin.Y) / 2, pY0, _ColumMax.Y, "v2")
+                    VDimL.SetValue(vDimX, (_ColumMax.Y + _ColumMin.Y) / 2, vDimX, _ColumMax.Y, "v2")
 
 
                 Case 7 ' seconda opzione tre colonne per lato
@@ -363,29 +363,29 @@ Public Class RGraphicPLAN_DL
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMin.Y + NBcp, pY0, _ColumMin.Y + NBcp + NBc, "v1")
+                    VDimL.SetValue(vDimX, _ColumMin.Y + NBcp, vDimX, _ColumMin.Y + NBcp + NBc, "v1")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMin.Y + NBcp + NBc, pY0, _ColumMin.Y + NBcp + 2 * NBc, "v2")
+                    VDimL.SetValue(vDimX, _ColumMin.Y + NBcp + NBc, vDimX, _ColumMin.Y + NBcp + 2 * NBc, "v2")
 
                     VDimL = New vp_Dimensional_Line(Viewport)
                     Me.Add(VDimL)
-                    VDimL.SetValue(pY0, _ColumMin.Y + NBcp + 2 * NBc, pY0, _ColumMax.Y - NBcp, "v3")
+                    VDimL.SetValue(vDimX, _ColumMin.Y + NBcp + 2 * NBc, vDimX, _ColumMax.Y - NBcp, "v3")
             End Select
             If indexColumn <> 5 And indexColumn <> 6 Then
                 VDimL = New vp_Dimensional_Line(Viewport)
                 Me.Add(VDimL)
-                VDimL.SetValue(pY0, _ColumMax.Y - NBcp, pY0, _ColumMax.Y, "vT", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
+                VDimL.SetValue(vDimX, _ColumMax.Y - NBcp, vDimX, _ColumMax.Y, "vT", vp_DimensionalObject.DL_TextAlign.eDLText_Right)
             End If
 
             ' The overall height "a" is moved right by one dimension height so it clears the
             ' chain. VDimL is always set by this point.
-            pY0 += VDimL.Height
+            vDimX += VDimL.Height
 
             VDimL = New vp_Dimensional_Line(Viewport)
             Me.Add(VDimL)
-            VDimL.SetValue(pY0, _ColumMin.Y, pY0, _ColumMax.Y, "a")
+            VDimL.SetValue(vDimX, _ColumMin.Y, vDimX, _ColumMax.Y, "a")
         Else
             Dim rx As New vp_Line()
             Me.Add(rx)
@@ -421,10 +421,10 @@ Public Class RGraphicPLAN_DL
         End If
         ' The overall width "b" is dropped one dimension height below the last line drawn in
         ' either branch.
-        pX0 -= VDimL.Height
+        hDimY -= VDimL.Height
         VDimL = New vp_Dimensional_Line(Viewport)
         Me.Add(VDimL)
-        VDimL.SetValue(_ColumMin.X, pX0, _ColumMax.X, pX0, "b")
+        VDimL.SetValue(_ColumMin.X, hDimY, _ColumMax.X, hDimY, "b")
 
 
     End Sub

@@ -54,7 +54,7 @@ Public Class RGraphicPLAN_GeoPLUS
         Dim MaxLine As vp_Line = Nothing        'x=max
         Dim MinYLine As vp_Line = Nothing
         Dim MaxYLine As vp_Line = Nothing
-        Dim i As Double, j As Double
+        Dim hDimY As Double, vDimX As Double
         MyBase.SetValue(Caption, Calculation.SelectedBolt.END_CONDITION.Geometry_LoadCase)
         With Calculation
             ' Only a value of exactly 1 switches a side on. A sum of zero draws no foundation
@@ -128,52 +128,52 @@ Public Class RGraphicPLAN_GeoPLUS
                     End If
                 End If
             End If
-            I = _ColumMin.Y
+            hDimY = _ColumMin.Y
             If Not MinLine Is Nothing Then
-                I = MinLine.StartPoint.Y
+                hDimY = MinLine.StartPoint.Y
                 DimLine = New vp_Dimensional_Line(Me.Viewport)
                 Me.Add(DimLine)
-                DimLine.SetValue(_ColumMin.X - .Fu_l * 1000, I, _ColumMin.X, I, "a1")
+                DimLine.SetValue(_ColumMin.X - .Fu_l * 1000, hDimY, _ColumMin.X, hDimY, "a1")
             Else
                 If Not MaxLine Is Nothing Then
-                    I = MaxLine.StartPoint.Y
+                    hDimY = MaxLine.StartPoint.Y
                 ElseIf Not MinYLine Is Nothing Then
-                    I = MinYLine.StartPoint.Y
+                    hDimY = MinYLine.StartPoint.Y
                 End If
             End If
             DimLine = New vp_Dimensional_Line(Me.Viewport)
             Me.Add(DimLine)
-            DimLine.SetValue(_ColumMin.X, I, _ColumMax.X, I, "a")
+            DimLine.SetValue(_ColumMin.X, hDimY, _ColumMax.X, hDimY, "a")
             If Not MaxLine Is Nothing Then
                 DimLine = New vp_Dimensional_Line(Me.Viewport)
                 Me.Add(DimLine)
-                DimLine.SetValue(_ColumMax.X, I, _ColumMax.X + .Fu_r * 1000, I, "a2")
+                DimLine.SetValue(_ColumMax.X, hDimY, _ColumMax.X + .Fu_r * 1000, hDimY, "a2")
             End If
 
-            ' J is the x of the vertical dimension column. It prefers the bottom line's right end,
+            ' vDimX is the x of the vertical dimension column. It prefers the bottom line's right end,
             ' then the top line's right end, then the right line, and falls back to the column's
             ' right edge.
-            J = _ColumMax.X
+            vDimX = _ColumMax.X
             If Not MinYLine Is Nothing Then
-                J = MinYLine.EndPoint.X
+                vDimX = MinYLine.EndPoint.X
                 DimLine = New vp_Dimensional_Line(Me.Viewport)
                 Me.Add(DimLine)
-                DimLine.SetValue(J, _ColumMin.Y - .Fu_u * 1000, J, _ColumMin.Y, "a4")
+                DimLine.SetValue(vDimX, _ColumMin.Y - .Fu_u * 1000, vDimX, _ColumMin.Y, "a4")
             Else
                 If Not MaxYLine Is Nothing Then
-                    J = MaxYLine.EndPoint.X
+                    vDimX = MaxYLine.EndPoint.X
                 ElseIf Not MaxLine Is Nothing Then
-                    J = MaxLine.StartPoint.X
+                    vDimX = MaxLine.StartPoint.X
                 End If
             End If
             DimLine = New vp_Dimensional_Line(Me.Viewport)
             Me.Add(DimLine)
-            DimLine.SetValue(J, _ColumMin.Y, J, _ColumMax.Y, "b")
+            DimLine.SetValue(vDimX, _ColumMin.Y, vDimX, _ColumMax.Y, "b")
 
             If Not MaxYLine Is Nothing Then
                 DimLine = New vp_Dimensional_Line(Me.Viewport)
                 Me.Add(DimLine)
-                DimLine.SetValue(J, _ColumMax.Y, J, _ColumMax.Y + .Fu_o * 1000, "a3")
+                DimLine.SetValue(vDimX, _ColumMax.Y, vDimX, _ColumMax.Y + .Fu_o * 1000, "a3")
             End If
         End With
 
@@ -339,8 +339,8 @@ Public Class Graphic_Geom
     Public Sub New()
         _Graphic = New ViewGraphic.vp_Picture(New ViewGraphic.vp_Viewport)
         _Graphic.Viewport.SetMargin(1, 1)
-        _Graphic.Viewport.PrinterMeasure = 0
-        _Graphic.Viewport.SecondaryLMeasure = 0
+        _Graphic.Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.e_MM
+        _Graphic.Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.e_MM
     End Sub
     Public Sub New(ByVal CoverPictureBox As PictureBox)
         _Graphic = New ViewGraphic.vp_Picture(New ViewGraphic.vp_Viewport)
@@ -349,16 +349,16 @@ Public Class Graphic_Geom
         _BkBitmap = New System.Drawing.Bitmap(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
         _Graphic.Viewport.SetPictureControls(CoverPictureBox, _BkBitmap)
         _Graphic.Viewport.SetMargin(20, 20)
-        _Graphic.Viewport.PrinterMeasure = 0
-        _Graphic.Viewport.SecondaryLMeasure = 0
+        _Graphic.Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.e_MM
+        _Graphic.Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.e_MM
         _Graphic.Viewport.Size(0, 0, CoverPictureBox.Width, CoverPictureBox.Height, False)
     End Sub
     Public Sub New(ByVal CoverBitmap As Bitmap)
         _Graphic = New ViewGraphic.vp_Picture(New ViewGraphic.vp_Viewport)
         _Graphic.Viewport.SetPictureControls(CoverBitmap)
         _Graphic.Viewport.SetMargin(20, 20)
-        _Graphic.Viewport.PrinterMeasure = 0
-        _Graphic.Viewport.SecondaryLMeasure = 0
+        _Graphic.Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.e_MM
+        _Graphic.Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.e_MM
         _Graphic.Viewport.Size(0, 0, CoverBitmap.Width, CoverBitmap.Height, False)
     End Sub
     Public Sub Clear()
@@ -398,16 +398,16 @@ Public Class Graphic_Shoes
     Public Sub New()
         _Graphic = New ViewGraphic.vp_Picture(New ViewGraphic.vp_Viewport)
         _Graphic.Viewport.SetMargin(1, 1)
-        _Graphic.Viewport.PrinterMeasure = 0
-        _Graphic.Viewport.SecondaryLMeasure = 0
+        _Graphic.Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.e_MM
+        _Graphic.Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.e_MM
     End Sub
     Public Sub New(ByVal CoverPictureBox As PictureBox)
         _Graphic = New ViewGraphic.vp_Picture(New ViewGraphic.vp_Viewport)
         _BkBitmap = New System.Drawing.Bitmap(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
         _Graphic.Viewport.SetPictureControls(CoverPictureBox, _BkBitmap)
         _Graphic.Viewport.SetMargin(20, 20)
-        _Graphic.Viewport.PrinterMeasure = 0
-        _Graphic.Viewport.SecondaryLMeasure = 0
+        _Graphic.Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.e_MM
+        _Graphic.Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.e_MM
         _Graphic.Viewport.Size(0, 0, CoverPictureBox.Width, CoverPictureBox.Height, False)
     End Sub
     Public Sub Clear()
@@ -424,9 +424,9 @@ Public Class Graphic_Shoes
         Dim Shoes As RGraphicPLAN_Create_OneShoe
         Shoes = New RGraphicPLAN_Create_OneShoe(_Graphic.Viewport)
 
-        Dim PL_Geo As RGraphicPLAN_OneShoe
-        PL_Geo = Shoes.Create(Caption)
-        _Graphic.Add(PL_Geo)
+        Dim OneShoe As RGraphicPLAN_OneShoe
+        OneShoe = Shoes.Create(Caption)
+        _Graphic.Add(OneShoe)
         _Graphic.Viewport.ZoomAll()
     End Sub
 End Class

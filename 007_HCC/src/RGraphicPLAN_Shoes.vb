@@ -426,12 +426,12 @@ Public Class RGraphicPLAN_Shoes
                     '#\ITEM7
                 Case 7
 
-                    Dim h2 As Single = ShoesGeoData.Obj.xd
+                    Dim xd As Single = ShoesGeoData.Obj.xd
                     ' d is one third of the height left between the two xd offsets. The horizontal
                     ' stirrup moves down by d/2 and its clone moves up by d, so the pair sits at
                     ' ±d/2 from the centre. Example: height 600 and xd 60 give d = 160, so the
                     ' stirrups sit at ±80.
-                    Dim d As Single = (_ColumMax.Y - _ColumMin.Y - 2 * h2) / 3
+                    Dim d As Single = (_ColumMax.Y - _ColumMin.Y - 2 * xd) / 3
 
                     OneReinStirrupContur = New vp_StirrupReinforcementRectangle
                     Me.Add(OneReinStirrupContur)
@@ -514,16 +514,16 @@ Public Class RGraphicPLAN_Shoes
 
                     OnePosReinforcement.Move(Bounds.Width + Bounds.X + 800, (-(_PosNr - 1) * VardY))
 
-                    Dim h2 As Single = ShoesGeoData.Obj.xd
+                    Dim xd As Single = ShoesGeoData.Obj.xd
                     ' The same third spacing as in case 7, but taken across the width.
-                    Dim d As Single = (_ColumMax.X - _ColumMin.X - 2 * h2) / 3
+                    Dim d As Single = (_ColumMax.X - _ColumMin.X - 2 * xd) / 3
 
                     OneReinStirrupContur = New vp_StirrupReinforcementRectangle
                     Me.Add(OneReinStirrupContur)
                     Dim dMOffsetI1 As Double = ShoesGeoData.Obj.K - ShoesGeoData.Obj.dsR + ShoesGeoData.Obj.x(1) / 2 * System.Math.Sqrt(2) - ds + Cal.DataElement.deltaCover
-                    ' This upright stirrup is centred on X = _ColumMin.X + h2 + d, the first third
+                    ' This upright stirrup is centred on X = _ColumMin.X + xd + d, the first third
                     ' point. Its clone, shifted by d below, lands on the second third point.
-                    OneReinStirrupContur.SetValue(New vp_Point(_ColumMin.X + d + h2 - 3 * ds, _ColumMin.Y + dMOffsetI1), 6 * ds, _Column.Bounds.Height - 2 * dMOffsetI1, ds)
+                    OneReinStirrupContur.SetValue(New vp_Point(_ColumMin.X + d + xd - 3 * ds, _ColumMin.Y + dMOffsetI1), 6 * ds, _Column.Bounds.Height - 2 * dMOffsetI1, ds)
 
 
                     If Math.Abs(_Column.Bounds.Height - _Column.Bounds.Width) > 0.1 Then
@@ -597,7 +597,7 @@ Public Class RGraphicPLAN_Shoes
             Dim VardY As Single = OnePosReinforcement.Bounds.Height
 
             For i As Integer = 1 To circleCount
-                Dim oneShape As vp_ViewBase = CType(OneReinStirrupContur.Clone, vp_ViewBase)
+                Dim oneShape As vp_ViewBase = OneReinStirrupContur.Clone
                 Me.Add(oneShape)
                 STIRRUPI.Add(oneShape)
             Next
@@ -641,7 +641,7 @@ Public Class RGraphicPLAN_Shoes
             OnePosReinforcement.Move(Bounds.Width + Bounds.X + 800, (-(_PosNr - 1) * VardY))
 
             For i As Integer = 1 To circleCount
-                Dim oneShape As vp_ViewBase = CType(OneReinStirrupContur.Clone, vp_ViewBase)
+                Dim oneShape As vp_ViewBase = OneReinStirrupContur.Clone
                 Me.Add(oneShape)
                 STIRRUPI.Add(oneShape)
             Next

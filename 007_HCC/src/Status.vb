@@ -39,8 +39,8 @@ Public Class LoadCase_Status
   ''' </summary>
   Friend Sub GetSumStatus()
     _SumStatus = True
-    For iBolt As Integer = 0 To 11
-      If _Status(iBolt) > 100 Then
+    For iCheck As Integer = 0 To 11
+      If _Status(iCheck) > 100 Then
         _SumStatus = False
         Exit For
       End If

@@ -174,7 +174,7 @@ Public Class frmGeometry
         TreeView_END.Nodes.Clear()
     End Sub
 
-    Private Sub frmListView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGeometry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Position und Größe Formular
         Me.Left = CInt(Setting.GetValue(Me.Name, "Left", Me.Left))
         Me.Top = CInt(Setting.GetValue(Me.Name, "Top", Me.Top))
@@ -227,7 +227,7 @@ Public Class frmGeometry
         End If
     End Sub
 
-    Private Sub frmListView_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmGeometry_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' While DoClose is False, closing is cancelled and the form is only hidden, so it keeps
         ' its trees and settings for the next show.
         If Not _DoClose Then

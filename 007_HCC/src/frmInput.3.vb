@@ -45,10 +45,10 @@ Partial Public Class frmInput
         ElseIf sender Is StartAngle_NumEdit Then
             TransparencyColumn1.StartAngle = StartAngle_NumEdit.Value
         ElseIf sender Is deltaCover_NumEdit Then
-            Dim ff As Single = deltaCover_NumEdit.Value
+            Dim cover As Single = deltaCover_NumEdit.Value
             ' The cover is a Single, so it is compared with a tolerance rather than with zero. For
             ' example, 0.0005 gives a cover of 4 and 0.5 gives 8.
-            If Math.Abs(ff) < 0.001 Then
+            If Math.Abs(cover) < 0.001 Then
                 TransparencyColumn1.Cover = 4
             Else
                 TransparencyColumn1.Cover = 8
@@ -498,50 +498,50 @@ Partial Public Class frmInput
         rd_Rhb_none.Checked = True
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_a1.CheckedChanged
+    Private Sub cb_a1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_a1.CheckedChanged
         set_Tab()
         zeig_raender()
     End Sub
 
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_a2.CheckedChanged
+    Private Sub cb_a2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_a2.CheckedChanged
         set_Tab()
         zeig_raender()
     End Sub
 
-    Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_a3.CheckedChanged
+    Private Sub cb_a3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_a3.CheckedChanged
         set_Tab()
         zeig_raender()
     End Sub
 
-    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_a4.CheckedChanged
+    Private Sub cb_a4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_a4.CheckedChanged
         set_Tab()
         zeig_raender()
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_WindDIN1055.CheckedChanged
+    Private Sub cb_WindDIN1055_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_WindDIN1055.CheckedChanged
         set_Tab()
     End Sub
 
-    Private Sub CheckBox5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_WindDIN1055.Click
+    Private Sub cb_WindDIN1055_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_WindDIN1055.Click
         zeig_last(16)
     End Sub
 
-    Private Sub CheckBox6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_Eigengew.CheckedChanged
+    Private Sub cb_Eigengew_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_Eigengew.CheckedChanged
         set_Tab()
     End Sub
 
-    Private Sub CheckBox6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_Eigengew.Click
+    Private Sub cb_Eigengew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_Eigengew.Click
         zeig_last(15)
     End Sub
 
-    Private Sub CheckBox7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCircleColumn.CheckedChanged
+    Private Sub cbCircleColumn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCircleColumn.CheckedChanged
         set_Tab()
     End Sub
 
     ''' <summary>
-    ''' Choosing a circular column also selects RadioButton1.
+    ''' Checking the box (a rectangular column) also selects RadioButton1.
     ''' </summary>
-    Private Sub CheckBox7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCircleColumn.Click
+    Private Sub cbCircleColumn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCircleColumn.Click
         If cbCircleColumn.Checked Then
 
             draw_stu(True, True, False, False, False, False, False)
@@ -564,8 +564,8 @@ Partial Public Class frmInput
 
     Private Sub a_NumEdit_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles a_NumEdit.Enter
         RaiseEvent statusbarmessage(_Stbtxt(3))
-        ' A circular column highlights dimension a in the sketch; a rectangular one highlights the
-        ' last argument.
+        ' A rectangular column (box checked) highlights dimension a in the sketch; a circular one
+        ' highlights the diameter D.
         If cbCircleColumn.Checked = True Then
             draw_stu(True, False, False, False, False, False, False)
         End If
@@ -684,7 +684,7 @@ Partial Public Class frmInput
     ''' Shows the bolt list and the image of the chosen bolt type, images 1 to 4 for buttons 9 to
     ''' 12.
     ''' </summary>
-    Private Sub ComboBox3_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_HCCType.Enter
+    Private Sub cb_HCCType_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_HCCType.Enter
         RaiseEvent statusbarmessage(_Stbtxt(31))
         _frmSkizze.ListBox1.Visible = True
         If RadioButton9.Checked Then zeig_Bild(1)
@@ -693,7 +693,7 @@ Partial Public Class frmInput
         If RadioButton12.Checked Then zeig_Bild(4)
     End Sub
 
-    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_HCCType.SelectedIndexChanged
+    Private Sub cb_HCCType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_HCCType.SelectedIndexChanged
         zeig_Bolzen(cb_HCCType.Text)
     End Sub
 
