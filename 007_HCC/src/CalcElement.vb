@@ -956,8 +956,7 @@ End Class
 
         ' Creates CountLoads empty load cases. 0 or less gives an empty list.
         For Position As Integer = 1 To CountLoads
-            Dim LCas As New LoadCase
-            Me.Add(LCas)
+            Me.Add(New LoadCase)
         Next
 
     End Sub

@@ -228,10 +228,7 @@ Public Class MessageLIST
     ''' StringCollection.
     ''' </summary>
     Public Overloads Sub SetError(ByVal ID As Integer)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(ID, _ErrorText.Item(ID - _OffSet_Error - 1))
-        _Error.Add(Msg)
+        _Error.Add(New MessageID(ID, _ErrorText.Item(ID - _OffSet_Error - 1)))
         _IsSuccessful = False
     End Sub
 
@@ -239,10 +236,7 @@ Public Class MessageLIST
     ''' Free-text messages carry ID -1 because they have no entry in the language texts.
     ''' </summary>
     Public Overloads Sub SetError(ByVal MsgText As String)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(-1, MsgText)
-        _Error.Add(Msg)
+        _Error.Add(New MessageID(-1, MsgText))
         _IsSuccessful = False
     End Sub
 
@@ -250,18 +244,12 @@ Public Class MessageLIST
     ''' InsertIndex must lie between 0 and the current error count.
     ''' </summary>
     Public Overloads Sub SetError(ByVal InsertIndex As Integer, ByVal ID As Integer)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(ID, _ErrorText.Item(ID - _OffSet_Error - 1))
-        _Error.Insert(InsertIndex, Msg)
+        _Error.Insert(InsertIndex, New MessageID(ID, _ErrorText.Item(ID - _OffSet_Error - 1)))
         _IsSuccessful = False
     End Sub
 
     Public Overloads Sub SetError(ByVal InsertIndex As Integer, ByVal MsgText As String)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(-1, MsgText)
-        _Error.Insert(InsertIndex, Msg)
+        _Error.Insert(InsertIndex, New MessageID(-1, MsgText))
         _IsSuccessful = False
     End Sub
 
@@ -269,45 +257,27 @@ Public Class MessageLIST
     ''' Warnings, information and tips never touch IsSuccessful; only errors reset it.
     ''' </summary>
     Public Overloads Sub SetWarning(ByVal ID As Integer)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(ID, _WarningText.Item(ID - _OffSet_Warning - 1))
-        _Warning.Add(Msg)
+        _Warning.Add(New MessageID(ID, _WarningText.Item(ID - _OffSet_Warning - 1)))
     End Sub
 
     Public Overloads Sub SetWarning(ByVal MsgText As String)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(-1, MsgText)
-        _Warning.Add(Msg)
+        _Warning.Add(New MessageID(-1, MsgText))
     End Sub
 
     Public Overloads Sub SetInformation(ByVal ID As Integer)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(ID, _InformationText.Item(ID - _OffSet_Information - 1))
-        _Information.Add(Msg)
+        _Information.Add(New MessageID(ID, _InformationText.Item(ID - _OffSet_Information - 1)))
     End Sub
 
     Public Overloads Sub SetInformation(ByVal MsgText As String)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(-1, MsgText)
-        _Information.Add(Msg)
+        _Information.Add(New MessageID(-1, MsgText))
     End Sub
 
     Public Overloads Sub SetTip(ByVal ID As Integer)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(ID, _TipText.Item(ID - _OffSet_Tip - 1))
-        _Tip.Add(Msg)
+        _Tip.Add(New MessageID(ID, _TipText.Item(ID - _OffSet_Tip - 1)))
     End Sub
 
     Public Overloads Sub SetTip(ByVal MsgText As String)
-        Dim Msg As MessageID
-
-        Msg = New MessageID(-1, MsgText)
-        _Tip.Add(Msg)
+        _Tip.Add(New MessageID(-1, MsgText))
     End Sub
 
     ''' <summary>

@@ -44,9 +44,8 @@ Public Class ShoesGeoData
   ''' </summary>
   Default Public ReadOnly Property ShoesName(ByVal Row As Integer) As String
     Get
-      Dim _DrV As DataRowView = _Dv.Item(Row)
       ' Row indexes the filtered view, not the table, so after Init index 0 is the selected entry.
-      Return _DrV("Name").ToString()
+      Return _Dv.Item(Row)("Name").ToString()
 
     End Get
   End Property

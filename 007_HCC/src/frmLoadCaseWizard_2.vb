@@ -397,12 +397,10 @@ Public Class frmLoadCaseWizard_2
 
         Select Case CType(sender, Button).Name
             Case "Btn_InsertRow"
-                Dim LC As New LoadCase
                 ' Inserts before the current row.
-                _Wizard.Loads.Insert(DataGrid_LoadTable.CurrentCell.RowNumber, LC)
+                _Wizard.Loads.Insert(DataGrid_LoadTable.CurrentCell.RowNumber, New LoadCase)
             Case "Btn_AddRow"
-                Dim LC As New LoadCase
-                _Wizard.Loads.Add(LC)
+                _Wizard.Loads.Add(New LoadCase)
             Case "Btn_DelRow"
                 If DataGrid_LoadTable.CurrentCell.RowNumber >= 0 And DataGrid_LoadTable.CurrentCell.RowNumber < _Wizard.Loads.Count Then
                     Dim SaveBackColor As Color
@@ -426,8 +424,7 @@ Public Class frmLoadCaseWizard_2
                 End If
                 ' At least one row is always kept.
                 If _Wizard.Loads.Count = 0 Then
-                    Dim LC As New LoadCase
-                    _Wizard.Loads.Add(LC)
+                    _Wizard.Loads.Add(New LoadCase)
                 End If
         End Select
 

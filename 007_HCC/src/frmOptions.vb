@@ -29,11 +29,11 @@ Public Class frmOptions
             ' Only check boxes, labels and radio buttons are translated, each looked up by its
             ' control Name.
             If TypeOf Con Is CheckBox Then
-                DirectCast(Con, CheckBox).Text = _Language.GetString(DirectCast(Con, CheckBox).Name)
+                DirectCast(Con, CheckBox).Text = _Language.GetString(Con.Name)
             ElseIf TypeOf Con Is Label Then
-                DirectCast(Con, Label).Text = _Language.GetString(DirectCast(Con, Label).Name)
+                DirectCast(Con, Label).Text = _Language.GetString(Con.Name)
             ElseIf TypeOf Con Is RadioButton Then
-                DirectCast(Con, RadioButton).Text = _Language.GetString(DirectCast(Con, RadioButton).Name)
+                DirectCast(Con, RadioButton).Text = _Language.GetString(Con.Name)
             End If
 
             SetLanguageControls(Con)
@@ -54,13 +54,13 @@ Public Class frmOptions
             cmdLine1.Text = .GetString("cmdLine1")
             cmdLine2.Text = .GetString("cmdLine2")
 
-            Dim iStart As Integer
+            Dim iTab As Integer
             ' Tab texts come from Tab_1, Tab_2, and so on in tab order, so reordering the pages
             ' changes the texts.
-            For iStart = 0 To TP_Options.TabCount - 1
-                TP_Options.TabPages(iStart).Text = _
-                        .GetString("Tab_" & (iStart + 1).ToString)
-            Next iStart
+            For iTab = 0 To TP_Options.TabCount - 1
+                TP_Options.TabPages(iTab).Text = _
+                        .GetString("Tab_" & (iTab + 1).ToString)
+            Next iTab
 
             ' The selection is kept before the items are cleared and put back afterwards, so a
             ' language change while the dialog is open does not lose the user's choice.
@@ -165,7 +165,7 @@ Public Class frmOptions
                 With ImageComboLanguage
                     .Items.Add( _
                          New ImageComboItem( _
-                                Language.Obj.GetLanguageName(i), i, CInt(i + 1)))
+                                Language.Obj.GetLanguageName(i), i, i + 1))
                     ' Loop index i matches NationalLanguage value i + 1. Setting SelectedIndex
                     ' raises SelectedIndexChanged, so the current language is applied again during
                     ' Load.

@@ -33,7 +33,7 @@ Public Class frmProject
                 If TypeOf ctlX Is Label Then
                     ' Each label's Name is its resource key. Only direct children of the form are
                     ' visited.
-                    CType(ctlX, Label).Text = .GetString(CType(ctlX, Label).Name)
+                    CType(ctlX, Label).Text = .GetString(ctlX.Name)
                 End If
             Next ctlX
             .Clear()

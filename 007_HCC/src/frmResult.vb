@@ -251,7 +251,7 @@ Public Class frmResult
             .Init(0, 0, 507, (SelectedBoltResults.Result.Count + 1) * 35, 13, SelectedBoltResults.Result.Count + 1)
             .FixedCols = 0
             .RowHeight(0) = 130
-            .ColorFixed = Color.FromArgb(CType(192, Integer), CType(192, Integer), CType(255, Integer))
+            .ColorFixed = Color.FromArgb(192, 192, 255)
 
             ' The bitmap is 10 pixels larger than the table in both directions.
             b = New Bitmap(CInt(.Width + 10), CInt(.Height + 10))

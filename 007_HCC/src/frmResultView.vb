@@ -69,7 +69,7 @@ Public Class frmResultView
         With _Language
             ' Strings are loaded from the section named after the form, so Me.Name must match that
             ' section.
-            .Load("" & Me.Name)
+            .Load(Me.Name)
             Me.Text = .GetString("Caption")
 
             Me.TabPage_END.Text = .GetString("TabPage_END")

@@ -39,7 +39,7 @@ Public Class frmTableInput
 				' The wizard button keeps its fixed "..." caption. Other buttons are
 				' translated by their control name.
 				If Not ctInterator Is Btn_Wizard Then
-					CType(ctInterator, System.Windows.Forms.Button).Text = LangCapt.GetString(CType(ctInterator, System.Windows.Forms.Button).Name)
+					CType(ctInterator, System.Windows.Forms.Button).Text = LangCapt.GetString(ctInterator.Name)
 				End If
 			End If
 		Next ctInterator
@@ -99,7 +99,7 @@ Public Class frmTableInput
 
 	Private Sub SetLoadCombiWizard()
 
-		Dim Wizard As LoadCombi_Wizard = CType(_DataElement.Loads, LoadBasis).LoadCombiWizard
+		Dim Wizard As LoadCombi_Wizard = _DataElement.Loads.LoadCombiWizard
 
 		If Wizard Is Nothing Then
 			cbLoadCombiWizard.SelectedIndex = 0
@@ -136,7 +136,7 @@ Public Class frmTableInput
 		lc = Nothing
 		DataCreateTableStyle()
 
-		CType(_DataElement.Loads, LoadBasis).LoadCombiWizard = Nothing
+		_DataElement.Loads.LoadCombiWizard = Nothing
 
 		SetLoadCombiWizard()
 
@@ -302,13 +302,11 @@ Public Class frmTableInput
 		Clear()
 		Select Case CType(sender, System.Windows.Forms.Button).Name
 			Case "Btn_InsertRow"
-				Dim LastCase As New LoadCase
 				' The new row goes before the current row.
-				_DataElement.Loads.Insert(DataGrid_LoadTable.CurrentCell.RowNumber, LastCase)
+				_DataElement.Loads.Insert(DataGrid_LoadTable.CurrentCell.RowNumber, New LoadCase)
 			Case "Btn_AddRow"
 				' ----------------------------------------------
-				Dim LastCase As New LoadCase
-				_DataElement.Loads.Add(LastCase)
+				_DataElement.Loads.Add(New LoadCase)
 			Case "Btn_DelRow"
 				If DataGrid_LoadTable.CurrentCell.RowNumber >= 0 And DataGrid_LoadTable.CurrentCell.RowNumber < _DataElement.Loads.Count Then
 
@@ -333,8 +331,7 @@ Public Class frmTableInput
 				End If
 				' The table always keeps at least one row.
 				If _DataElement.Loads.Count = 0 Then
-					Dim LastCase As New LoadCase
-					_DataElement.Loads.Add(LastCase)
+					_DataElement.Loads.Add(New LoadCase)
 				End If
 		End Select
 
@@ -391,7 +388,7 @@ Public Class frmTableInput
 		ClipTable = New ClipboardTable(ClipboardTextBox, DataGrid_LoadTable)
 		_bkBitmap = New Bitmap(PBox_Skizze.Width, PBox_Skizze.Height)
 
-		graphicMenu1.Init(CType(ContextMenu1, Menu))
+		graphicMenu1.Init(ContextMenu1)
 		graphicMenu1.ImageList = ImgMnuList
 		graphicMenu1.AddIcon(mnuCopy, 0)
 		graphicMenu1.AddIcon(mnuInsert, 1)
@@ -451,7 +448,7 @@ Public Class frmTableInput
 
 
 
-		Dim Wizard As LoadCombi_Wizard = CType(_DataElement.Loads, LoadBasis).LoadCombiWizard
+		Dim Wizard As LoadCombi_Wizard = _DataElement.Loads.LoadCombiWizard
 
 		Select Case cbLoadCombiWizard.SelectedIndex
 			Case 1
@@ -477,8 +474,7 @@ Public Class frmTableInput
 						_DataElement.Loads.Add(frmLoadWizard.Loads(LastIndex))
 					Next
 					If _DataElement.Loads.Count = 0 Then
-						Dim LastCase As New LoadCase
-						_DataElement.Loads.Add(LastCase)
+						_DataElement.Loads.Add(New LoadCase)
 					End If
 					DataCreateTableStyle()
 				End If
@@ -502,8 +498,7 @@ Public Class frmTableInput
 						_DataElement.Loads.Add(frmLoadWizard.Loads(LastIndex))
 					Next
 					If _DataElement.Loads.Count = 0 Then
-						Dim LastCase As New LoadCase
-						_DataElement.Loads.Add(LastCase)
+						_DataElement.Loads.Add(New LoadCase)
 					End If
 					DataCreateTableStyle()
 				End If
@@ -527,7 +522,7 @@ Public Class frmTableInput
 	Private Sub cbLoadCombiWizard_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbLoadCombiWizard.SelectedIndexChanged
 		' Choosing "none" detaches the stored wizard. Any other choice disables row editing.
 		If cbLoadCombiWizard.SelectedIndex = 0 Then
-			CType(_DataElement.Loads, LoadBasis).LoadCombiWizard = Nothing
+			_DataElement.Loads.LoadCombiWizard = Nothing
 		End If
 
 		Btn_Wizard.Enabled = (cbLoadCombiWizard.SelectedIndex <> 0)

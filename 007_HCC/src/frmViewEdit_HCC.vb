@@ -46,9 +46,9 @@ Public Class frmViewEdit_HCC
             ToolBar1.Buttons(8).ToolTipText = .GetString("TBar1_TTT_8")
 
 
-            ToolBar_ViewElements.Buttons(0).ToolTipText = CStr(.GetString("TBar2_TTT_1"))
-            ToolBar_ViewElements.Buttons(1).ToolTipText = CStr(.GetString("TBar2_TTT_2"))
-            ToolBar_ViewElements.Buttons(2).ToolTipText = CStr(.GetString("TBar2_TTT_3"))
+            ToolBar_ViewElements.Buttons(0).ToolTipText = .GetString("TBar2_TTT_1")
+            ToolBar_ViewElements.Buttons(1).ToolTipText = .GetString("TBar2_TTT_2")
+            ToolBar_ViewElements.Buttons(2).ToolTipText = .GetString("TBar2_TTT_3")
 
             .Clear()
         End With
