@@ -65,7 +65,7 @@ Public Class ClipboardTable
       For j = 0 To _DataGrid.VisibleColumnCount - 1
         s = s & _DataGrid.Item(i, j).ToString()
         If j < _DataGrid.VisibleColumnCount - 1 Then
-          s = s & Convert.ToChar(9)
+          s = s & _SplitChar
         Else
           ' Rows end with carriage return only, with no line feed.
           s = s & Convert.ToChar(13)

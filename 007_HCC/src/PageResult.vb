@@ -275,12 +275,12 @@ Public Class PageResult
     ' Rows that fit below the cursor: 6 mm per row, minus the grouped header, minus 5 rows of
     ' margin. Example: bottom 277 mm, cursor 100 mm, header 10 mm gives Int(167 / 6) - 5 = 22
     ' rows.
-    Dim TempMaxLineInX As Integer = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y - Table.HeadColCombineHeight) / 6)) - 5
+    Dim TempMaxLineInX As Integer = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y - Table.HeadColCombineHeight) / _h_Row)) - 5
 
     ' Too little space for a single row, so start a new page and measure again.
     If TempMaxLineInX < 1 Then
       _PageFrame.NewPage()
-      TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y - Table.HeadColCombineHeight) / 6)) - 5
+      TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y - Table.HeadColCombineHeight) / _h_Row)) - 5
     End If
     Dim LineInX As Integer
 
@@ -298,7 +298,7 @@ Public Class PageResult
 
       ' The row count is the data rows of this chunk plus the header row. The height is 6 mm per
       ' row, with 13 columns.
-      Table.Init(_PageFrame.ClientBound.Left + 1, _PageFrame.Current.Y, _PageFrame.ClientBound.Width - 2, 6 * (LineInX + 2 - I1), 13, LineInX + 2 - I1)
+      Table.Init(_PageFrame.ClientBound.Left + 1, _PageFrame.Current.Y, _PageFrame.ClientBound.Width - 2, _h_Row * (LineInX + 2 - I1), 13, LineInX + 2 - I1)
       ' The header row is taller because its texts are drawn vertically.
       Table.RowHeight(0) = 30 + Table.HeadColCombineHeight
 
@@ -351,7 +351,7 @@ Public Class PageResult
 
       If LineInX < I2 Then
         _PageFrame.NewPage()
-        TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / 6)) - 5
+        TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / _h_Row)) - 5
         ' The next chunk starts right after the last index printed.
         I1 = LineInX + 1
       Else
@@ -1027,19 +1027,19 @@ Public Class PageResult
         TabEndValue.OptimizedForFax = _PrintOptions.OptimizedForFax
         TabEndValue.ColorBlackWhite = _PrintOptions.ColorBlackWhite
 
-        Dim DataElement As LoadBasis = DirectCast(_Calculation.DataElement.Loads, LoadBasis)
+        Dim LoadList As LoadBasis = _Calculation.DataElement.Loads
         ' Without a wizard the design values are listed; with one, the characteristic wizard loads
         ' are listed. A wizard of any other type prints no table.
-        If DataElement.LoadCombiWizard Is Nothing Then
+        If LoadList.LoadCombiWizard Is Nothing Then
           .OutTextRowf(g, _txt(44) & " : " & _txt(45) & " S</bot/ d/>")
           Draw_EndValues(g, Page, TabEndValue)
         Else
           .OutTextRowf(g, _txt(44) & " : " & _txt(46) & " S</bot/ k/>")
 
-          If TypeOf (DataElement.LoadCombiWizard) Is LoadCombi_Wizard_1 Then
-            Draw_LoadCombiWizard_1(g, Page, TabEndValue, DirectCast(DataElement.LoadCombiWizard, LoadCombi_Wizard_1))
-          ElseIf TypeOf (DataElement.LoadCombiWizard) Is LoadCombi_Wizard_2 Then
-            Draw_LoadCombiWizard_2(g, Page, TabEndValue, DirectCast(DataElement.LoadCombiWizard, LoadCombi_Wizard_2))
+          If TypeOf (LoadList.LoadCombiWizard) Is LoadCombi_Wizard_1 Then
+            Draw_LoadCombiWizard_1(g, Page, TabEndValue, DirectCast(LoadList.LoadCombiWizard, LoadCombi_Wizard_1))
+          ElseIf TypeOf (LoadList.LoadCombiWizard) Is LoadCombi_Wizard_2 Then
+            Draw_LoadCombiWizard_2(g, Page, TabEndValue, DirectCast(LoadList.LoadCombiWizard, LoadCombi_Wizard_2))
           End If
           .OutTextRow()
         End If
@@ -1173,11 +1173,11 @@ Public Class PageResult
 
     ' Capacity at 6 mm per row, minus one header row. Example: bottom 277 mm, cursor 200 mm gives
     ' Int(77 / 6) - 1 = 11 rows.
-    Dim TempMaxLineInX As Integer = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / 6)) - 1
+    Dim TempMaxLineInX As Integer = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / _h_Row)) - 1
 
     If TempMaxLineInX < 1 Then
       _PageFrame.NewPage()
-      TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / 6)) - 1
+      TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / _h_Row)) - 1
     End If
 
     Dim LineInX As Integer
@@ -1191,7 +1191,7 @@ Public Class PageResult
         LineInX = TabMax
       End If
 
-      Table.Init(_PageFrame.ClientBound.Left + 1, _PageFrame.Current.Y, _PageFrame.ClientBound.Width - 2, 6 * (LineInX + 2 - I1), 6, LineInX + 2 - I1)
+      Table.Init(_PageFrame.ClientBound.Left + 1, _PageFrame.Current.Y, _PageFrame.ClientBound.Width - 2, _h_Row * (LineInX + 2 - I1), 6, LineInX + 2 - I1)
 
       If _PageFrame.Page = _PageFrame.PageOfRow(_PageFrame.Row) Then
         ' The first column is 45 mm and the other five share the rest. Example: a 180 mm client
@@ -1228,7 +1228,7 @@ Public Class PageResult
 
       If LineInX < TabMax Then
         _PageFrame.NewPage()
-        TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / 6)) - 1
+        TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / _h_Row)) - 1
         I1 = LineInX + 1
       Else
         I1 = _Calculation.DataLoadTable.Count + 1
@@ -1255,7 +1255,7 @@ Public Class PageResult
     I1 = 0
     I2 = 1
 
-    Dim TempMaxLineInX As Integer = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / 6)) - 1
+    Dim TempMaxLineInX As Integer = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / _h_Row)) - 1
     Dim LineInX As Integer = 0
 
     Table.Init(_PageFrame.ClientBound.Left + 1, _PageFrame.Current.Y, _PageFrame.ClientBound.Width - 2, 18, 6, 3)
@@ -1365,11 +1365,11 @@ Public Class PageResult
 
     Dim I2 As Integer = 0
 
-    Dim TempMaxLineInX As Integer = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / 6)) - 1
+    Dim TempMaxLineInX As Integer = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / _h_Row)) - 1
 
     If TempMaxLineInX < 1 Then
       _PageFrame.NewPage()
-      TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / 6)) - 1
+      TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / _h_Row)) - 1
     End If
     Dim CountOutResults As Integer
 
@@ -1381,7 +1381,7 @@ Public Class PageResult
         I2 = TabMax
       End If
 
-      Table.Init(_PageFrame.ClientBound.Left + 1, _PageFrame.Current.Y, _PageFrame.ClientBound.Width - 2, 6 * (I2 + 2 - I1), 6, I2 + 2 - I1)
+      Table.Init(_PageFrame.ClientBound.Left + 1, _PageFrame.Current.Y, _PageFrame.ClientBound.Width - 2, _h_Row * (I2 + 2 - I1), 6, I2 + 2 - I1)
       If _PageFrame.Page = _PageFrame.PageOfRow(_PageFrame.Row) Then
         Table.ColWidth(0) = 45
         Table.ColWidth(1) = (_PageFrame.ClientBound.Width - 2 - Table.ColWidth(0)) / 5
@@ -1414,7 +1414,7 @@ Public Class PageResult
 
       If I2 < TabMax Then
         _PageFrame.NewPage()
-        TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / 6)) - 1
+        TempMaxLineInX = Convert.ToInt32(Int((_PageFrame.ClientBound.Top + _PageFrame.ClientBound.Height - _PageFrame.Current.Y) / _h_Row)) - 1
         I1 = I2 + 1
       Else
         I1 = _Calculation.DataLoadTable.Count + 1

@@ -147,12 +147,12 @@ Public Class frmStatus
     End Sub
 
     Private Sub frmStatus_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        ' 107 and 109 are the numpad plus and minus keys. KeyPreview lets the form see them before
+        ' The numpad plus and minus keys. KeyPreview lets the form see them before
         ' the tree view does, and the level stays within 0 to 3.
         Select Case e.KeyValue
-            Case 107
+            Case Keys.Add
                 If _NodeExpandLevel < 3 Then _NodeExpandLevel += 1
-            Case 109
+            Case Keys.Subtract
                 If _NodeExpandLevel > 0 Then _NodeExpandLevel -= 1
         End Select
     End Sub
