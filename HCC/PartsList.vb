@@ -18,7 +18,7 @@ Public Class PartsList
   ''' </summary>
   Private Sub AddRow(ByVal Element As SellaVia.Data.StructureElement)
     Dim Component As SellaVia.Data.StructureComponent
-    Dim Dia As Data_Element
+    Dim DataElement As Data_Element
     Dim oRow As DataRow
     If TypeOf Element Is SellaVia.Data.StructureComponent Then
       Component = DirectCast(Element, SellaVia.Data.StructureComponent)
@@ -29,16 +29,16 @@ Public Class PartsList
       If TypeOf Element Is SellaVia.Data.StructurePosition Then
         ' Any StructurePosition reaching here must also be a Data_Element, or DirectCast throws
         ' InvalidCastException.
-        Dia = DirectCast(Element, Data_Element)
+        DataElement = DirectCast(Element, Data_Element)
         ' Positions with no selected bolt add no row, so they appear in neither total table.
-        If 0 < Dia.SelectedBolt_Count Then
+        If 0 < DataElement.SelectedBolt_Count Then
           ' Neue Positionsreihe anfügen und ausfüllen
           oRow = _Ds.Tables("Positions").NewRow
-          oRow.Item("Pos") = Dia.Position
-          oRow.Item("Anz") = Dia.Anzahl
-          oRow.Item("HABTyp") = Dia.SelectedBolt_Caption
-          oRow.Item("HCCTyp") = Dia.SelectedHCC_Caption
-          oRow.Item("Count") = Dia.SelectedBolt_Count
+          oRow.Item("Pos") = DataElement.Position
+          oRow.Item("Anz") = DataElement.Anzahl
+          oRow.Item("HABTyp") = DataElement.SelectedBolt_Caption
+          oRow.Item("HCCTyp") = DataElement.SelectedHCC_Caption
+          oRow.Item("Count") = DataElement.SelectedBolt_Count
           _Ds.Tables("Positions").Rows.Add(oRow)
         End If
       End If
