@@ -2,7 +2,6 @@ Imports System.Collections.Generic
 Imports System.Text.RegularExpressions
 
 Public Class ParameterString
-	Private Shared UniquePatternList As New List(Of String)
 	''' <summary>
 	''' Matches {n} or {nn}, with an optional alignment and format. Only one- or two-digit indexes
 	''' count.
@@ -13,16 +12,16 @@ Public Class ParameterString
 	Public Shared Function Format(ByVal formatString As String, ByVal ParamArray arg As Object()) As String
 		Dim mc As MatchCollection = reg.Matches(formatString)
 		Dim maxParameterIndex As Integer = -1
-		UniquePatternList.Clear()
+		Dim UniquePatternList As New List(Of String)
 		For i As Integer = 0 To mc.Count - 1
 			' seleziono solo le parole uniche
-			If Not UniquePatternList.Contains(mc(i).Value) Then
-				UniquePatternList.Add(mc(i).Value)
-				Dim nc As MatchCollection = regNumeric.Matches(mc(i).Value)
+			Dim nc As MatchCollection = regNumeric.Matches(mc(i).Value)
+			If Not UniquePatternList.Contains(CInt(nc(0).Value).ToString()) Then
+				UniquePatternList.Add(CInt(nc(0).Value).ToString())
 				If CInt(nc(0).Value) > maxParameterIndex Then maxParameterIndex = CInt(nc(0).Value)
 			End If
 		Next
-		' Formatting happens only when distinct placeholders equal the argument count and the
+		' Formatting happens only when distinct placeholder indexes equal the argument count and the
 		' highest index is count - 1. Otherwise the string returns unchanged.
 		If UniquePatternList.Count = arg.GetLength(0) And maxParameterIndex = arg.GetLength(0) - 1 Then
 			Return String.Format(formatString, arg)
