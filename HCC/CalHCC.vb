@@ -1058,7 +1058,7 @@ Public Class CalHCC
                     End If
                 End If
                 If l_b < 0.01 Then
-                    ua = uc * l_a
+                    ua = ud * l_a
                 End If
         End Select
         EgVM = ua
@@ -2269,7 +2269,7 @@ Public Class CalHCC
             Next j
 
             'Montagelastfall (EG + Wx)
-            _MontageLoadTable.Add(New LoadCase)
+            If _MontageLoadTable.Count < 1 Then _MontageLoadTable.Add(New LoadCase)
             ' MLC and BLC are entries 0 and 1 of the erection table. They hold the loads in
             ' table units, while the file lines carry the scaled values.
             Dim MLC As LoadCase = _MontageLoadTable(0)
@@ -2326,7 +2326,7 @@ Public Class CalHCC
             Next i
 
             'Montagelastfall (EG + Wy)
-            _MontageLoadTable.Add(New LoadCase)
+            If _MontageLoadTable.Count < 2 Then _MontageLoadTable.Add(New LoadCase)
             Dim BLC As LoadCase = _MontageLoadTable(1)
             k += 1
             a(0) = "2"
