@@ -13,7 +13,7 @@ Public Class CreateControlList
     Private OtherList As New ArrayList
 
     ''' <summary>
-    ''' Records the items under Mnu, then WriteMenuItems calls back here for each item's children.
+    ''' Records the items under Mnu, then calls itself for each item's children.
     ''' </summary>
     Private Sub GetMenuItems(ByVal Mnu As MenuItem)
         Dim itm As MenuItem
@@ -21,7 +21,7 @@ Public Class CreateControlList
             ' Index is the position within the parent menu, so items in different submenus can
             ' share a key.
             MenuItemList.Add(String.Format("mnu_{0}={1}", itm.Index.ToString, itm.Text))
-            WriteMenuItems(itm)
+            GetMenuItems(itm)
         Next
     End Sub
 
