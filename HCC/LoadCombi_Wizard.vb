@@ -70,7 +70,7 @@ Public Class LoadCase
 
     Function GetXML() As String
         Dim Buffer$ = "<Load>"
-        Buffer &= String.Format("<Commend value='{0}'/>", _Commend)
+        Buffer &= String.Format("<Commend value='{0}'/>", SellaVia.XML.RemoveNotAllowXMLChars(_Commend))
         Buffer &= String.Format("<N value='{0}'/>", _N)
         Buffer &= String.Format("<Vx value='{0}'/>", _Vx)
         Buffer &= String.Format("<Vy value='{0}'/>", _Vy)
@@ -258,6 +258,7 @@ Public Class Geometry
         ' The section headers contain non-ASCII characters, so the file must use the system ANSI
         ' code page to match them.
         sr = New IO.StreamReader(FileName, System.Text.Encoding.Default)
+        Try
         Dim btx As Bolt_Geometry = Nothing
         Dim gm As LoadCase_Geometry = Nothing
         Dim pl As PointList = Nothing
@@ -270,8 +271,8 @@ Public Class Geometry
                     btx = New Bolt_Geometry
                     Buffer = sr.ReadLine
                     ' The caption comes from the first 10 characters of the line after the header,
-                    ' so that line must be at least 10 characters long.
-                    btx.Caption = Buffer.Substring(0, 10).Trim
+                    ' or from the whole line when it is shorter.
+                    btx.Caption = Buffer.Substring(0, Math.Min(10, Buffer.Length)).Trim
                     Add(btx)
                 Case "[Lastfall]"
                     gm = New LoadCase_Geometry
@@ -295,8 +296,9 @@ Public Class Geometry
                 Case "[Kräfte in den Ankern]"
                     pl = Nothing
                     dl = gm.AnchorForce
-                ' Every line that is not a section header adds exactly one entry, including blank
-                ' lines. A blank line adds (0,0) to a point list or 0 to a number list. Point
+                Case ""
+                ' Blank lines are skipped. Every other line that is not a section header adds
+                ' exactly one entry. Point
                 ' lists take priority, so a number section must set pl to Nothing first.
                 Case Else
                     If pl IsNot Nothing Then
@@ -351,7 +353,9 @@ Public Class Geometry
         'Zugkraft in Anker 3 : 0.254577
         'Zugkraft in Anker 4 : -0.509153
 
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Takes the text after the first colon, splits it on single spaces, and uses the last token as
@@ -602,7 +606,7 @@ Public Class DalnonoBIB
         Dim n% = 0
         Dim a% = 0
         Dim t% = 0
-        Dim hef%
+        Dim hef!
         Dim nfi As New System.Globalization.NumberFormatInfo
         Dim Ifp As IFormatProvider = nfi
         nfi.NumberDecimalSeparator = "."
@@ -630,8 +634,8 @@ Public Class DalnonoBIB
                     _Name = linbuf.Substring(0, 25).Trim
                     _hn = Convert.ToSingle(linbuf.Substring(35, 10).Trim, nfi)
                     ' This is the value of columns 35–44 minus columns 45–54. Val always reads "."
-                    ' as the decimal point. The result goes into an Integer, which rounds half to
-                    ' even: 250.0 − 15.5 = 234.5 becomes 234.
+                    ' as the decimal point. The result is kept as a Single, so 250.0 − 15.5 = 234.5
+                    ' stays 234.5.
                     If a = 2 Then hef = Val(linbuf.Substring(35, 10).Trim) - Val(linbuf.Substring(45, 10).Trim)
                     If a = 2 Then _hef = hef
                     If a = 2 Then _k = Convert.ToSingle(linbuf.Substring(45, 10).Trim, nfi)

@@ -60,7 +60,7 @@ Public Class frmSkizze
         Dim akttyp As Integer = 0
         Dim G1Iso As Integer = 0
         Dim Ro As Integer = 0
-        Dim Hef As Integer
+        Dim Hef As Single
 
         Try
             DalnonoBIB.Obj.Load(BName)
