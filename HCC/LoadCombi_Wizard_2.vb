@@ -61,11 +61,11 @@ Public Class LoadCombi_Wizard_2
             XML &= _Loads(intI).GetXML()
         Next
         For intI = 0 To _TSF.Count - 1
-            XML &= String.Format("<TSF value='{0}'/>", _TSF(intI).ToString())
+            XML &= String.Format("<TSF value='{0}'/>", SellaVia.XML.RemoveNotAllowXMLChars(_TSF(intI).ToString()))
         Next
         XML &= "</Wizard>"
-        ' The XML is built with single quotes. Then every apostrophe becomes a double quote,
-        ' including any inside the load XML or TSF values.
+        ' The XML is built with single quotes. Then every apostrophe becomes a double quote. The
+        ' values are escaped, so none of them holds an apostrophe.
         Return XML.Replace("'", Convert.ToChar(34).ToString())
     End Function
 
