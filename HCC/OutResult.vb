@@ -38,6 +38,7 @@ Public Class OutResult
         ' The headings contain umlauts, so they only match the Case literals if the file's code
         ' page matches the system default encoding.
         Dim QSR As New IO.StreamReader(FileName, System.Text.Encoding.Default)
+        Try
 
         Dim Line_str As String
 
@@ -69,9 +70,9 @@ Public Class OutResult
 
                     Line_str = QSR.ReadLine
 
-                    ' The caption is the first 10 characters of the line after the heading. That
-                    ' line must have at least 10 characters.
-                    CurrentBolt_OutResult.Caption = Line_str.Substring(0, 10).Trim
+                    ' The caption is the first 10 characters of the line after the heading, or the
+                    ' whole line when it is shorter.
+                    CurrentBolt_OutResult.Caption = Line_str.Substring(0, Math.Min(10, Line_str.Length)).Trim
 
                     Me.Add(CurrentBolt_OutResult)
 
@@ -263,7 +264,9 @@ Public Class OutResult
 
         Loop
 
-        QSR.Close()
+        Finally
+            QSR.Close()
+        End Try
 
 
 
