@@ -249,6 +249,7 @@ Public Class RGraphicPLAN_Create_OneShoe
         PartPicture = New vp_PartPicture
         Create.Add(PartPicture)
 
+        Dim Outline As vp_Polygon = Polygon
         Polygon = New vp_Polygon
         PartPicture.Add(Polygon)
         Polygon.NewPoint(0, 0)
@@ -282,9 +283,9 @@ Public Class RGraphicPLAN_Create_OneShoe
         End If
 
 
-        ' Polygon now refers to the plate rectangle built above, not the shoe outline, so this
-        ' offset and the Drive pivot below come from the plate's own points.
-        PartPicture.Move(Polygon.Point(1).X + GeoData.s(1), 0)
+        ' Polygon now refers to the plate rectangle built above, so this offset and the Drive
+        ' pivot below come from the shoe outline's points, kept in Outline.
+        PartPicture.Move(Outline.Point(1).X + GeoData.s(1), 0)
         ' With no offset line, the plate is shifted down by its width so that it lies below the
         ' axis.
         If GeoData.f < 0.01 Then
@@ -292,7 +293,7 @@ Public Class RGraphicPLAN_Create_OneShoe
         End If
         ' Drive takes degrees. For example, 0.785 rad becomes 45°. The move must come before this
         ' rotation because the rotation pivots about a point.
-        PartPicture.Drive(Polygon.Point(1), Radian / Math.PI * 180)
+        PartPicture.Drive(Outline.Point(1), Radian / Math.PI * 180)
 
 
         PartPicture = PartPicture.Clone
@@ -321,9 +322,9 @@ Public Class RGraphicPLAN_Create_OneShoe
         ' The pad is rotated about the origin first and moved afterwards, so the rotation does not
         ' swing it away from its target.
         PartPicture.Drive(New vp_Point, 45)
-        ' This also uses the plate rectangle's points 2 and 3, so the seat pad's position follows
-        ' the plate rather than the outline's sloped edge.
-        PartPicture.Move((Polygon.Point(2).X + Polygon.Point(3).X) / 2, (Polygon.Point(2).Y + Polygon.Point(3).Y) / 2)
+        ' This uses the outline's points 2 and 3, which are symmetric about the 45° diagonal, so
+        ' the seat pad sits on that diagonal.
+        PartPicture.Move((Outline.Point(2).X + Outline.Point(3).X) / 2, (Outline.Point(2).Y + Outline.Point(3).Y) / 2)
 
     End Function
 End Class
