@@ -843,7 +843,7 @@ Public Class RGraphicPLAN_Shoes
                 Case 2, 4, 8
                     OneDimLine = New vp_Dimensional_Line(Viewport)
                     Me.Add(OneDimLine)
-                    OneDimLine.SetValue(MyX, _ColumMin.Y + dMOffset, MyX, (_ColumMax.Y + _ColumMin.Y) / 2, "v2")
+                    OneDimLine.SetValue(MyX, _ColumMin.Y + dMOffset, MyX, (_ColumMax.Y + _ColumMin.Y) / 2, "v1")
                     OneDimLine = New vp_Dimensional_Line(Viewport)
                     Me.Add(OneDimLine)
                     OneDimLine.SetValue(MyX, (_ColumMax.Y + _ColumMin.Y) / 2, MyX, _ColumMax.Y - dMOffset, "v2")
