@@ -223,20 +223,21 @@ Public Class ShoesGeoData
     Try
       ' Load does not reset the selected row, so Init must be called again to read values from the
       ' new table.
-      _Ds.Dispose()
-      _Ds = New HCCGeoData
+      Dim _NewDs As DataSet = New HCCGeoData
       ' "-" reloads the embedded default table instead of reading a file.
       If FileName = "-" Then
-        _Ds.ReadXml(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".HCCGeoData.xml"))
+        _NewDs.ReadXml(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".HCCGeoData.xml"))
       Else
-        _Ds.ReadXml(FileName)
+        _NewDs.ReadXml(FileName)
       End If
+      _Ds.Dispose()
+      _Ds = _NewDs
       _Dv.Dispose()
       _Dv = _Ds.DefaultViewManager.CreateDataView(_Ds.Tables("Bolt"))
       _Dv.AllowNew = False
       _Dv.AllowEdit = False
     Catch ex As Exception
-      ' The error is only shown, so the caller cannot detect a failed load.
+      ' The error is only shown, so the caller cannot detect a failed load; the previous data stays loaded.
       MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Try
   End Sub
