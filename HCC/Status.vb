@@ -214,16 +214,18 @@ Public Class Status
     ' previous value.
     If Not IO.File.Exists(FileName) Then Exit Sub
     sfile = New IO.StreamReader(FileName, System.Text.Encoding.Default)
+    Try
     Do
       RowData = sfile.ReadLine()
       If RowData Is Nothing Then Exit Do
+      If RowData.Length = 0 Then Exit Do
       FirstChar = RowData.Substring(0, 1)
       Select Case FirstChar
         Case "H"
           'New BoltTyp
           oBolt_Status = New Bolt_Status()
-          ' Substring(0, 10) throws if an "H" line is shorter than 10 characters.
-          oBolt_Status.Caption = RowData.Substring(0, 10).Trim
+          ' The caption is the first 10 characters, or the whole line when it is shorter.
+          oBolt_Status.Caption = RowData.Substring(0, Math.Min(10, RowData.Length)).Trim
           Add(oBolt_Status)
         Case "X"
           'New LoadCase
@@ -246,7 +248,7 @@ Public Class Status
                 oLoadCaseStatus(ColumnIndex) = Convert.ToInt32(RowData.Substring(5, 5))
               Else
                 P_Text = P_Text.Substring(P_Text.IndexOf(" "c)).Trim
-                oLoadCaseStatus(ColumnIndex) = Convert.ToInt32(P_Text.Substring(0, P_Text.IndexOf(" "c)))
+                oLoadCaseStatus(ColumnIndex) = Convert.ToInt32(P_Text.Split(" "c)(0))
               End If
             Else
               ' A leading 0 marks the concrete cover line; only "JA" after "=" (any case) sets it
@@ -262,7 +264,9 @@ Public Class Status
 
 
     Loop While Not RowData Is Nothing
+    Finally
     sfile.Close()
+    End Try
 
     'Summarischer Status
     GetSumStatus()
