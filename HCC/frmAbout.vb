@@ -58,8 +58,9 @@ Public Class frmAbout
   End Sub
 
   Private Sub BtnInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnInfo.Click
-    Dim frmLinked As New frmLinkedAssemblies
-    frmLinked.ShowDialog()
+    Using frmLinked As New frmLinkedAssemblies
+      frmLinked.ShowDialog()
+    End Using
   End Sub
 
   Private Sub PictureBox2_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox2.DoubleClick
