@@ -329,6 +329,7 @@ Partial Public Class frmInput
 
         ' Every sketch is scaled to 338 x 248 pixels, whatever the size of the source image.
         bkGraphics.DrawImage(bkBitmap, 0, 0, 338, 248)
+        bkBitmap.Dispose()
         bkGraphics.Dispose()
         ' Refresh repaints at once, so the new sketch shows before this method returns.
         _frmSkizze.PBox_Skizze.Refresh()
@@ -376,6 +377,7 @@ Partial Public Class frmInput
         End Select
 
         bkGraphics.DrawImage(bkBitmap, 0, 0, 338, 248)
+        bkBitmap.Dispose()
         bkGraphics.Dispose()
         _frmSkizze.PBox_Skizze.Refresh()
     End Sub
@@ -415,43 +417,47 @@ Partial Public Class frmInput
         ' The bitmap is cleared to white first, so no earlier sketch shows through. The column
         ' spans Y_M-110 to Y_M+40, the bolt Y_M+40 to Y_M+50, and the foundation Y_M+50 to
         ' Y_M+110.
-        bkGraphics.FillRectangle(New SolidBrush(Color.DarkGray), SRect)
-        bkGraphics.DrawRectangle(New Pen(Color.Black, 3), SRect)
+        Dim blackPen As New Pen(Color.Black, 3)
+        Dim labelFont As New Font("Arial", 12)
+        bkGraphics.FillRectangle(Brushes.DarkGray, SRect)
+        bkGraphics.DrawRectangle(blackPen, SRect)
         'Bolzen
-        bkGraphics.FillRectangle(New SolidBrush(Color.Blue), BRect)
-        bkGraphics.DrawRectangle(New Pen(Color.Black, 3), BRect)
+        bkGraphics.FillRectangle(Brushes.Blue, BRect)
+        bkGraphics.DrawRectangle(blackPen, BRect)
         'Fundament
-        bkGraphics.FillRectangle(New SolidBrush(Color.Gray), FRect)
-        bkGraphics.DrawRectangle(New Pen(Color.Black, 3), FRect)
+        bkGraphics.FillRectangle(Brushes.Gray, FRect)
+        bkGraphics.DrawRectangle(blackPen, FRect)
 
         ' These two lines run from the column down into the foundation and end at Y_M+100, 10
         ' pixels above the foundation bottom. The cover mark "c" is measured over that gap.
-        bkGraphics.DrawLine(New Pen(Color.Black, 3), X_M - 14, Y_M - 40, X_M - 14, Y_M + 100)
-        bkGraphics.DrawLine(New Pen(Color.Black, 3), X_M + 14, Y_M - 40, X_M + 14, Y_M + 100)
+        bkGraphics.DrawLine(blackPen, X_M - 14, Y_M - 40, X_M - 14, Y_M + 100)
+        bkGraphics.DrawLine(blackPen, X_M + 14, Y_M - 40, X_M + 14, Y_M + 100)
 
         If h Then
             ' The h dimension runs from the column top (Y_M-110) to the foundation top (Y_M+50).
             ' _MLine_Outstand extends it past both extension lines.
-            bkGraphics.DrawLine(New Pen(Color.Red, 1), X_M + 120, Y_M - 110 - _MLine_Outstand, X_M + 120, Y_M + 50 + _MLine_Outstand)
-            bkGraphics.DrawLine(New Pen(Color.Red, 1), X_M + 25, Y_M - 110, X_M + 130, Y_M - 110)
-            bkGraphics.DrawLine(New Pen(Color.Red, 1), X_M + 65, Y_M + 50, X_M + 130, Y_M + 50)
-            bkGraphics.DrawString("h", New Font("Arial", 12), New SolidBrush(Color.Black), X_M + 100, Y_M - 35)
+            bkGraphics.DrawLine(Pens.Red, X_M + 120, Y_M - 110 - _MLine_Outstand, X_M + 120, Y_M + 50 + _MLine_Outstand)
+            bkGraphics.DrawLine(Pens.Red, X_M + 25, Y_M - 110, X_M + 130, Y_M - 110)
+            bkGraphics.DrawLine(Pens.Red, X_M + 65, Y_M + 50, X_M + 130, Y_M + 50)
+            bkGraphics.DrawString("h", labelFont, Brushes.Black, X_M + 100, Y_M - 35)
         End If
         If d Then
             ' The d dimension covers the foundation depth, from Y_M+50 to Y_M+110.
-            bkGraphics.DrawLine(New Pen(Color.Red, 1), X_M + 120, Y_M + 50 - _MLine_Outstand, X_M + 120, Y_M + 110 + _MLine_Outstand)
-            bkGraphics.DrawLine(New Pen(Color.Red, 1), X_M + 65, Y_M + 50, X_M + 130, Y_M + 50)
-            bkGraphics.DrawLine(New Pen(Color.Red, 1), X_M + 65, Y_M + 110, X_M + 130, Y_M + 110)
-            bkGraphics.DrawString("d", New Font("Arial", 12), New SolidBrush(Color.Black), X_M + 100, Y_M + 70)
+            bkGraphics.DrawLine(Pens.Red, X_M + 120, Y_M + 50 - _MLine_Outstand, X_M + 120, Y_M + 110 + _MLine_Outstand)
+            bkGraphics.DrawLine(Pens.Red, X_M + 65, Y_M + 50, X_M + 130, Y_M + 50)
+            bkGraphics.DrawLine(Pens.Red, X_M + 65, Y_M + 110, X_M + 130, Y_M + 110)
+            bkGraphics.DrawString("d", labelFont, Brushes.Black, X_M + 100, Y_M + 70)
         End If
         If c Then
             ' The c dimension covers the 10 pixels between the end of the bar lines and the
             ' foundation bottom.
-            bkGraphics.DrawLine(New Pen(Color.Red, 1), X_M - 120, Y_M + 100 - _MLine_Outstand, X_M - 120, Y_M + 110 + _MLine_Outstand)
-            bkGraphics.DrawLine(New Pen(Color.Red, 1), X_M - 125, Y_M + 100, X_M - 19, Y_M + 100)
-            bkGraphics.DrawLine(New Pen(Color.Red, 1), X_M - 125, Y_M + 110, X_M - 65, Y_M + 110)
-            bkGraphics.DrawString("c", New Font("Arial", 12), New SolidBrush(Color.Black), X_M - 145, Y_M + 95)
+            bkGraphics.DrawLine(Pens.Red, X_M - 120, Y_M + 100 - _MLine_Outstand, X_M - 120, Y_M + 110 + _MLine_Outstand)
+            bkGraphics.DrawLine(Pens.Red, X_M - 125, Y_M + 100, X_M - 19, Y_M + 100)
+            bkGraphics.DrawLine(Pens.Red, X_M - 125, Y_M + 110, X_M - 65, Y_M + 110)
+            bkGraphics.DrawString("c", labelFont, Brushes.Black, X_M - 145, Y_M + 95)
         End If
+        blackPen.Dispose()
+        labelFont.Dispose()
         bkGraphics.Dispose()
         ' Invalidate only requests a repaint, unlike the Refresh used for the picture sketches.
         _frmSkizze.PBox_Skizze.Invalidate() 'zeichnen
