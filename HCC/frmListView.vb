@@ -316,11 +316,12 @@ Public Class frmListView
         ' read-only.
         If e.Alt And e.KeyCode = Keys.E Then
             If System.IO.File.Exists([Global].StartupPath & TreeView1.SelectedNode.Text) = True Then
-                Dim iProcess As New Process
+                Using iProcess As New Process
                 ' Quoted, so a space or (under Mono) a backslash in the path reaches the editor unchanged.
                 iProcess.StartInfo.Arguments = """" & [Global].StartupPath & TreeView1.SelectedNode.Text & """"
                 iProcess.StartInfo.FileName = "notepad.exe"
                 iProcess.Start()
+                End Using
             End If
 
         End If
