@@ -23,6 +23,10 @@ Public Class frmMessage
 		SetLanguage()
 	End Sub
 
+	Private Sub frmMessage_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+		_Language = Nothing
+	End Sub
+
 	'Language
 	Private Sub SetLanguage()
 		With _Language
