@@ -23,6 +23,14 @@ Public Class frmOptions
 
     End Sub
 
+    Private Sub frmOptions_FormClosed(ByVal sender As Object, _
+                                      ByVal e As FormClosedEventArgs) _
+                                  Handles Me.FormClosed
+
+        _Language = Nothing
+
+    End Sub
+
     Private Sub SetLanguageControls(ByVal MainCon As Control)
         'Ersetzen aller Komponentenbeschriftungen durch übersetzte Texte
         For Each Con As Control In MainCon.Controls
@@ -109,6 +117,7 @@ Public Class frmOptions
         ' _Calculation.
         _Calculation = Calculation
         _Data = Data
+        _Language = Language.Obj
 
         Me.ShowDialog()
 
