@@ -89,7 +89,7 @@ Public Class frmPartsList
     Dv3.AllowNew = False
     DataGrid_HCCSum.DataSource = Dv3
 
-    ' Only the buttons are disabled; the toolbar handler calls Btn_Print_Click directly.
+    ' Only the buttons are disabled; the toolbar handler checks them before calling Btn_Print_Click.
     Btn_Print.Enabled = (Dv.Count > 0)
     Btn_PreView.Enabled = (Dv.Count > 0)
 
@@ -100,6 +100,7 @@ Public Class frmPartsList
     ' Holding the document in the WithEvents field hooks EndPrint. That handler is what closes the
     ' dialog after the Print path.
     _PrintDocument = PrintDoc
+    _Language = Language.Obj
     Return Me.ShowDialog()
   End Function
 
@@ -268,6 +269,7 @@ Public Class frmPartsList
       Setting.SetValue(Me.Name, "Splitter_H2", DataGrid_HABSum.Size.Height.ToString)
       Setting.SetValue(Me.Name, "SelectTyp", _PList.SelectTyp.ToString)
     End If
+    _Language = Nothing
   End Sub
 
   Private Sub Btn_Print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
@@ -320,9 +322,9 @@ Public Class frmPartsList
       Case "TBB_Back"
         Btn_Cancel_Click(Btn_Cancel, e)
       Case "TBB_Print"
-        Btn_Print_Click(Btn_Print, e)
+        If Btn_Print.Enabled Then Btn_Print_Click(Btn_Print, e)
       Case "TBB_PreView"
-        Btn_Print_Click(Btn_PreView, e)
+        If Btn_PreView.Enabled Then Btn_Print_Click(Btn_PreView, e)
     End Select
 
   End Sub
