@@ -101,7 +101,9 @@ Public Class frmPartsList
     ' dialog after the Print path.
     _PrintDocument = PrintDoc
     _Language = Language.Obj
-    Return Me.ShowDialog()
+    Dim Result As DialogResult = Me.ShowDialog()
+    _PrintDocument = Nothing
+    Return Result
   End Function
 
   Private Sub DataCreateTableStyle_Pos()

@@ -68,7 +68,11 @@ Public Class frmPrintOptions
             cbOptimizedForFax.Checked = .OptimizedForFax
             cbColorBlackWhite.Checked = .ColorBlackWhite
         End With
-        Return Me.ShowDialog()
+        _Language = SellaVia.Language.Obj
+        Dim Result As DialogResult = Me.ShowDialog()
+        _PrintDocument = Nothing
+        _Language = Nothing
+        Return Result
     End Function
     '    '_____________________________________________________________________________________________________________________
 
