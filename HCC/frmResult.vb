@@ -213,7 +213,7 @@ Public Class frmResult
             End With
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -300,7 +300,9 @@ Public Class frmResult
 
         End With
 
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = b
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         gr.Dispose()
 
         'Anpassung an Bitmap
