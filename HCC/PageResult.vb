@@ -628,7 +628,7 @@ Public Class PageResult
             With LCResult.SHEAR_CC_ConcreteBorderFail
               _PageFrame.OutTextRowf(g, "</ita/" & _txtSec(7) & " " & .Orientation & "/>")
               _PageFrame.OutTextRowf(g, "     l_f [mm] </tab[30]/>= " & .l_f.ToString("0.00") & " </tab[60]/>d_nom [mm] </tab[85]/>= " & .d_nom.ToString("0.00"))
-              _PageFrame.OutTextRowf(g, "     c_1 [mm] </tab[30]/>= " & .c_1.ToString("0.00") & " </tab[60]/>f_cc [mm] </tab[85]/>= " & .f_cc.ToString("0.00"))
+              _PageFrame.OutTextRowf(g, "     c_1 [mm] </tab[30]/>= " & .c_1.ToString("0.00") & " </tab[60]/>f_cc [N/mm²] </tab[85]/>= " & .f_cc.ToString("0.00"))
               _PageFrame.OutTextRowf(g, "     V_Rk,c^0 [kN] </tab[30]/>= " & .V_Rk_c0.ToString("0.00") & " </tab[60]/>A_c,V [mm²] </tab[85]/>= " & .A_c_V.ToString("0.00"))
               _PageFrame.OutTextRowf(g, "     A_c,V^0 [mm²] </tab[30]/>= " & .A_c_V0.ToString("0.00") & " </tab[60]/>psi_s,V </tab[85]/>= " & .psi_s_V.ToString("0.00"))
               _PageFrame.OutTextRowf(g, "     psi_h,V </tab[30]/>= " & .psi_h_V.ToString("0.00") & " </tab[60]/>psi_a,V </tab[85]/>= " & .psi_a_V.ToString("0.00"))

@@ -491,7 +491,7 @@ Public Class frmResultView
                         _RTF.fOutText(String.Format("</ita/{0} {1}/>", _txtSec(7), .Orientation), True)
 
                         _RTF.OutText(String.Format("     l_f        [mm] ={0}    d_nom       [mm] ={1}", .l_f.ToString("0.00").PadLeft(16), .d_nom.ToString("0.00").PadLeft(16)), True)
-                        _RTF.OutText(String.Format("     c_1        [mm] ={0}    f_cc        [mm] ={1}", .c_1.ToString("0.00").PadLeft(16), .f_cc.ToString("0.00").PadLeft(16)), True)
+                        _RTF.OutText(String.Format("     c_1        [mm] ={0}    f_cc     [N/mm²] ={1}", .c_1.ToString("0.00").PadLeft(16), .f_cc.ToString("0.00").PadLeft(16)), True)
                         _RTF.OutText(String.Format("     V_Rk,c^0   [kN] ={0}    A_c,V      [mm²] ={1}", .V_Rk_c0.ToString("0.00").PadLeft(16), .A_c_V.ToString("0.00").PadLeft(16)), True)
                         _RTF.OutText(String.Format("     A_c,V^0   [mm²] ={0}    psi_s,V          ={1}", .A_c_V0.ToString("0.00").PadLeft(16), .psi_s_V.ToString("0.00").PadLeft(16)), True)
                         _RTF.OutText(String.Format("     psi_h,V         ={0}    psi_a,V          ={1}", .psi_h_V.ToString("0.00").PadLeft(16), .psi_a_V.ToString("0.00").PadLeft(16)), True)
