@@ -147,6 +147,11 @@ Public Class frmSkizze
 
     Private Sub frmSkizze_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Panel_Text.Width = 150
+        SetLanguage()
+    End Sub
+
+    Private Sub frmSkizze_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        _Language = Nothing
     End Sub
 
     Private Sub PBox_Skizze_Paint(sender As Object, e As PaintEventArgs) Handles PBox_Skizze.Paint
