@@ -134,7 +134,7 @@ Public Class frmSplash
         _ticks = 0
         Timer1.Enabled = True
 
-        lblVersion.Text = String.Format("{0} {1}.{2}.{3}.{4}", Application.ProductName, My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.MajorRevision, My.Application.Info.Version.Revision)
+        lblVersion.Text = String.Format("{0} {1}.{2}.{3}.{4}", Application.ProductName, My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Build, My.Application.Info.Version.Revision)
         lblVersion.ForeColor = Color.DarkGray
         lblDIN1045_1.Text = _NoteCalculationBasedOn.Replace("\n", RTFText.cCrLf)
 
@@ -264,7 +264,9 @@ Public Class frmSplash
 
     Private Sub frmSplash_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Draws a rectangle 2 pixels thick.
-        e.Graphics.DrawRectangle(New Pen(Color.Black, 2), 1, 1, Me.Width - 2, Me.Height - 2)
+        Using wPen As New Pen(Color.Black, 2)
+            e.Graphics.DrawRectangle(wPen, 1, 1, Me.Width - 2, Me.Height - 2)
+        End Using
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -280,6 +282,7 @@ Public Class frmSplash
 
         SetLanguage()
 
+        Dim wOldImage As Image = Me.BackgroundImage
         Select Case wLanguage
             Case SellaVia.Language.eLanguage.Deutsch
                 ' The resource name is ProductName plus the suffix. If no such resource exists,
@@ -302,6 +305,9 @@ Public Class frmSplash
             Case Else
                 Me.BackgroundImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(String.Format("{0}{1}", Application.ProductName, ".HCC-Engl.jpg")))
         End Select
+        If wOldImage IsNot Nothing AndAlso wOldImage IsNot Me.BackgroundImage Then
+            wOldImage.Dispose()
+        End If
 
     End Sub
 
