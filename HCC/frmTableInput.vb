@@ -343,6 +343,7 @@ Public Class frmTableInput
 		Dim GraphicObj As Graphics = Graphics.FromImage(_bkBitmap)
 		GraphicObj.Clear(Color.White)
 		Dim NewImage As Bitmap = Nothing
+		Dim ResStream As System.IO.Stream = Nothing
 
 		Dim iColIndex As Integer
 		iColIndex = CType(sender, System.Windows.Forms.DataGrid).CurrentCell.ColumnNumber
@@ -352,15 +353,20 @@ Public Class frmTableInput
 			Case 1
 				' Resource names are prefixed with Application.ProductName and must match the
 				' embedded resource namespace.
-				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".N_e.jpg"))
+				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".N_e.jpg")
+				NewImage = New Bitmap(ResStream)
 			Case 2
-				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".vx_e.jpg"))
+				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".vx_e.jpg")
+				NewImage = New Bitmap(ResStream)
 			Case 3
-				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".vy_e.jpg"))
+				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".vy_e.jpg")
+				NewImage = New Bitmap(ResStream)
 			Case 4
-				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".mx_e.jpg"))
+				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".mx_e.jpg")
+				NewImage = New Bitmap(ResStream)
 			Case 5
-				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".My2_e.jpg"))
+				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".My2_e.jpg")
+				NewImage = New Bitmap(ResStream)
 		End Select
 		If Not NewImage Is Nothing Then
 			' Sizes in inches (pixels / dpi), scaled by the smaller ratio so the sketch fits,
@@ -371,7 +377,9 @@ Public Class frmTableInput
 			NewIsize.Width = NewIsize.Width * relat
 			NewIsize.Height = NewIsize.Height * relat
 			GraphicObj.DrawImage(NewImage, (PBox_Skizze.Width - NewIsize.Width) / 2, (PBox_Skizze.Height - NewIsize.Height) / 2, NewIsize.Width, NewIsize.Height)
+			NewImage.Dispose()
 		End If
+		If Not ResStream Is Nothing Then ResStream.Dispose()
 		GraphicObj.Dispose()
 		PBox_Skizze.Invalidate()
 	End Sub
@@ -414,8 +422,7 @@ Public Class frmTableInput
 			Clear()
 			ClipboardTextBox.Text = Clipboard.GetDataObject.GetData(DataFormats.Text).ToString
 			ClipTable.Parse()
-			' Cleared only after the text has parsed.
-			If sender Is mnuInsert Then _DataLoadTable.Clear()
+			Dim NewCases As New System.Collections.ArrayList
 			Dim StrLineIndex As Integer
 			Dim StrItemIndex As Integer
 			For StrLineIndex = 0 To ClipTable.StringList.Count - 1
@@ -436,8 +443,13 @@ Public Class frmTableInput
 							LastCase.My = Convert.ToDouble(ClipTable.StringList(StrLineIndex)(5))
 					End Select
 				Next StrItemIndex
-				_DataLoadTable.Add(LastCase)
+				NewCases.Add(LastCase)
 			Next StrLineIndex
+			' Cleared only after every line has converted.
+			If sender Is mnuInsert Then _DataLoadTable.Clear()
+			For Each NewCase As LoadCase In NewCases
+				_DataLoadTable.Add(NewCase)
+			Next
 			' Rebinds and re-reads the wizard selection from the stored loads.
 			RestoreTable(_DataElement)
 		End If
