@@ -62,7 +62,10 @@ Public Class ExpandablePanel
             For Each c In Me.Controls
                 ' Children whose top lies at or below the new height are hidden, so collapsed
                 ' content cannot take input.
-                c.Visible = (c.Top < Me.Height)
+                ' The button and children above Min keep the visibility they were given.
+                If c IsNot DropDownButton1 AndAlso c.Top >= _Min Then
+                    c.Visible = (c.Top < Me.Height)
+                End If
             Next
 
             Me.Invalidate()
