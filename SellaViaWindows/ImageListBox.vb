@@ -66,10 +66,14 @@ Partial Public Class ImageListBox
                 End If
 
                 'Draw string
-                e.Graphics.DrawString(item.ToString, e.Font, New SolidBrush(e.ForeColor), rect.Left + leftMargin, rect.Top)
+                Using textBrush As New SolidBrush(e.ForeColor)
+                    e.Graphics.DrawString(item.ToString, e.Font, textBrush, rect.Left + leftMargin, rect.Top)
+                End Using
             Else
                 ' Entries of other types get no icon and no offset.
-                e.Graphics.DrawString(Me.Items(e.Index).ToString, e.Font, New SolidBrush(e.ForeColor), rect.Left, rect.Top)
+                Using textBrush As New SolidBrush(e.ForeColor)
+                    e.Graphics.DrawString(Me.Items(e.Index).ToString, e.Font, textBrush, rect.Left, rect.Top)
+                End Using
             End If
 
         End If
