@@ -39,10 +39,14 @@ Public Class Line3D
     Private Sub Line3D_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 
         ' Drawing Line1
-        e.Graphics.DrawLine(New Pen(Me.Color1, 1), 1, 1, Me.Size.Width, 1)
+        Using p1 As New Pen(Me.Color1, 1)
+            e.Graphics.DrawLine(p1, 1, 1, Me.Size.Width, 1)
+        End Using
 
         ' Drawing Line2
-        e.Graphics.DrawLine(New Pen(Me.Color2, 1), 1, 2, Me.Size.Width, 2)
+        Using p2 As New Pen(Me.Color2, 1)
+            e.Graphics.DrawLine(p2, 1, 2, Me.Size.Width, 2)
+        End Using
 
     End Sub
     Private Sub Line3D_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
