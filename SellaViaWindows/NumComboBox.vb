@@ -222,6 +222,7 @@ Public Class NumComboBox
                             e.Handled = True
                         Else
                             Me.Text = Me.Text & CStr(Me._NumberDecimalSeparator)
+                            Me.SelectionStart = Me.Text.Length
 
                         End If
 
