@@ -52,6 +52,7 @@ Public Class TransparencyControl
         e.Graphics.DrawImage(img, 0, 0)
 
         'Dispose rather than leaving it to the garbage collector
+        g.Dispose()
         img.Dispose()
     End Sub
 
