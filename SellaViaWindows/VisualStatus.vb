@@ -20,6 +20,7 @@ Partial Public Class VisualStatus
         End Get
         Set(ByVal value As VisualStatus.eVisualStatus)
             _VisualStatus = value
+            Me.Invalidate()
         End Set
     End Property
 
