@@ -163,9 +163,10 @@ Partial Public Class ZoomPictureBox
                     ' Renders the current zoomed and panned view at control size. Areas outside
                     ' the image stay transparent.
                     Dim bmp As Bitmap = New Bitmap(Me.Width, Me.Height)
-                    Dim g As Graphics = Graphics.FromImage(bmp)
-                    g.Transform = mat
-                    g.DrawImage(Me.Image, 0, 0)
+                    Using g As Graphics = Graphics.FromImage(bmp)
+                        g.Transform = mat
+                        g.DrawImage(Me.Image, 0, 0)
+                    End Using
                     If (bmp IsNot Nothing) Then
                         Clipboard.SetDataObject(bmp, True)
                     End If
