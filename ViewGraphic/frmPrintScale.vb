@@ -17,11 +17,19 @@ Public Class frmPrintScale
         m_Grafik = Grafik
         m_Printer = Printer
         m_Grafik.Viewport.GetPrintScale_PageFrame(m_Printer)
+        Dim oldLandscape As Boolean = m_Printer.PrintDocument.DefaultPageSettings.Landscape
+        Dim oldMargins As System.Drawing.Printing.Margins = m_Printer.Margins
         ' Setting Checked raises the CheckedChanged handler, which uses m_Printer and m_Grafik, so
         ' both must be assigned first.
         RB_HF.Checked = Not m_Printer.PrintDocument.DefaultPageSettings.Landscape
         RB_QF.Checked = Not (RB_HF.Checked)
-        Return ShowDialog()
+        Dim result As System.Windows.Forms.DialogResult = ShowDialog()
+        If result <> System.Windows.Forms.DialogResult.OK Then
+            m_Printer.PrintDocument.DefaultPageSettings.Landscape = oldLandscape
+            m_Printer.SetMarginBounds(m_Printer.PrintDocument, oldMargins.Left, oldMargins.Right, oldMargins.Top, oldMargins.Bottom)
+            m_Grafik.Viewport.GetPrintScale_PageFrame(m_Printer)
+        End If
+        Return result
     End Function
 
     Private Sub frmPrintScale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -32,8 +40,8 @@ Public Class frmPrintScale
     ''' Übernahme der Daten in das Sichtfenster
     ''' </summary>
     Private Sub Btn_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ok.Click
-        ' Only runs on OK; on cancel, orientation and margins already written to the printer stay
-        ' changed.
+        ' Only runs on OK; on cancel, Display restores the orientation and margins of the
+        ' printer.
         m_Grafik.Viewport.ColorBlackWhite = cbox_blackwhite.Checked
         m_Grafik.Viewport.PrintScale = CSng(NUD_Scale.Value)
     End Sub
