@@ -57,19 +57,19 @@ Public Class vp_DimensionalAngle
         _DL_Typ = Typ
         _DL_TextAlign = TextAlign
 
-        ' Each piece is built along +X at y = 0, then rotated about P0 to its leg's angle.
-        Linie(0).SetValue(P0.X + BaseDistance + ML_Abst, 0, P0.X + BaseDistance + ML_Abst + ML_lo + ML_lu, 0)
+        ' Each piece is built along +X at y = P0.Y, then rotated about P0 to its leg's angle.
+        Linie(0).SetValue(P0.X + BaseDistance + ML_Abst, P0.Y, P0.X + BaseDistance + ML_Abst + ML_lo + ML_lu, P0.Y)
         Linie(0).Drive(P0, Winkel1)
 
-        Linie(1).SetValue(P0.X + BaseDistance + ML_Abst, 0, P0.X + BaseDistance + ML_Abst + ML_lo + ML_lu, 0)
+        Linie(1).SetValue(P0.X + BaseDistance + ML_Abst, P0.Y, P0.X + BaseDistance + ML_Abst + ML_lo + ML_lu, P0.Y)
         Linie(1).Drive(P0, Winkel2)
 
         ' The tick crosses the extension line at 45°, centred at radius BaseDistance + ML_Abst +
         ' ML_lo. Its length is ML_ls·√2.
-        Linie(2).SetValue(P0.X + BaseDistance + ML_Abst + ML_lo - ML_ls / 2, ML_ls / 2, P0.X + BaseDistance + ML_Abst + ML_lo + ML_ls / 2, -ML_ls / 2)
+        Linie(2).SetValue(P0.X + BaseDistance + ML_Abst + ML_lo - ML_ls / 2, P0.Y + ML_ls / 2, P0.X + BaseDistance + ML_Abst + ML_lo + ML_ls / 2, P0.Y - ML_ls / 2)
         Linie(2).Drive(P0, Winkel1)
 
-        Linie(3).SetValue(P0.X + BaseDistance + ML_Abst + ML_lo - ML_ls / 2, ML_ls / 2, P0.X + BaseDistance + ML_Abst + ML_lo + ML_ls / 2, -ML_ls / 2)
+        Linie(3).SetValue(P0.X + BaseDistance + ML_Abst + ML_lo - ML_ls / 2, P0.Y + ML_ls / 2, P0.X + BaseDistance + ML_Abst + ML_lo + ML_ls / 2, P0.Y - ML_ls / 2)
         Linie(3).Drive(P0, Winkel2)
 
         Radius = BaseDistance + ML_Abst + ML_lo
@@ -85,7 +85,7 @@ Public Class vp_DimensionalAngle
         ArcSweep.SetValue(P0.X, P0.Y, Radius, Winkel1 - WinkelZwuERadius, Winkel2 + WinkelZwuERadius)
 
         TextPunkt.X = P0.X + BaseDistance + ML_Abst + ML_lo + ML_AbMt
-        TextPunkt.Y = 0
+        TextPunkt.Y = P0.Y
         ' The text sits on the bisector at radius plus ML_AbMt. Its angle is turned 90° so it lies
         ' across the radius.
         TextWinkel = (Winkel2 + Winkel1) / 2
