@@ -105,8 +105,12 @@ Imports System.Drawing.Printing
         If Viewport.UnderCover Is Nothing Then Exit Sub
         objG = System.Drawing.Graphics.FromImage(Viewport.UnderCover)
         ' The back colour is cleared first so earlier frames do not show through the new one.
-        objG.Clear(m_BackColor)
-        Draw(objG)
+        Try
+            objG.Clear(m_BackColor)
+            Draw(objG)
+        Finally
+            objG.Dispose()
+        End Try
         If Viewport.Cover IsNot Nothing Then
             Viewport.Cover.Refresh()
         End If
