@@ -103,6 +103,7 @@ Option Strict On
         pt(0).Y += dy
 
         TMatrix_clone.TransformPoints(pt)
+        TMatrix_clone.Dispose()
 
         _LastPoint = New vp_Point(CType(pt(0).X, Double), CType(pt(0).Y, Double))
         mPoint.Add(_LastPoint)
@@ -176,6 +177,7 @@ Option Strict On
             P.Y = pt(0).Y
             NewPoint(P)
         Next n
+        TMatrix_clone.Dispose()
     End Sub
 
     ''' <summary>
@@ -187,7 +189,11 @@ Option Strict On
         Dim myBrush As New SolidBrush(Color.FromArgb(CInt(Me.Transparent), Me.GetFillColor))
         Dim myPointArray(mPoint.Count - 1) As PointF
         Dim cnt As Integer
-        If myPointArray.GetUpperBound(0) < 2 Then Exit Sub
+        If myPointArray.GetUpperBound(0) < 2 Then
+            myPen.Dispose()
+            myBrush.Dispose()
+            Exit Sub
+        End If
         myPen.DashStyle = Me.LineStyle
         For cnt = 0 To myPointArray.GetUpperBound(0)
             Me.Viewport.TransformPoint((Me.Point(cnt)))
