@@ -47,10 +47,10 @@ Option Strict On
         Me.Viewport.TransformPoint(mStartPoint)
         Me.Viewport.TransformPoint(mEndPoint)
         Dim myRectangle As New RectangleF
-        myRectangle.Width = mEndPoint.XDraw - mStartPoint.XDraw
-        myRectangle.Height = mEndPoint.YDraw - mStartPoint.YDraw
-        myRectangle.X = mStartPoint.XDraw
-        myRectangle.Y = mStartPoint.YDraw
+        myRectangle.Width = Math.Abs(mEndPoint.XDraw - mStartPoint.XDraw)
+        myRectangle.Height = Math.Abs(mEndPoint.YDraw - mStartPoint.YDraw)
+        myRectangle.X = Math.Min(mStartPoint.XDraw, mEndPoint.XDraw)
+        myRectangle.Y = Math.Min(mStartPoint.YDraw, mEndPoint.YDraw)
         objG.FillRectangle(myBrush, myRectangle)
         objG.DrawRectangle(myPen, myRectangle.X, myRectangle.Y, myRectangle.Width, myRectangle.Height)
         myPen.Dispose()
