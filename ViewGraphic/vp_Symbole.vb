@@ -222,7 +222,7 @@ Public Class vp_LineLoad
 
         Add(_DLText)
         If height1 <> 0 Then
-            e = CInt((LengthAbs / height1) - 1)
+            e = System.Math.Max(1, CInt((LengthAbs / height1) - 1))
         Else
             e = 2
         End If
