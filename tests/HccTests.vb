@@ -69,6 +69,7 @@ Public Class HccTests
     Ctl(Of RadioButton)(frm, "rd_Qb_d10").Checked = True
     Ctl(Of RadioButton)(frm, "rd_Qb_VariB").Checked = True
     frm.LocalData.Loads(0).N = 50
+    frm.LocalData.Loads(0).Commend = "it's <a> & b"
     Dim entered As String = Inputs(frm)
     Assert.Contains("cb_HCCType=HAB S24;", entered)
 
@@ -81,6 +82,7 @@ Public Class HccTests
     frm.RestoreData(stored)
     Assert.Equal(entered, Inputs(frm))
     Assert.Equal(50.0, frm.LocalData.Loads(0).N)
+    Assert.Equal("it's <a> & b", frm.LocalData.Loads(0).Commend)
     frm.Close()
   End Sub
 

@@ -55,6 +55,44 @@ Public Class SolverTests
     Assert.False(calc.Status_END(2).SumStatus)
     Assert.Equal(87.5, calc.MaxAnchorFores.Value, 1)
     Assert.Equal("E 2", calc.MaxAnchorFores.Caption)
+    ' The two erection cases, filled again for every bolt size.
+    Assert.Equal(2, calc.MontageLoadTable.Count)
+  End Sub
+
+  ' Wind on the erected column: moment h²/2·w·ν·width, shear h·w·ν·width; a circular column
+  ' (b = 0) takes its diameter as width. h = 5, w = 0.5, ν = 1.5, diameter 0.4.
+  <Fact>
+  Public Sub ErectionWindOnACircularColumn()
+    Dim calc As New CalHCC With {.WindLast = 0.5}
+    Assert.Equal(3.75, calc.EgVM(5, 0.4, 0, 1.5, 1, 1), 6)
+    Assert.Equal(1.5, calc.EgVM(5, 0.4, 0, 1.5, 2, 1), 6)
+  End Sub
+
+  ' The solver's files as laid out in the sample of Geometry.Load: an anchor name shorter than
+  ' 10 characters and blank lines between the sections.
+  <Fact>
+  Public Sub ResultFilesWithAShortAnchorNameAndBlankLines()
+    Dim file = Path.Combine(_Work.Dir, "Geom_end")
+    IO.File.WriteAllText(file, "[Ankerbezeichnung]" & vbCrLf & "SS60145 " & vbCrLf & "[Lastfall]" & vbCrLf & vbCrLf &
+      "[Koordinate der Anker]" & vbCrLf & "Koordinate der Anker 1 : -1750.0 500.0 ; -1150.0 0.0" & vbCrLf &
+      "Koordinate der Anker 2 : -1750.0 -500.0 ; -1150.0 0.0" & vbCrLf & vbCrLf &
+      "[Kräfte in den Ankern]" & vbCrLf & "Zugkraft in Anker 1 : 1.272882" & vbCrLf & "Zugkraft in Anker 2 : -0.254577" & vbCrLf & vbCrLf)
+    Dim geom As New Geometry
+    geom.Load(file)
+    Assert.Equal("SS60145", geom(0).Caption)
+    Assert.Equal(2, geom(0)(0).AnchorPoint.Count)
+    Assert.Equal(2, geom(0)(0).AnchorForce.Count)
+
+    IO.File.WriteAllText(file, "[Ankerbezeichnung]" & vbCrLf & "SS60145 " & vbCrLf)
+    Dim results As New OutResult
+    results.Load(file)
+    Assert.Equal("SS60145", results(0).Caption)
+
+    IO.File.WriteAllText(file, "HAB H16" & vbCrLf & "X Lastfall 1" & vbCrLf & "1 87 %" & vbCrLf & vbCrLf)
+    Dim status As New Status
+    status.Load(file)
+    Assert.Equal("HAB H16", status(0).Caption)
+    Assert.Equal(87, status(0)(0)(0))
   End Sub
 
   <Fact>
