@@ -298,8 +298,8 @@ Public Class Geometry
                     dl = gm.AnchorForce
                 Case ""
                 ' Blank lines are skipped. Every other line that is not a section header adds
-                ' exactly one entry. Point
-                ' lists take priority, so a number section must set pl to Nothing first.
+                ' exactly one entry. Point lists take priority, so a number section must set pl
+                ' to Nothing first.
                 Case Else
                     If pl IsNot Nothing Then
                         pl.Add(GetPoint(Buffer))
@@ -369,7 +369,7 @@ Public Class Geometry
         Dim lb = l.GetUpperBound(0)
         Dim i = lb - 1
         Try
-            ' With fewer than three tokens the point stays (0,0). A blank line is one example.
+            ' With fewer than three tokens the point stays (0,0).
             If lb > 1 Then
                 pt.Y = Convert.ToSingle(l(lb), nfi)
                 Do
