@@ -218,7 +218,8 @@ Public Class Status
     Do
       RowData = sfile.ReadLine()
       If RowData Is Nothing Then Exit Do
-      If RowData.Length = 0 Then Exit Do
+      ' A blank or whitespace-only line ends reading, so nothing after it is read.
+      If RowData.Trim.Length = 0 Then Exit Do
       FirstChar = RowData.Substring(0, 1)
       Select Case FirstChar
         Case "H"
@@ -234,8 +235,6 @@ Public Class Status
           oBolt_Status.Add(oLoadCaseStatus)
         Case Else
           P_Text = RowData.Trim
-          ' A blank or whitespace-only line ends reading, so nothing after it is read.
-          If P_Text.Length = 0 Then Exit Do
           Try
             ColumnIndex = Convert.ToInt32(P_Text.Substring(0, P_Text.IndexOf(" "c))) - 1
 
