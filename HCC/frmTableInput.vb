@@ -343,7 +343,6 @@ Public Class frmTableInput
 		Dim GraphicObj As Graphics = Graphics.FromImage(_bkBitmap)
 		GraphicObj.Clear(Color.White)
 		Dim NewImage As Bitmap = Nothing
-		Dim ResStream As System.IO.Stream = Nothing
 
 		Dim iColIndex As Integer
 		iColIndex = CType(sender, System.Windows.Forms.DataGrid).CurrentCell.ColumnNumber
@@ -353,20 +352,15 @@ Public Class frmTableInput
 			Case 1
 				' Resource names are prefixed with Application.ProductName and must match the
 				' embedded resource namespace.
-				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".N_e.jpg")
-				NewImage = New Bitmap(ResStream)
+				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".N_e.jpg"))
 			Case 2
-				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".vx_e.jpg")
-				NewImage = New Bitmap(ResStream)
+				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".vx_e.jpg"))
 			Case 3
-				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".vy_e.jpg")
-				NewImage = New Bitmap(ResStream)
+				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".vy_e.jpg"))
 			Case 4
-				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".mx_e.jpg")
-				NewImage = New Bitmap(ResStream)
+				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".mx_e.jpg"))
 			Case 5
-				ResStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".My2_e.jpg")
-				NewImage = New Bitmap(ResStream)
+				NewImage = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(System.Windows.Forms.Application.ProductName & ".My2_e.jpg"))
 		End Select
 		If Not NewImage Is Nothing Then
 			' Sizes in inches (pixels / dpi), scaled by the smaller ratio so the sketch fits,
@@ -379,7 +373,6 @@ Public Class frmTableInput
 			GraphicObj.DrawImage(NewImage, (PBox_Skizze.Width - NewIsize.Width) / 2, (PBox_Skizze.Height - NewIsize.Height) / 2, NewIsize.Width, NewIsize.Height)
 			NewImage.Dispose()
 		End If
-		If Not ResStream Is Nothing Then ResStream.Dispose()
 		GraphicObj.Dispose()
 		PBox_Skizze.Invalidate()
 	End Sub
