@@ -491,11 +491,10 @@ Imports System.IO
             Norm = _Norm
         End Get
         Set(ByVal Value As eNorm)
-            ' The old list is kept only when the norm really changes and a list already
-            ' exists. In every other case _Loads is replaced by a new list holding one empty
-            ' LoadCase, and nothing is copied into it.
+            ' An existing list is carried over into the new one, also when the norm stays the
+            ' same. Only without a list is _Loads a new list holding one empty LoadCase.
             Dim oldLoad As LoadBasis = Nothing
-            If _Norm <> Value And _Loads IsNot Nothing Then oldLoad = _Loads
+            If _Loads IsNot Nothing Then oldLoad = _Loads
 
             _Norm = Value
             Select Case _Norm

@@ -187,7 +187,7 @@ Partial Public Class frmInput
         TextPosition.Focus()
         TextPosBem.Text = ""
         Anz_NumEdit.Value = "1"
-        b_NumEdit.Value = Convert.ToString(0.3)
+        a_NumEdit.Value = Convert.ToString(0.3)
         b_NumEdit.Value = Convert.ToString(0.3)
         k_NumEdit.Value = "15"
         h_NumEdit.Value = "3"

@@ -70,11 +70,15 @@ Public Class HccTests
     Ctl(Of RadioButton)(frm, "rd_Qb_VariB").Checked = True
     frm.LocalData.Loads(0).N = 50
     frm.LocalData.Loads(0).Commend = "it's <a> & b"
+    ' The norm chosen again keeps the load cases.
+    frm.Norm = Data_Element.eNorm.EC2_GER
+    Assert.Equal(50.0, frm.LocalData.Loads(0).N)
     Dim entered As String = Inputs(frm)
     Assert.Contains("cb_HCCType=HAB S24;", entered)
 
     Ctl(Of Button)(frm, "btnPosInsert").PerformClick()
     frm.SetDefaultValues()
+    Assert.Equal((0.3).ToString, Ctl(Of TextBox)(frm, "a_NumEdit").Text)
     frm.LocalData.Loads(0).N = 0
     Assert.NotEqual(entered, Inputs(frm))
 
