@@ -150,11 +150,11 @@ Public Class frmLoadCaseWizard_2
     Private Function Check_Formula(ByVal Formula As String) As Boolean
         Formula = Formula.Replace(" ", "")
         Dim Str1 As String = Formula, Output As Double
-        ' Indices run from highest to lowest so "L12" is replaced before "L1"; ascending order
-        ' would turn "L12" into "12" and pass silently. Example with 12 load cases: "L12+L1"
-        ' becomes "1+L1", then "1+1".
+        ' A name is replaced only where no digit follows, so with fewer than twelve rows "L12"
+        ' is not read as "L1" and "2" but stays and is reported below. Example with 12 load
+        ' cases: "L12+L1" becomes "1+L1", then "1+1".
         For i As Integer = _Wizard.Loads.Count - 1 To 0 Step -1 'Setzen Alle Lastfälle auf den Wert "1"
-            Str1 = Str1.Replace("L" & (i + 1).ToString, "1")
+            Str1 = System.Text.RegularExpressions.Regex.Replace(Str1, "L" & (i + 1).ToString & "(?!\d)", "1")
         Next
         ' Any "L" left names a load case beyond the table, e.g. "L5" with three rows, or is some
         ' other stray "L".
@@ -280,15 +280,15 @@ Public Class frmLoadCaseWizard_2
                 Exit Sub
             End If
         Next
-        ' If CreateLoads fails below, the dialog stays open and LoadCombiWizard stays Nothing
-        ' until a later OK succeeds.
-        _DataElement.Loads.LoadCombiWizard = Nothing 'Datenformat-Update
+        ' If CreateLoads fails below, the dialog stays open and the data element keeps its
+        ' wizard, so Cancel still leaves it unchanged.
         _Wizard.TSF.Clear()
         For i As Integer = 0 To ListBox1.Items.Count - 1
             _Wizard.TSF.Add(ListBox1.Items.Item(i).ToString)
         Next
 
         If (CreateLoads() = False) Then Exit Sub
+        _DataElement.Loads.LoadCombiWizard = Nothing 'Datenformat-Update
         _DataElement.Loads.LoadCombiWizard = _Wizard.Clone
         _Wizard = Nothing
         Me.DialogResult = DialogResult.OK

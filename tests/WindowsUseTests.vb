@@ -78,4 +78,40 @@ Public Class WindowsUseTests
     Assert.Equal(DialogResult.OK, form.Display(Nothing, element))
     Assert.Equal({90.0, 84.0, 130.0}, form.Loads.Cast(Of HCC.LoadCase).Select(Function(l) l.N).ToArray())
   End Sub
+
+  ' Cancel after an OK that failed on a formula (L1/L2 with L2 = 0) leaves the stored wizard. With
+  ' two rows, "L12" names no load case and is refused, not read as L1 followed by 2.
+  <Fact>
+  Public Sub CancelAfterRefusedOksKeepsTheStoredWizard()
+    Dim wizard As New HCC.LoadCombi_Wizard_2
+    wizard.Loads(0).N = 100
+    wizard.Loads.Add(New HCC.LoadCase)
+    Dim element As New HCC.Data_Element With {.Norm = HCC.Data_Element.eNorm.EC2_GER}
+    element.Loads.LoadCombiWizard = wizard
+    Dim form As New HCC.frmLoadCaseWizard_2
+    Dim refused As Boolean = False
+    Dim closer As New Timer With {.Interval = 200}
+    AddHandler closer.Tick, Sub()
+                              For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                If f.Modal AndAlso f IsNot form Then f.Close() : refused = True
+                              Next
+                            End Sub
+    Dim t As New Timer With {.Interval = 200}
+    AddHandler t.Tick, Sub()
+                         t.Stop()
+                         Control(Of TextBox)(form, "TextBox_Combi").Text = "L1/L2"
+                         Control(Of Button)(form, "Btn_Insert").PerformClick()
+                         Control(Of Button)(form, "Btn_OK").PerformClick()
+                         Control(Of Button)(form, "Btn_Delete").PerformClick()
+                         closer.Start()
+                         Control(Of TextBox)(form, "TextBox_Combi").Text = "L12"
+                         Control(Of Button)(form, "Btn_Insert").PerformClick()
+                         closer.Stop()
+                         Control(Of Button)(form, "Btn_Cancel").PerformClick()
+                       End Sub
+    t.Start()
+    Assert.Equal(DialogResult.Cancel, form.Display(Nothing, element))
+    Assert.True(refused)
+    Assert.Same(wizard, element.Loads.LoadCombiWizard)
+  End Sub
 End Class
