@@ -586,7 +586,7 @@ Public Class PageFrame
     '   Description: Procedure that display a dashed line in the row actual and increments the row number.
     ' =======================================================================
     Public Sub LineRowPage(ByVal g As Graphics, ByVal penWidth As Single, ByVal penDashStyle As Drawing2D.DashStyle, ByVal penColor As Color)
-        LineRow(g, penWidth, penDashStyle, penColor, 0, _Printer.MarginBounds.Width, True)
+        LineRowPage(g, penWidth, penDashStyle, penColor, 0, _Printer.MarginBounds.Width, True)
     End Sub
 
 
@@ -659,8 +659,8 @@ Public Class PageFrame
         If IsPage() Then
             _fString.Draw(Text, g, _Font, Brushes.Black, _
                                 x, _
-                                _ClientBounds.Top + (_Row - _StartRow) * _HeightRow)
-            _Current.X = _ClientBounds.Left + _fString.TextWidth
+                                _ClientBounds.Top + (Row - _StartRow) * _HeightRow)
+            _Current.X = x + _fString.TextWidth
         End If
         If CrLf Then
             _Row += 1
@@ -671,8 +671,8 @@ Public Class PageFrame
         If IsPage() Then
             _fString.Draw(Text, g, _Font, New SolidBrush(FontColor), _
                                 x, _
-                                _ClientBounds.Top + (_Row - _StartRow) * _HeightRow)
-            _Current.X = _ClientBounds.Left + _fString.TextWidth
+                                _ClientBounds.Top + (Row - _StartRow) * _HeightRow)
+            _Current.X = x + _fString.TextWidth
         End If
         If CrLf Then
             _Row += 1
@@ -1083,10 +1083,11 @@ Public Class PageFrame
     End Function
 
     Public Sub SetRowAtCurrentY(ByVal Y As Double)
-        ' Keeps the page base Int(_Row / _RowsPage) * _RowsPage and picks the row under Y within
-        ' it. A Y above the client top clamps to the base plus one. Example: row 60, 50 rows per
-        ' page, Y 9.3 mm below Top and 4.6 mm rows give 50 + 2 + 1 = 53.
-        _Row = (CInt(Int(_Row / _RowsPage)) * _RowsPage) + CInt(Int(Max(0, Y - _ClientBounds.Top) / _HeightRow)) + 1
+        ' Keeps the page base ((_Row - 1) \ _RowsPage) * _RowsPage, so the last row of a page
+        ' stays on it, and picks the row under Y within it. A Y above the client top clamps to
+        ' the base plus one. Example: row 60, 50 rows per page, Y 9.3 mm below Top and 4.6 mm
+        ' rows give 50 + 2 + 1 = 53.
+        _Row = (((_Row - 1) \ _RowsPage) * _RowsPage) + CInt(Int(Max(0, Y - _ClientBounds.Top) / _HeightRow)) + 1
     End Sub
 
 #Region "   M e a s u r e   S t r i n g  -  T A B   "

@@ -45,6 +45,16 @@ Public Class SellaViaTests
     End Using
   End Sub
 
+  ' The text below a table that ends on a page's last row stays on that page.
+  <Fact>
+  Public Sub PageFrame_RowUnderAYStaysOnThePageOfTheLastRow()
+    Dim frame As New PageFrame
+    frame.Init(New Print_PHYSICAL, New Font("Arial", 8))
+    frame.Row = CInt(Int(frame.ClientBound.Height / frame.HeightRow))
+    frame.SetRowAtCurrentY(frame.ClientBound.Top + 2.5 * frame.HeightRow)
+    Assert.Equal(3, frame.Row)
+  End Sub
+
   <Fact>
   Public Sub Print_PHYSICAL_FramesA4InMillimetresWithoutPrinter()
     Dim p As New Print_PHYSICAL
