@@ -34,6 +34,7 @@ Public Class Table
 	Private _AlignText As eAlignText = eAlignText.LeftToRight
 	Private _StringFormat As StringFormat = New StringFormat()
 	Private _HeadColCombineList As ArrayList = New ArrayList()
+	Private _HeadColCombineTaken As Boolean = False
 	Private _OptimizedForFax As Boolean = False
 	Private _ColorBlackWhite As Boolean = False
 
@@ -109,6 +110,8 @@ Public Class Table
 			Return _Cols
 		End Get
 		Set(ByVal Value As Integer)
+			' Setting Cols discards every column width, so Init must rebuild them before drawing.
+			_ColWidth.Clear()
 			_Cols = Math.Max(Value, 1)
 			_ColWidth.Capacity = Value
 		End Set
@@ -333,6 +336,7 @@ Public Class Table
 		_ColWidth.Clear()
 		' Init also drops every header label, so AddHeadColCombine calls come after it.
 		_HeadColCombineList.Clear()
+		_HeadColCombineTaken = False
 		_Left = Left
 		_Top = Top
 		
@@ -391,9 +395,11 @@ Public Class Table
 		
 		' disegna le eventuali header col combine list
 		If _HeadColCombineList.Count > 0 Then
-			' The label band takes its height out of row 0, so the overall height is kept. The
-			' reduced value stays stored, and the text and selection methods place rows using it.
-			_RowHeight(0) = CSng(_RowHeight(0)) - _HeadColCombineHeight
+			' The label band takes its height out of row 0 once after Init, so the overall height
+			' is kept and a repeated Draw does not shrink the row again. The reduced value stays
+			' stored, and the text and selection methods place rows using it.
+			If Not _HeadColCombineTaken Then _RowHeight(0) = CSng(_RowHeight(0)) - _HeadColCombineHeight
+			_HeadColCombineTaken = True
 			For i As Integer = 0 To _HeadColCombineList.Count - 1
 				Dim thcc As TableHeaderColCombine = _HeadColCombineList(i)
 				x = _Left
