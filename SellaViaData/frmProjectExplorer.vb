@@ -465,7 +465,7 @@ Public Class frmProjectExplorer
             'Selektierten Knoten bestimmen
             If _Data.SelectedElement IsNot Nothing Then
                 If TypeOf _Data.SelectedElement Is StructureProject Then
-                    TreeViewProject.SelectedNode = TreeViewProject.Nodes(0)
+                    TreeViewProject.SelectedNode = TreeViewProject.Nodes(0).Nodes(0)
                 Else
                     ' If the element has no node, the line below falls back to the top node.
                     TreeViewProject.SelectedNode = GetDataTreeNode(TreeViewProject.Nodes(0), CType(_Data.SelectedElement, StructureElement))

@@ -92,7 +92,8 @@ Public Class DataTests
     Assert.Equal(4.0, CType(d.RootComponent.List(2), Pos).Force)
   End Sub
 
-  ' The explorer's drop and cut change the data's list, which is what Save writes, in the order the tree shows.
+  ' The explorer's drop and cut change the data's list, which is what Save writes, in the order the tree shows;
+  ' its refresh keeps the selection.
   <Fact>
   Public Sub DropAndCutInTheExplorerKeepStoredOrderAsShown()
     Dim d As New Data
@@ -119,6 +120,11 @@ Public Class DataTests
       CType(member("ToolBar_Project"), MyToolBar).PerformClick(CType(member("TBB_Cut"), ToolBarButton))
       Assert.Equal("B,C", shown())
       Assert.Equal("B,C", Texts(d.RootComponent.List))
+
+      ' The project node stays selected when the tree is built anew.
+      tree.SelectedNode = tree.Nodes(0).Nodes(0)
+      CType(member("ToolBar_Project"), MyToolBar).PerformClick(CType(member("TBB_TreeViewRefresh"), ToolBarButton))
+      Assert.Same(d.Project, d.SelectedElement)
     Finally
       f.DoClose = True
       f.Close()
