@@ -191,6 +191,9 @@ Public Class NumEdit
     Private Sub NumEdit_Validating(sender As Object, e As CancelEventArgs) Handles Me.Validating
         ' A hidden control is never validated, so it cannot block a focus change.
         If Me.Visible = False Then Exit Sub
+        ' Each validation judges the text anew, so an error from an earlier attempt does not keep
+        ' the focus once the text is valid.
+        _Error = 0
         Try
             If _RangeOfValue = RangeValue.Text OrElse _RangeOfValue = RangeValue.GermanText Then Exit Sub
 

@@ -8,8 +8,8 @@ Public Class WindowsTests
   Private Class Box
     Inherits NumEdit
     ' The user enters the box, types the text and leaves it.
-    Public Function Accepts(text As String) As Boolean
-      OnEnter(EventArgs.Empty)
+    Public Function Accepts(text As String, Optional enters As Boolean = True) As Boolean
+      If enters Then OnEnter(EventArgs.Empty)
       Me.Text = text
       Dim e As New CancelEventArgs()
       OnValidating(e)
@@ -71,14 +71,16 @@ Public Class WindowsTests
     Next
   End Sub
 
-  ' Range 0..100: a value above Max and a text that is no number are refused; a formula is replaced by
-  ' its value and accepted, raising AfterChanged.
+  ' Range 0..100: a value above Max and a text that is no number are refused, and a valid value
+  ' then accepted; a formula is replaced by its value and accepted, raising AfterChanged.
   <Fact>
   Public Sub NumEditRangeRules()
     InGerman(Sub()
                Dim box As New Box With {.Min = 0, .Max = 100, .RangeOfValue = NumEdit.RangeValue.Decimal}
                Assert.False(WithDialogsClosed(Function() box.Accepts("150")))
                Assert.False(box.NotError)
+               ' The focus stays in the box; a valid value typed there then leaves it.
+               Assert.True(box.Accepts("50", False))
                Assert.False(box.Accepts("abc"))
                Dim changed As Boolean = False
                AddHandler box.AfterChanged, Sub(s, e) changed = True
