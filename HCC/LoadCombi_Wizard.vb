@@ -823,7 +823,7 @@ Public Class TSFList
         Catch
         End Try
     End Sub
-    Function Clone() As TSF_GQ
+    Function Clone() As TSFList
         Dim ms As New IO.MemoryStream
         Dim BinaryFormatter1 As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
         BinaryFormatter1.Serialize(ms, Me)
