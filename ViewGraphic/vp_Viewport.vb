@@ -203,7 +203,7 @@ Public Class vp_Viewport
                 Dim cur_graph As Graphics = m_Cover.CreateGraphics()
                 ' Redrawing the stored image erases any rubber-band rectangle left on screen.
                 Rect = New Rectangle(0, 0, m_Cover.Width, m_Cover.Height)
-                cur_graph.DrawImage(m_UnderCover, 0, 0, Rect, GraphicsUnit.Pixel)
+                If m_UnderCover IsNot Nothing Then cur_graph.DrawImage(m_UnderCover, 0, 0, Rect, GraphicsUnit.Pixel)
                 cur_graph.Dispose()
 
                 m_Cover.Cursor = Cursors.Default
@@ -822,11 +822,11 @@ Public Class vp_Viewport
         If m_ZoomRectangle Then
             X = Math.Min(m_MouseStart.X, e.X)
             Y = Math.Min(m_MouseStart.Y, e.Y)
-            ' Repainting the stored image first erases the rectangle from the previous move;
-            ' m_UnderCover must not be Nothing here.
+            ' Repainting the stored image first erases the rectangle from the previous move; without
+            ' a stored image nothing is repainted, as in m_Cover_Paint.
             Dim cur_graph As Graphics = m_Cover.CreateGraphics()
             Rect = New Rectangle(0, 0, m_Cover.Width, m_Cover.Height)
-            cur_graph.DrawImage(m_UnderCover, 0, 0, Rect, GraphicsUnit.Pixel)
+            If m_UnderCover IsNot Nothing Then cur_graph.DrawImage(m_UnderCover, 0, 0, Rect, GraphicsUnit.Pixel)
             cur_graph.Dispose()
 
             Dim cur_graph_2 As Graphics = m_Cover.CreateGraphics()
@@ -887,7 +887,8 @@ Public Class vp_Viewport
     Private Sub m_Cover_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles m_Cover.Paint
         Dim Rect As Rectangle
         Rect = New Rectangle(0, 0, m_Cover.Width, m_Cover.Height)
-        e.Graphics.DrawImage(m_UnderCover, 0, 0, Rect, GraphicsUnit.Pixel)
+        ' Without a stored image the picture box shows its own image, as in CopyToClipboard.
+        If m_UnderCover IsNot Nothing Then e.Graphics.DrawImage(m_UnderCover, 0, 0, Rect, GraphicsUnit.Pixel)
     End Sub
 
     Private Sub m_Cover_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles m_Cover.Resize
