@@ -952,6 +952,7 @@ Public MustInherit Class StructureData
             RemoveHandler SelectedElementChanging, AddressOf _CurrentDataForm.DataSelectedElementChanging
             RemoveHandler SelectedElementChanged, AddressOf _CurrentDataForm.DataSelectedElementChanged
             CType(_CurrentDataForm, System.Windows.Forms.Form).Hide()
+            _CurrentDataForm = Nothing
         End If
 
 
