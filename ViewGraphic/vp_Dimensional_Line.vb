@@ -46,9 +46,10 @@ Public Class vp_Dimensional_Line
         TextWinkel = Math.Atan2(EY - AY, EX - AX)
         Dim _t As String
         If TextWinkel < 0 Then TextWinkel += (2 * Math.PI)
-        ' Text in the lower-left quadrant is turned by π so it is not upside down. For example,
-        ' 200° becomes 20°.
-        If TextWinkel >= Math.PI And TextWinkel <= (Math.PI * 1.5) Then TextWinkel -= Math.PI
+        ' Text pointing left, in (π/2, 3π/2], is turned by π so it is not upside down; the text
+        ' offset below flips over the same range. For example, 200° becomes 20° and 135° becomes
+        ' -45°.
+        If TextWinkel > Math.PI / 2 And TextWinkel <= (Math.PI * 1.5) Then TextWinkel -= Math.PI
 
         AL = (((EX - AX) ^ 2 + (EY - AY) ^ 2) ^ 0.5)
         ' Any other secondary unit leaves mText_Zahl at its previous value.
