@@ -12,6 +12,7 @@ Public MustInherit Class vp_DimensionalObject
     Protected ML_ls As Single
     Protected ML_AbMt As Single
     Protected ML_Fakt As Single = 1
+    Private _MLFakt As Single = 1
     Protected TP(1) As PointF
     Protected TextWinkel As Double
     Protected mText_Text As String = String.Empty
@@ -45,11 +46,12 @@ Public MustInherit Class vp_DimensionalObject
 
     Public Property MLFakt() As Single
         Get
-            Return ML_Fakt
+            Return _MLFakt
         End Get
         Set(ByVal value As Single)
-            ' The stored value is scaled again by the unit factor. The getter returns the scaled
-            ' value, so writing back what was read scales it twice.
+            ' The factor is kept as given and scaled by the unit factor into ML_Fakt, so the
+            ' getter returns what was set and writing it back scales it once.
+            _MLFakt = value
             ML_Fakt = value
             SetMLDimension()
         End Set
