@@ -288,7 +288,6 @@ Public Class frmLoadCaseWizard_2
         Next
 
         If (CreateLoads() = False) Then Exit Sub
-        _DataElement.Loads.LoadCombiWizard = Nothing 'Datenformat-Update
         _DataElement.Loads.LoadCombiWizard = _Wizard.Clone
         _Wizard = Nothing
         Me.DialogResult = DialogResult.OK
